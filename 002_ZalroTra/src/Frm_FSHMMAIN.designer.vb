@@ -1,0 +1,1099 @@
+Partial Class Frm_FSHMMAIN
+    Inherits System.Windows.Forms.Form
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Frm_FSHMMAIN))
+        Me.Tls_Main = New System.Windows.Forms.ToolStrip
+        Me.Tsb_DisplayAll = New System.Windows.Forms.ToolStripButton
+        Me.Tsb_DisplayGraph = New System.Windows.Forms.ToolStripButton
+        Me.Tsb_DisplayList = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
+        Me.Tsb_DisplayEdit = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator
+        Me.Tsb_CheckAll = New System.Windows.Forms.ToolStripButton
+        Me.Tsb_UncheckAll = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
+        Me.Tsb_DisplayFullScale = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
+        Me.Tsb_AutoPlayStart = New System.Windows.Forms.ToolStripButton
+        Me.Tsb_AutoPlayStop = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel
+        Me.Tsc_AutoPlaySpeed = New System.Windows.Forms.ToolStripComboBox
+        Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
+        Me.ToolStripLabel2 = New System.Windows.Forms.ToolStripLabel
+        Me.Tsc_ReportSkip = New System.Windows.Forms.ToolStripComboBox
+        Me.Tsb_ReportSkip = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
+        Me.Tsb_CopyGraph = New System.Windows.Forms.ToolStripButton
+        Me.Tsb_CopyList = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator
+        Me.Tsb_PrintGraph = New System.Windows.Forms.ToolStripButton
+        Me.Tsb_PrintList = New System.Windows.Forms.ToolStripButton
+        Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator
+        Me.Tsb_SubGraphSort = New System.Windows.Forms.ToolStripButton
+        Me.Tsb_SubGraphClose = New System.Windows.Forms.ToolStripButton
+        Me.Pnl_Head = New System.Windows.Forms.Panel
+        Me.Lbl_SyncErrMsg = New System.Windows.Forms.Label
+        Me.Lbl_FileDateTimeBtm = New System.Windows.Forms.Label
+        Me.Lbl_FileDateTimeTop = New System.Windows.Forms.Label
+        Me.Pnl_FileDataBorder = New System.Windows.Forms.Panel
+        Me.Hsc_FileDataRecSta = New System.Windows.Forms.HScrollBar
+        Me.Btn_PageForwardSmall = New System.Windows.Forms.Button
+        Me.Btn_PageBackSmall = New System.Windows.Forms.Button
+        Me.Btn_PageForwardLarge = New System.Windows.Forms.Button
+        Me.Btn_PageBackLarge = New System.Windows.Forms.Button
+        Me.Sts_Main = New System.Windows.Forms.StatusStrip
+        Me.Sts_Prg = New System.Windows.Forms.ToolStripProgressBar
+        Me.Sts_Msg = New System.Windows.Forms.ToolStripStatusLabel
+        Me.Tip_Main = New System.Windows.Forms.ToolTip(Me.components)
+        Me.PrDoc_PrintGraph = New System.Drawing.Printing.PrintDocument
+        Me.PpDia_Dialog = New System.Windows.Forms.PrintPreviewDialog
+        Me.Pnl_Control = New System.Windows.Forms.Panel
+        Me.Lbl_PageDataRecNum = New System.Windows.Forms.Label
+        Me.Hsc_PageDataRecNum = New System.Windows.Forms.HScrollBar
+        Me.PrDia_Print = New System.Windows.Forms.PrintDialog
+        Me.PaDia_PageSetup = New System.Windows.Forms.PageSetupDialog
+        Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DataGridViewTextBoxColumn4 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.Spl_Main = New System.Windows.Forms.SplitContainer
+        Me.Pic_LinePoint = New System.Windows.Forms.PictureBox
+        Me.Usc_HarmonicGraphMain = New ZalroTra.Usc_HarmonicGraph
+        Me.Tab_DataList = New System.Windows.Forms.TabControl
+        Me.Tbp_DataList1 = New System.Windows.Forms.TabPage
+        Me.Spl1 = New System.Windows.Forms.SplitContainer
+        Me.Tgl_V3_V = New System.Windows.Forms.CheckBox
+        Me.Tgl_V2_V = New System.Windows.Forms.CheckBox
+        Me.Tgl_V1_V = New System.Windows.Forms.CheckBox
+        Me.Usc_DataList1 = New ZalroTra.Usc_DataList_Harmonic
+        Me.Tbp_DataList2 = New System.Windows.Forms.TabPage
+        Me.Spl2 = New System.Windows.Forms.SplitContainer
+        Me.Tgl_A4_A = New System.Windows.Forms.CheckBox
+        Me.Tgl_A3_A = New System.Windows.Forms.CheckBox
+        Me.Tgl_A2_A = New System.Windows.Forms.CheckBox
+        Me.Tgl_A1_A = New System.Windows.Forms.CheckBox
+        Me.Usc_DataList2 = New ZalroTra.Usc_DataList_Harmonic
+        Me.Tbp_DataList3 = New System.Windows.Forms.TabPage
+        Me.Spl3 = New System.Windows.Forms.SplitContainer
+        Me.Tgl_P_W_4 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P_W_3 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P2_W_2 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P1_W_2 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P_W_2 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P2_W_1 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P1_W_1 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P_W_1 = New System.Windows.Forms.CheckBox
+        Me.Tgl_P3_W = New System.Windows.Forms.CheckBox
+        Me.Tgl_P2_W = New System.Windows.Forms.CheckBox
+        Me.Tgl_P1_W = New System.Windows.Forms.CheckBox
+        Me.Tgl_P_W = New System.Windows.Forms.CheckBox
+        Me.Usc_DataList3 = New ZalroTra.Usc_DataList_Harmonic
+        Me.Tbp_DataList4 = New System.Windows.Forms.TabPage
+        Me.Spl4 = New System.Windows.Forms.SplitContainer
+        Me.Tgl_V3_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_V2_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_V1_deg = New System.Windows.Forms.CheckBox
+        Me.Usc_DataList4 = New ZalroTra.Usc_DataList_Harmonic
+        Me.Tbp_DataList5 = New System.Windows.Forms.TabPage
+        Me.Spl5 = New System.Windows.Forms.SplitContainer
+        Me.Tgl_A4_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_A3_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_A2_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_A1_deg = New System.Windows.Forms.CheckBox
+        Me.Usc_DataList5 = New ZalroTra.Usc_DataList_Harmonic
+        Me.Tbp_DataList6 = New System.Windows.Forms.TabPage
+        Me.Spl6 = New System.Windows.Forms.SplitContainer
+        Me.Tgl_VA_deg_4 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA_deg_3 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA2_deg_2 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA1_deg_2 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA_deg_2 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA2_deg_1 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA1_deg_1 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA_deg_1 = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA3_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA2_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA1_deg = New System.Windows.Forms.CheckBox
+        Me.Tgl_VA_deg = New System.Windows.Forms.CheckBox
+        Me.Usc_DataList6 = New ZalroTra.Usc_DataList_Harmonic
+        Me.Tim_AutoPlay = New System.Windows.Forms.Timer(Me.components)
+        Me.Tls_Main.SuspendLayout()
+        Me.Pnl_Head.SuspendLayout()
+        Me.Pnl_FileDataBorder.SuspendLayout()
+        Me.Sts_Main.SuspendLayout()
+        Me.Pnl_Control.SuspendLayout()
+        Me.Spl_Main.Panel1.SuspendLayout()
+        Me.Spl_Main.Panel2.SuspendLayout()
+        Me.Spl_Main.SuspendLayout()
+        CType(Me.Pic_LinePoint, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.Tab_DataList.SuspendLayout()
+        Me.Tbp_DataList1.SuspendLayout()
+        Me.Spl1.Panel1.SuspendLayout()
+        Me.Spl1.Panel2.SuspendLayout()
+        Me.Spl1.SuspendLayout()
+        Me.Tbp_DataList2.SuspendLayout()
+        Me.Spl2.Panel1.SuspendLayout()
+        Me.Spl2.Panel2.SuspendLayout()
+        Me.Spl2.SuspendLayout()
+        Me.Tbp_DataList3.SuspendLayout()
+        Me.Spl3.Panel1.SuspendLayout()
+        Me.Spl3.Panel2.SuspendLayout()
+        Me.Spl3.SuspendLayout()
+        Me.Tbp_DataList4.SuspendLayout()
+        Me.Spl4.Panel1.SuspendLayout()
+        Me.Spl4.Panel2.SuspendLayout()
+        Me.Spl4.SuspendLayout()
+        Me.Tbp_DataList5.SuspendLayout()
+        Me.Spl5.Panel1.SuspendLayout()
+        Me.Spl5.Panel2.SuspendLayout()
+        Me.Spl5.SuspendLayout()
+        Me.Tbp_DataList6.SuspendLayout()
+        Me.Spl6.Panel1.SuspendLayout()
+        Me.Spl6.Panel2.SuspendLayout()
+        Me.Spl6.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Tls_Main
+        '
+        resources.ApplyResources(Me.Tls_Main, "Tls_Main")
+        Me.Tls_Main.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.Tls_Main.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Tsb_DisplayAll, Me.Tsb_DisplayGraph, Me.Tsb_DisplayList, Me.ToolStripSeparator3, Me.Tsb_DisplayEdit, Me.ToolStripSeparator8, Me.Tsb_CheckAll, Me.Tsb_UncheckAll, Me.ToolStripSeparator1, Me.Tsb_DisplayFullScale, Me.ToolStripSeparator2, Me.Tsb_AutoPlayStart, Me.Tsb_AutoPlayStop, Me.ToolStripLabel1, Me.Tsc_AutoPlaySpeed, Me.ToolStripSeparator4, Me.ToolStripLabel2, Me.Tsc_ReportSkip, Me.Tsb_ReportSkip, Me.ToolStripSeparator5, Me.Tsb_CopyGraph, Me.Tsb_CopyList, Me.ToolStripSeparator6, Me.Tsb_PrintGraph, Me.Tsb_PrintList, Me.ToolStripSeparator7, Me.Tsb_SubGraphSort, Me.Tsb_SubGraphClose})
+        Me.Tls_Main.Name = "Tls_Main"
+        Me.Tls_Main.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
+        '
+        'Tsb_DisplayAll
+        '
+        Me.Tsb_DisplayAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_DisplayAll, "Tsb_DisplayAll")
+        Me.Tsb_DisplayAll.Name = "Tsb_DisplayAll"
+        '
+        'Tsb_DisplayGraph
+        '
+        Me.Tsb_DisplayGraph.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_DisplayGraph, "Tsb_DisplayGraph")
+        Me.Tsb_DisplayGraph.Name = "Tsb_DisplayGraph"
+        '
+        'Tsb_DisplayList
+        '
+        Me.Tsb_DisplayList.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_DisplayList, "Tsb_DisplayList")
+        Me.Tsb_DisplayList.Name = "Tsb_DisplayList"
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        resources.ApplyResources(Me.ToolStripSeparator3, "ToolStripSeparator3")
+        '
+        'Tsb_DisplayEdit
+        '
+        Me.Tsb_DisplayEdit.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_DisplayEdit, "Tsb_DisplayEdit")
+        Me.Tsb_DisplayEdit.Name = "Tsb_DisplayEdit"
+        '
+        'ToolStripSeparator8
+        '
+        Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
+        resources.ApplyResources(Me.ToolStripSeparator8, "ToolStripSeparator8")
+        '
+        'Tsb_CheckAll
+        '
+        Me.Tsb_CheckAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_CheckAll, "Tsb_CheckAll")
+        Me.Tsb_CheckAll.Name = "Tsb_CheckAll"
+        '
+        'Tsb_UncheckAll
+        '
+        Me.Tsb_UncheckAll.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_UncheckAll, "Tsb_UncheckAll")
+        Me.Tsb_UncheckAll.Name = "Tsb_UncheckAll"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        resources.ApplyResources(Me.ToolStripSeparator1, "ToolStripSeparator1")
+        '
+        'Tsb_DisplayFullScale
+        '
+        Me.Tsb_DisplayFullScale.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_DisplayFullScale, "Tsb_DisplayFullScale")
+        Me.Tsb_DisplayFullScale.Name = "Tsb_DisplayFullScale"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        resources.ApplyResources(Me.ToolStripSeparator2, "ToolStripSeparator2")
+        '
+        'Tsb_AutoPlayStart
+        '
+        Me.Tsb_AutoPlayStart.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_AutoPlayStart, "Tsb_AutoPlayStart")
+        Me.Tsb_AutoPlayStart.Name = "Tsb_AutoPlayStart"
+        '
+        'Tsb_AutoPlayStop
+        '
+        Me.Tsb_AutoPlayStop.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_AutoPlayStop, "Tsb_AutoPlayStop")
+        Me.Tsb_AutoPlayStop.Name = "Tsb_AutoPlayStop"
+        '
+        'ToolStripLabel1
+        '
+        Me.ToolStripLabel1.Name = "ToolStripLabel1"
+        resources.ApplyResources(Me.ToolStripLabel1, "ToolStripLabel1")
+        '
+        'Tsc_AutoPlaySpeed
+        '
+        Me.Tsc_AutoPlaySpeed.Name = "Tsc_AutoPlaySpeed"
+        resources.ApplyResources(Me.Tsc_AutoPlaySpeed, "Tsc_AutoPlaySpeed")
+        '
+        'ToolStripSeparator4
+        '
+        Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
+        resources.ApplyResources(Me.ToolStripSeparator4, "ToolStripSeparator4")
+        '
+        'ToolStripLabel2
+        '
+        Me.ToolStripLabel2.Name = "ToolStripLabel2"
+        resources.ApplyResources(Me.ToolStripLabel2, "ToolStripLabel2")
+        '
+        'Tsc_ReportSkip
+        '
+        Me.Tsc_ReportSkip.Name = "Tsc_ReportSkip"
+        resources.ApplyResources(Me.Tsc_ReportSkip, "Tsc_ReportSkip")
+        '
+        'Tsb_ReportSkip
+        '
+        Me.Tsb_ReportSkip.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_ReportSkip, "Tsb_ReportSkip")
+        Me.Tsb_ReportSkip.Name = "Tsb_ReportSkip"
+        '
+        'ToolStripSeparator5
+        '
+        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
+        resources.ApplyResources(Me.ToolStripSeparator5, "ToolStripSeparator5")
+        '
+        'Tsb_CopyGraph
+        '
+        Me.Tsb_CopyGraph.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_CopyGraph, "Tsb_CopyGraph")
+        Me.Tsb_CopyGraph.Name = "Tsb_CopyGraph"
+        '
+        'Tsb_CopyList
+        '
+        Me.Tsb_CopyList.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_CopyList, "Tsb_CopyList")
+        Me.Tsb_CopyList.Name = "Tsb_CopyList"
+        '
+        'ToolStripSeparator6
+        '
+        Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
+        resources.ApplyResources(Me.ToolStripSeparator6, "ToolStripSeparator6")
+        '
+        'Tsb_PrintGraph
+        '
+        Me.Tsb_PrintGraph.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_PrintGraph, "Tsb_PrintGraph")
+        Me.Tsb_PrintGraph.Name = "Tsb_PrintGraph"
+        '
+        'Tsb_PrintList
+        '
+        Me.Tsb_PrintList.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_PrintList, "Tsb_PrintList")
+        Me.Tsb_PrintList.Name = "Tsb_PrintList"
+        '
+        'ToolStripSeparator7
+        '
+        Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
+        resources.ApplyResources(Me.ToolStripSeparator7, "ToolStripSeparator7")
+        '
+        'Tsb_SubGraphSort
+        '
+        Me.Tsb_SubGraphSort.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_SubGraphSort, "Tsb_SubGraphSort")
+        Me.Tsb_SubGraphSort.Name = "Tsb_SubGraphSort"
+        '
+        'Tsb_SubGraphClose
+        '
+        Me.Tsb_SubGraphClose.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        resources.ApplyResources(Me.Tsb_SubGraphClose, "Tsb_SubGraphClose")
+        Me.Tsb_SubGraphClose.Name = "Tsb_SubGraphClose"
+        '
+        'Pnl_Head
+        '
+        Me.Pnl_Head.BackColor = System.Drawing.SystemColors.Control
+        Me.Pnl_Head.Controls.Add(Me.Lbl_SyncErrMsg)
+        Me.Pnl_Head.Controls.Add(Me.Lbl_FileDateTimeBtm)
+        Me.Pnl_Head.Controls.Add(Me.Lbl_FileDateTimeTop)
+        Me.Pnl_Head.Controls.Add(Me.Pnl_FileDataBorder)
+        resources.ApplyResources(Me.Pnl_Head, "Pnl_Head")
+        Me.Pnl_Head.Name = "Pnl_Head"
+        '
+        'Lbl_SyncErrMsg
+        '
+        resources.ApplyResources(Me.Lbl_SyncErrMsg, "Lbl_SyncErrMsg")
+        Me.Lbl_SyncErrMsg.BackColor = System.Drawing.Color.Red
+        Me.Lbl_SyncErrMsg.ForeColor = System.Drawing.Color.White
+        Me.Lbl_SyncErrMsg.Name = "Lbl_SyncErrMsg"
+        '
+        'Lbl_FileDateTimeBtm
+        '
+        resources.ApplyResources(Me.Lbl_FileDateTimeBtm, "Lbl_FileDateTimeBtm")
+        Me.Lbl_FileDateTimeBtm.ForeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Lbl_FileDateTimeBtm.Name = "Lbl_FileDateTimeBtm"
+        '
+        'Lbl_FileDateTimeTop
+        '
+        resources.ApplyResources(Me.Lbl_FileDateTimeTop, "Lbl_FileDateTimeTop")
+        Me.Lbl_FileDateTimeTop.ForeColor = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer), CType(CType(128, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.Lbl_FileDateTimeTop.Name = "Lbl_FileDateTimeTop"
+        '
+        'Pnl_FileDataBorder
+        '
+        Me.Pnl_FileDataBorder.BackColor = System.Drawing.SystemColors.Control
+        Me.Pnl_FileDataBorder.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Pnl_FileDataBorder.Controls.Add(Me.Hsc_FileDataRecSta)
+        Me.Pnl_FileDataBorder.Controls.Add(Me.Btn_PageForwardSmall)
+        Me.Pnl_FileDataBorder.Controls.Add(Me.Btn_PageBackSmall)
+        Me.Pnl_FileDataBorder.Controls.Add(Me.Btn_PageForwardLarge)
+        Me.Pnl_FileDataBorder.Controls.Add(Me.Btn_PageBackLarge)
+        resources.ApplyResources(Me.Pnl_FileDataBorder, "Pnl_FileDataBorder")
+        Me.Pnl_FileDataBorder.Name = "Pnl_FileDataBorder"
+        '
+        'Hsc_FileDataRecSta
+        '
+        resources.ApplyResources(Me.Hsc_FileDataRecSta, "Hsc_FileDataRecSta")
+        Me.Hsc_FileDataRecSta.LargeChange = 1
+        Me.Hsc_FileDataRecSta.Name = "Hsc_FileDataRecSta"
+        Me.Tip_Main.SetToolTip(Me.Hsc_FileDataRecSta, resources.GetString("Hsc_FileDataRecSta.ToolTip"))
+        '
+        'Btn_PageForwardSmall
+        '
+        resources.ApplyResources(Me.Btn_PageForwardSmall, "Btn_PageForwardSmall")
+        Me.Btn_PageForwardSmall.Name = "Btn_PageForwardSmall"
+        Me.Btn_PageForwardSmall.TabStop = False
+        Me.Btn_PageForwardSmall.UseVisualStyleBackColor = True
+        '
+        'Btn_PageBackSmall
+        '
+        resources.ApplyResources(Me.Btn_PageBackSmall, "Btn_PageBackSmall")
+        Me.Btn_PageBackSmall.Name = "Btn_PageBackSmall"
+        Me.Btn_PageBackSmall.TabStop = False
+        Me.Btn_PageBackSmall.UseVisualStyleBackColor = True
+        '
+        'Btn_PageForwardLarge
+        '
+        resources.ApplyResources(Me.Btn_PageForwardLarge, "Btn_PageForwardLarge")
+        Me.Btn_PageForwardLarge.Name = "Btn_PageForwardLarge"
+        Me.Btn_PageForwardLarge.TabStop = False
+        Me.Btn_PageForwardLarge.UseVisualStyleBackColor = True
+        '
+        'Btn_PageBackLarge
+        '
+        resources.ApplyResources(Me.Btn_PageBackLarge, "Btn_PageBackLarge")
+        Me.Btn_PageBackLarge.Name = "Btn_PageBackLarge"
+        Me.Btn_PageBackLarge.TabStop = False
+        Me.Btn_PageBackLarge.UseVisualStyleBackColor = True
+        '
+        'Sts_Main
+        '
+        resources.ApplyResources(Me.Sts_Main, "Sts_Main")
+        Me.Sts_Main.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.Sts_Prg, Me.Sts_Msg})
+        Me.Sts_Main.Name = "Sts_Main"
+        '
+        'Sts_Prg
+        '
+        Me.Sts_Prg.Name = "Sts_Prg"
+        resources.ApplyResources(Me.Sts_Prg, "Sts_Prg")
+        '
+        'Sts_Msg
+        '
+        Me.Sts_Msg.Name = "Sts_Msg"
+        resources.ApplyResources(Me.Sts_Msg, "Sts_Msg")
+        '
+        'PpDia_Dialog
+        '
+        resources.ApplyResources(Me.PpDia_Dialog, "PpDia_Dialog")
+        Me.PpDia_Dialog.Document = Me.PrDoc_PrintGraph
+        Me.PpDia_Dialog.Name = "PrintPreviewDialog1"
+        '
+        'Pnl_Control
+        '
+        Me.Pnl_Control.BackColor = System.Drawing.SystemColors.ActiveCaption
+        Me.Pnl_Control.Controls.Add(Me.Lbl_PageDataRecNum)
+        Me.Pnl_Control.Controls.Add(Me.Hsc_PageDataRecNum)
+        resources.ApplyResources(Me.Pnl_Control, "Pnl_Control")
+        Me.Pnl_Control.Name = "Pnl_Control"
+        '
+        'Lbl_PageDataRecNum
+        '
+        resources.ApplyResources(Me.Lbl_PageDataRecNum, "Lbl_PageDataRecNum")
+        Me.Lbl_PageDataRecNum.Name = "Lbl_PageDataRecNum"
+        '
+        'Hsc_PageDataRecNum
+        '
+        resources.ApplyResources(Me.Hsc_PageDataRecNum, "Hsc_PageDataRecNum")
+        Me.Hsc_PageDataRecNum.LargeChange = 1
+        Me.Hsc_PageDataRecNum.Maximum = 1000
+        Me.Hsc_PageDataRecNum.Minimum = 10
+        Me.Hsc_PageDataRecNum.Name = "Hsc_PageDataRecNum"
+        Me.Hsc_PageDataRecNum.Value = CONST_PAGE_DATA_REC_INIT
+        '
+        'PrDia_Print
+        '
+        Me.PrDia_Print.Document = Me.PrDoc_PrintGraph
+        Me.PrDia_Print.UseEXDialog = True
+        '
+        'PaDia_PageSetup
+        '
+        Me.PaDia_PageSetup.Document = Me.PrDoc_PrintGraph
+        '
+        'DataGridViewTextBoxColumn1
+        '
+        resources.ApplyResources(Me.DataGridViewTextBoxColumn1, "DataGridViewTextBoxColumn1")
+        Me.DataGridViewTextBoxColumn1.Name = "DataGridViewTextBoxColumn1"
+        Me.DataGridViewTextBoxColumn1.ReadOnly = True
+        '
+        'DataGridViewTextBoxColumn2
+        '
+        Me.DataGridViewTextBoxColumn2.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        resources.ApplyResources(Me.DataGridViewTextBoxColumn2, "DataGridViewTextBoxColumn2")
+        Me.DataGridViewTextBoxColumn2.Name = "DataGridViewTextBoxColumn2"
+        Me.DataGridViewTextBoxColumn2.ReadOnly = True
+        '
+        'DataGridViewTextBoxColumn3
+        '
+        resources.ApplyResources(Me.DataGridViewTextBoxColumn3, "DataGridViewTextBoxColumn3")
+        Me.DataGridViewTextBoxColumn3.Name = "DataGridViewTextBoxColumn3"
+        Me.DataGridViewTextBoxColumn3.ReadOnly = True
+        '
+        'DataGridViewTextBoxColumn4
+        '
+        resources.ApplyResources(Me.DataGridViewTextBoxColumn4, "DataGridViewTextBoxColumn4")
+        Me.DataGridViewTextBoxColumn4.Name = "DataGridViewTextBoxColumn4"
+        Me.DataGridViewTextBoxColumn4.ReadOnly = True
+        '
+        'DataGridViewTextBoxColumn5
+        '
+        Me.DataGridViewTextBoxColumn5.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        resources.ApplyResources(Me.DataGridViewTextBoxColumn5, "DataGridViewTextBoxColumn5")
+        Me.DataGridViewTextBoxColumn5.Name = "DataGridViewTextBoxColumn5"
+        Me.DataGridViewTextBoxColumn5.ReadOnly = True
+        '
+        'DataGridViewTextBoxColumn6
+        '
+        resources.ApplyResources(Me.DataGridViewTextBoxColumn6, "DataGridViewTextBoxColumn6")
+        Me.DataGridViewTextBoxColumn6.Name = "DataGridViewTextBoxColumn6"
+        Me.DataGridViewTextBoxColumn6.ReadOnly = True
+        '
+        'Spl_Main
+        '
+        Me.Spl_Main.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        resources.ApplyResources(Me.Spl_Main, "Spl_Main")
+        Me.Spl_Main.Name = "Spl_Main"
+        '
+        'Spl_Main.Panel1
+        '
+        Me.Spl_Main.Panel1.Controls.Add(Me.Pic_LinePoint)
+        Me.Spl_Main.Panel1.Controls.Add(Me.Usc_HarmonicGraphMain)
+        '
+        'Spl_Main.Panel2
+        '
+        Me.Spl_Main.Panel2.Controls.Add(Me.Tab_DataList)
+        '
+        'Pic_LinePoint
+        '
+        Me.Pic_LinePoint.BackColor = System.Drawing.Color.Red
+        Me.Pic_LinePoint.Cursor = System.Windows.Forms.Cursors.Hand
+        resources.ApplyResources(Me.Pic_LinePoint, "Pic_LinePoint")
+        Me.Pic_LinePoint.Name = "Pic_LinePoint"
+        Me.Pic_LinePoint.TabStop = False
+        '
+        'Usc_HarmonicGraphMain
+        '
+        Me.Usc_HarmonicGraphMain.CallMdiHm = Nothing
+        Me.Usc_HarmonicGraphMain.DisplayGraphDataNum = 0
+        resources.ApplyResources(Me.Usc_HarmonicGraphMain, "Usc_HarmonicGraphMain")
+        Me.Usc_HarmonicGraphMain.Name = "Usc_HarmonicGraphMain"
+        Me.Usc_HarmonicGraphMain.RunMode = 0
+        '
+        'Tab_DataList
+        '
+        Me.Tab_DataList.Controls.Add(Me.Tbp_DataList1)
+        Me.Tab_DataList.Controls.Add(Me.Tbp_DataList2)
+        Me.Tab_DataList.Controls.Add(Me.Tbp_DataList3)
+        Me.Tab_DataList.Controls.Add(Me.Tbp_DataList4)
+        Me.Tab_DataList.Controls.Add(Me.Tbp_DataList5)
+        Me.Tab_DataList.Controls.Add(Me.Tbp_DataList6)
+        resources.ApplyResources(Me.Tab_DataList, "Tab_DataList")
+        Me.Tab_DataList.Name = "Tab_DataList"
+        Me.Tab_DataList.SelectedIndex = 0
+        '
+        'Tbp_DataList1
+        '
+        Me.Tbp_DataList1.Controls.Add(Me.Spl1)
+        resources.ApplyResources(Me.Tbp_DataList1, "Tbp_DataList1")
+        Me.Tbp_DataList1.Name = "Tbp_DataList1"
+        Me.Tbp_DataList1.UseVisualStyleBackColor = True
+        '
+        'Spl1
+        '
+        resources.ApplyResources(Me.Spl1, "Spl1")
+        Me.Spl1.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.Spl1.Name = "Spl1"
+        '
+        'Spl1.Panel1
+        '
+        Me.Spl1.Panel1.BackColor = System.Drawing.SystemColors.AppWorkspace
+        Me.Spl1.Panel1.Controls.Add(Me.Tgl_V3_V)
+        Me.Spl1.Panel1.Controls.Add(Me.Tgl_V2_V)
+        Me.Spl1.Panel1.Controls.Add(Me.Tgl_V1_V)
+        '
+        'Spl1.Panel2
+        '
+        Me.Spl1.Panel2.Controls.Add(Me.Usc_DataList1)
+        '
+        'Tgl_V3_V
+        '
+        resources.ApplyResources(Me.Tgl_V3_V, "Tgl_V3_V")
+        Me.Tgl_V3_V.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_V3_V.Name = "Tgl_V3_V"
+        Me.Tgl_V3_V.Tag = "V3[V]"
+        Me.Tgl_V3_V.UseVisualStyleBackColor = False
+        '
+        'Tgl_V2_V
+        '
+        resources.ApplyResources(Me.Tgl_V2_V, "Tgl_V2_V")
+        Me.Tgl_V2_V.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_V2_V.Name = "Tgl_V2_V"
+        Me.Tgl_V2_V.Tag = "V2[V]"
+        Me.Tgl_V2_V.UseVisualStyleBackColor = False
+        '
+        'Tgl_V1_V
+        '
+        resources.ApplyResources(Me.Tgl_V1_V, "Tgl_V1_V")
+        Me.Tgl_V1_V.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_V1_V.Name = "Tgl_V1_V"
+        Me.Tgl_V1_V.Tag = "V1[V]"
+        Me.Tgl_V1_V.UseVisualStyleBackColor = False
+        '
+        'Usc_DataList1
+        '
+        resources.ApplyResources(Me.Usc_DataList1, "Usc_DataList1")
+        Me.Usc_DataList1.Name = "Usc_DataList1"
+        '
+        'Tbp_DataList2
+        '
+        Me.Tbp_DataList2.Controls.Add(Me.Spl2)
+        resources.ApplyResources(Me.Tbp_DataList2, "Tbp_DataList2")
+        Me.Tbp_DataList2.Name = "Tbp_DataList2"
+        Me.Tbp_DataList2.UseVisualStyleBackColor = True
+        '
+        'Spl2
+        '
+        resources.ApplyResources(Me.Spl2, "Spl2")
+        Me.Spl2.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.Spl2.Name = "Spl2"
+        '
+        'Spl2.Panel1
+        '
+        Me.Spl2.Panel1.BackColor = System.Drawing.SystemColors.AppWorkspace
+        Me.Spl2.Panel1.Controls.Add(Me.Tgl_A4_A)
+        Me.Spl2.Panel1.Controls.Add(Me.Tgl_A3_A)
+        Me.Spl2.Panel1.Controls.Add(Me.Tgl_A2_A)
+        Me.Spl2.Panel1.Controls.Add(Me.Tgl_A1_A)
+        '
+        'Spl2.Panel2
+        '
+        Me.Spl2.Panel2.Controls.Add(Me.Usc_DataList2)
+        '
+        'Tgl_A4_A
+        '
+        resources.ApplyResources(Me.Tgl_A4_A, "Tgl_A4_A")
+        Me.Tgl_A4_A.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A4_A.Name = "Tgl_A4_A"
+        Me.Tgl_A4_A.Tag = "A4[A]"
+        Me.Tgl_A4_A.UseVisualStyleBackColor = False
+        '
+        'Tgl_A3_A
+        '
+        resources.ApplyResources(Me.Tgl_A3_A, "Tgl_A3_A")
+        Me.Tgl_A3_A.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A3_A.Name = "Tgl_A3_A"
+        Me.Tgl_A3_A.Tag = "A3[A]"
+        Me.Tgl_A3_A.UseVisualStyleBackColor = False
+        '
+        'Tgl_A2_A
+        '
+        resources.ApplyResources(Me.Tgl_A2_A, "Tgl_A2_A")
+        Me.Tgl_A2_A.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A2_A.Name = "Tgl_A2_A"
+        Me.Tgl_A2_A.Tag = "A2[A]"
+        Me.Tgl_A2_A.UseVisualStyleBackColor = False
+        '
+        'Tgl_A1_A
+        '
+        resources.ApplyResources(Me.Tgl_A1_A, "Tgl_A1_A")
+        Me.Tgl_A1_A.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A1_A.Name = "Tgl_A1_A"
+        Me.Tgl_A1_A.Tag = "A1[A]"
+        Me.Tgl_A1_A.UseVisualStyleBackColor = False
+        '
+        'Usc_DataList2
+        '
+        resources.ApplyResources(Me.Usc_DataList2, "Usc_DataList2")
+        Me.Usc_DataList2.Name = "Usc_DataList2"
+        '
+        'Tbp_DataList3
+        '
+        Me.Tbp_DataList3.Controls.Add(Me.Spl3)
+        resources.ApplyResources(Me.Tbp_DataList3, "Tbp_DataList3")
+        Me.Tbp_DataList3.Name = "Tbp_DataList3"
+        Me.Tbp_DataList3.UseVisualStyleBackColor = True
+        '
+        'Spl3
+        '
+        resources.ApplyResources(Me.Spl3, "Spl3")
+        Me.Spl3.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.Spl3.Name = "Spl3"
+        '
+        'Spl3.Panel1
+        '
+        Me.Spl3.Panel1.BackColor = System.Drawing.SystemColors.AppWorkspace
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P_W_4)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P_W_3)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P2_W_2)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P1_W_2)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P_W_2)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P2_W_1)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P1_W_1)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P_W_1)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P3_W)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P2_W)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P1_W)
+        Me.Spl3.Panel1.Controls.Add(Me.Tgl_P_W)
+        '
+        'Spl3.Panel2
+        '
+        Me.Spl3.Panel2.Controls.Add(Me.Usc_DataList3)
+        '
+        'Tgl_P_W_4
+        '
+        resources.ApplyResources(Me.Tgl_P_W_4, "Tgl_P_W_4")
+        Me.Tgl_P_W_4.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P_W_4.Name = "Tgl_P_W_4"
+        Me.Tgl_P_W_4.Tag = "P[W]_4"
+        Me.Tgl_P_W_4.UseVisualStyleBackColor = False
+        '
+        'Tgl_P_W_3
+        '
+        resources.ApplyResources(Me.Tgl_P_W_3, "Tgl_P_W_3")
+        Me.Tgl_P_W_3.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P_W_3.Name = "Tgl_P_W_3"
+        Me.Tgl_P_W_3.Tag = "P[W]_3"
+        Me.Tgl_P_W_3.UseVisualStyleBackColor = False
+        '
+        'Tgl_P2_W_2
+        '
+        resources.ApplyResources(Me.Tgl_P2_W_2, "Tgl_P2_W_2")
+        Me.Tgl_P2_W_2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P2_W_2.Name = "Tgl_P2_W_2"
+        Me.Tgl_P2_W_2.Tag = "P2[W]_2"
+        Me.Tgl_P2_W_2.UseVisualStyleBackColor = False
+        '
+        'Tgl_P1_W_2
+        '
+        resources.ApplyResources(Me.Tgl_P1_W_2, "Tgl_P1_W_2")
+        Me.Tgl_P1_W_2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P1_W_2.Name = "Tgl_P1_W_2"
+        Me.Tgl_P1_W_2.Tag = "P1[W]_2"
+        Me.Tgl_P1_W_2.UseVisualStyleBackColor = False
+        '
+        'Tgl_P_W_2
+        '
+        resources.ApplyResources(Me.Tgl_P_W_2, "Tgl_P_W_2")
+        Me.Tgl_P_W_2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P_W_2.Name = "Tgl_P_W_2"
+        Me.Tgl_P_W_2.Tag = "P[W]_2"
+        Me.Tgl_P_W_2.UseVisualStyleBackColor = False
+        '
+        'Tgl_P2_W_1
+        '
+        resources.ApplyResources(Me.Tgl_P2_W_1, "Tgl_P2_W_1")
+        Me.Tgl_P2_W_1.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P2_W_1.Name = "Tgl_P2_W_1"
+        Me.Tgl_P2_W_1.Tag = "P2[W]_1"
+        Me.Tgl_P2_W_1.UseVisualStyleBackColor = False
+        '
+        'Tgl_P1_W_1
+        '
+        resources.ApplyResources(Me.Tgl_P1_W_1, "Tgl_P1_W_1")
+        Me.Tgl_P1_W_1.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P1_W_1.Name = "Tgl_P1_W_1"
+        Me.Tgl_P1_W_1.Tag = "P1[W]_1"
+        Me.Tgl_P1_W_1.UseVisualStyleBackColor = False
+        '
+        'Tgl_P_W_1
+        '
+        resources.ApplyResources(Me.Tgl_P_W_1, "Tgl_P_W_1")
+        Me.Tgl_P_W_1.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P_W_1.Name = "Tgl_P_W_1"
+        Me.Tgl_P_W_1.Tag = "P[W]_1"
+        Me.Tgl_P_W_1.UseVisualStyleBackColor = False
+        '
+        'Tgl_P3_W
+        '
+        resources.ApplyResources(Me.Tgl_P3_W, "Tgl_P3_W")
+        Me.Tgl_P3_W.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P3_W.Name = "Tgl_P3_W"
+        Me.Tgl_P3_W.Tag = "P3[W]"
+        Me.Tgl_P3_W.UseVisualStyleBackColor = False
+        '
+        'Tgl_P2_W
+        '
+        resources.ApplyResources(Me.Tgl_P2_W, "Tgl_P2_W")
+        Me.Tgl_P2_W.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P2_W.Name = "Tgl_P2_W"
+        Me.Tgl_P2_W.Tag = "P2[W]"
+        Me.Tgl_P2_W.UseVisualStyleBackColor = False
+        '
+        'Tgl_P1_W
+        '
+        resources.ApplyResources(Me.Tgl_P1_W, "Tgl_P1_W")
+        Me.Tgl_P1_W.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P1_W.Name = "Tgl_P1_W"
+        Me.Tgl_P1_W.Tag = "P1[W]"
+        Me.Tgl_P1_W.UseVisualStyleBackColor = False
+        '
+        'Tgl_P_W
+        '
+        resources.ApplyResources(Me.Tgl_P_W, "Tgl_P_W")
+        Me.Tgl_P_W.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_P_W.Name = "Tgl_P_W"
+        Me.Tgl_P_W.Tag = "P[W]"
+        Me.Tgl_P_W.UseVisualStyleBackColor = False
+        '
+        'Usc_DataList3
+        '
+        resources.ApplyResources(Me.Usc_DataList3, "Usc_DataList3")
+        Me.Usc_DataList3.Name = "Usc_DataList3"
+        '
+        'Tbp_DataList4
+        '
+        Me.Tbp_DataList4.Controls.Add(Me.Spl4)
+        resources.ApplyResources(Me.Tbp_DataList4, "Tbp_DataList4")
+        Me.Tbp_DataList4.Name = "Tbp_DataList4"
+        Me.Tbp_DataList4.UseVisualStyleBackColor = True
+        '
+        'Spl4
+        '
+        resources.ApplyResources(Me.Spl4, "Spl4")
+        Me.Spl4.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.Spl4.Name = "Spl4"
+        '
+        'Spl4.Panel1
+        '
+        Me.Spl4.Panel1.BackColor = System.Drawing.SystemColors.AppWorkspace
+        Me.Spl4.Panel1.Controls.Add(Me.Tgl_V3_deg)
+        Me.Spl4.Panel1.Controls.Add(Me.Tgl_V2_deg)
+        Me.Spl4.Panel1.Controls.Add(Me.Tgl_V1_deg)
+        '
+        'Spl4.Panel2
+        '
+        Me.Spl4.Panel2.Controls.Add(Me.Usc_DataList4)
+        '
+        'Tgl_V3_deg
+        '
+        resources.ApplyResources(Me.Tgl_V3_deg, "Tgl_V3_deg")
+        Me.Tgl_V3_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_V3_deg.Name = "Tgl_V3_deg"
+        Me.Tgl_V3_deg.Tag = "V3[deg]"
+        Me.Tgl_V3_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_V2_deg
+        '
+        resources.ApplyResources(Me.Tgl_V2_deg, "Tgl_V2_deg")
+        Me.Tgl_V2_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_V2_deg.Name = "Tgl_V2_deg"
+        Me.Tgl_V2_deg.Tag = "V2[deg]"
+        Me.Tgl_V2_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_V1_deg
+        '
+        resources.ApplyResources(Me.Tgl_V1_deg, "Tgl_V1_deg")
+        Me.Tgl_V1_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_V1_deg.Name = "Tgl_V1_deg"
+        Me.Tgl_V1_deg.Tag = "V1[deg]"
+        Me.Tgl_V1_deg.UseVisualStyleBackColor = False
+        '
+        'Usc_DataList4
+        '
+        resources.ApplyResources(Me.Usc_DataList4, "Usc_DataList4")
+        Me.Usc_DataList4.Name = "Usc_DataList4"
+        '
+        'Tbp_DataList5
+        '
+        Me.Tbp_DataList5.Controls.Add(Me.Spl5)
+        resources.ApplyResources(Me.Tbp_DataList5, "Tbp_DataList5")
+        Me.Tbp_DataList5.Name = "Tbp_DataList5"
+        Me.Tbp_DataList5.UseVisualStyleBackColor = True
+        '
+        'Spl5
+        '
+        resources.ApplyResources(Me.Spl5, "Spl5")
+        Me.Spl5.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.Spl5.Name = "Spl5"
+        '
+        'Spl5.Panel1
+        '
+        Me.Spl5.Panel1.BackColor = System.Drawing.SystemColors.AppWorkspace
+        Me.Spl5.Panel1.Controls.Add(Me.Tgl_A4_deg)
+        Me.Spl5.Panel1.Controls.Add(Me.Tgl_A3_deg)
+        Me.Spl5.Panel1.Controls.Add(Me.Tgl_A2_deg)
+        Me.Spl5.Panel1.Controls.Add(Me.Tgl_A1_deg)
+        '
+        'Spl5.Panel2
+        '
+        Me.Spl5.Panel2.Controls.Add(Me.Usc_DataList5)
+        '
+        'Tgl_A4_deg
+        '
+        resources.ApplyResources(Me.Tgl_A4_deg, "Tgl_A4_deg")
+        Me.Tgl_A4_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A4_deg.Name = "Tgl_A4_deg"
+        Me.Tgl_A4_deg.Tag = "A4[deg]"
+        Me.Tgl_A4_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_A3_deg
+        '
+        resources.ApplyResources(Me.Tgl_A3_deg, "Tgl_A3_deg")
+        Me.Tgl_A3_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A3_deg.Name = "Tgl_A3_deg"
+        Me.Tgl_A3_deg.Tag = "A3[deg]"
+        Me.Tgl_A3_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_A2_deg
+        '
+        resources.ApplyResources(Me.Tgl_A2_deg, "Tgl_A2_deg")
+        Me.Tgl_A2_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A2_deg.Name = "Tgl_A2_deg"
+        Me.Tgl_A2_deg.Tag = "A2[deg]"
+        Me.Tgl_A2_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_A1_deg
+        '
+        resources.ApplyResources(Me.Tgl_A1_deg, "Tgl_A1_deg")
+        Me.Tgl_A1_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_A1_deg.Name = "Tgl_A1_deg"
+        Me.Tgl_A1_deg.Tag = "A1[deg]"
+        Me.Tgl_A1_deg.UseVisualStyleBackColor = False
+        '
+        'Usc_DataList5
+        '
+        resources.ApplyResources(Me.Usc_DataList5, "Usc_DataList5")
+        Me.Usc_DataList5.Name = "Usc_DataList5"
+        '
+        'Tbp_DataList6
+        '
+        Me.Tbp_DataList6.Controls.Add(Me.Spl6)
+        resources.ApplyResources(Me.Tbp_DataList6, "Tbp_DataList6")
+        Me.Tbp_DataList6.Name = "Tbp_DataList6"
+        Me.Tbp_DataList6.UseVisualStyleBackColor = True
+        '
+        'Spl6
+        '
+        resources.ApplyResources(Me.Spl6, "Spl6")
+        Me.Spl6.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.Spl6.Name = "Spl6"
+        '
+        'Spl6.Panel1
+        '
+        Me.Spl6.Panel1.BackColor = System.Drawing.SystemColors.AppWorkspace
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA_deg_4)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA_deg_3)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA2_deg_2)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA1_deg_2)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA_deg_2)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA2_deg_1)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA1_deg_1)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA_deg_1)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA3_deg)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA2_deg)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA1_deg)
+        Me.Spl6.Panel1.Controls.Add(Me.Tgl_VA_deg)
+        '
+        'Spl6.Panel2
+        '
+        Me.Spl6.Panel2.Controls.Add(Me.Usc_DataList6)
+        '
+        'Tgl_VA_deg_4
+        '
+        resources.ApplyResources(Me.Tgl_VA_deg_4, "Tgl_VA_deg_4")
+        Me.Tgl_VA_deg_4.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA_deg_4.Name = "Tgl_VA_deg_4"
+        Me.Tgl_VA_deg_4.Tag = "VA_deg_4"
+        Me.Tgl_VA_deg_4.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA_deg_3
+        '
+        resources.ApplyResources(Me.Tgl_VA_deg_3, "Tgl_VA_deg_3")
+        Me.Tgl_VA_deg_3.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA_deg_3.Name = "Tgl_VA_deg_3"
+        Me.Tgl_VA_deg_3.Tag = "VA_deg_3"
+        Me.Tgl_VA_deg_3.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA2_deg_2
+        '
+        resources.ApplyResources(Me.Tgl_VA2_deg_2, "Tgl_VA2_deg_2")
+        Me.Tgl_VA2_deg_2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA2_deg_2.Name = "Tgl_VA2_deg_2"
+        Me.Tgl_VA2_deg_2.Tag = "VA2_deg_2"
+        Me.Tgl_VA2_deg_2.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA1_deg_2
+        '
+        resources.ApplyResources(Me.Tgl_VA1_deg_2, "Tgl_VA1_deg_2")
+        Me.Tgl_VA1_deg_2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA1_deg_2.Name = "Tgl_VA1_deg_2"
+        Me.Tgl_VA1_deg_2.Tag = "VA1[deg]_2"
+        Me.Tgl_VA1_deg_2.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA_deg_2
+        '
+        resources.ApplyResources(Me.Tgl_VA_deg_2, "Tgl_VA_deg_2")
+        Me.Tgl_VA_deg_2.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA_deg_2.Name = "Tgl_VA_deg_2"
+        Me.Tgl_VA_deg_2.Tag = "VA[deg]_2"
+        Me.Tgl_VA_deg_2.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA2_deg_1
+        '
+        resources.ApplyResources(Me.Tgl_VA2_deg_1, "Tgl_VA2_deg_1")
+        Me.Tgl_VA2_deg_1.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA2_deg_1.Name = "Tgl_VA2_deg_1"
+        Me.Tgl_VA2_deg_1.Tag = "VA2[deg]_1"
+        Me.Tgl_VA2_deg_1.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA1_deg_1
+        '
+        resources.ApplyResources(Me.Tgl_VA1_deg_1, "Tgl_VA1_deg_1")
+        Me.Tgl_VA1_deg_1.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA1_deg_1.Name = "Tgl_VA1_deg_1"
+        Me.Tgl_VA1_deg_1.Tag = "VA1[deg]_1"
+        Me.Tgl_VA1_deg_1.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA_deg_1
+        '
+        resources.ApplyResources(Me.Tgl_VA_deg_1, "Tgl_VA_deg_1")
+        Me.Tgl_VA_deg_1.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA_deg_1.Name = "Tgl_VA_deg_1"
+        Me.Tgl_VA_deg_1.Tag = "VA[deg]_1"
+        Me.Tgl_VA_deg_1.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA3_deg
+        '
+        resources.ApplyResources(Me.Tgl_VA3_deg, "Tgl_VA3_deg")
+        Me.Tgl_VA3_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA3_deg.Name = "Tgl_VA3_deg"
+        Me.Tgl_VA3_deg.Tag = "VA3[deg]"
+        Me.Tgl_VA3_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA2_deg
+        '
+        resources.ApplyResources(Me.Tgl_VA2_deg, "Tgl_VA2_deg")
+        Me.Tgl_VA2_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA2_deg.Name = "Tgl_VA2_deg"
+        Me.Tgl_VA2_deg.Tag = "VA2[deg]"
+        Me.Tgl_VA2_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA1_deg
+        '
+        resources.ApplyResources(Me.Tgl_VA1_deg, "Tgl_VA1_deg")
+        Me.Tgl_VA1_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA1_deg.Name = "Tgl_VA1_deg"
+        Me.Tgl_VA1_deg.Tag = "VA1[deg]"
+        Me.Tgl_VA1_deg.UseVisualStyleBackColor = False
+        '
+        'Tgl_VA_deg
+        '
+        resources.ApplyResources(Me.Tgl_VA_deg, "Tgl_VA_deg")
+        Me.Tgl_VA_deg.BackColor = System.Drawing.SystemColors.ButtonFace
+        Me.Tgl_VA_deg.Name = "Tgl_VA_deg"
+        Me.Tgl_VA_deg.Tag = "VA[deg]"
+        Me.Tgl_VA_deg.UseVisualStyleBackColor = False
+        '
+        'Usc_DataList6
+        '
+        resources.ApplyResources(Me.Usc_DataList6, "Usc_DataList6")
+        Me.Usc_DataList6.Name = "Usc_DataList6"
+        '
+        'Tim_AutoPlay
+        '
+        Me.Tim_AutoPlay.Interval = 1000
+        '
+        'Frm_FSHMMAIN
+        '
+        resources.ApplyResources(Me, "$this")
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.Spl_Main)
+        Me.Controls.Add(Me.Sts_Main)
+        Me.Controls.Add(Me.Pnl_Head)
+        Me.Controls.Add(Me.Tls_Main)
+        Me.Controls.Add(Me.Pnl_Control)
+        Me.KeyPreview = True
+        Me.Name = "Frm_FSHMMAIN"
+        Me.Tls_Main.ResumeLayout(False)
+        Me.Tls_Main.PerformLayout()
+        Me.Pnl_Head.ResumeLayout(False)
+        Me.Pnl_Head.PerformLayout()
+        Me.Pnl_FileDataBorder.ResumeLayout(False)
+        Me.Sts_Main.ResumeLayout(False)
+        Me.Sts_Main.PerformLayout()
+        Me.Pnl_Control.ResumeLayout(False)
+        Me.Pnl_Control.PerformLayout()
+        Me.Spl_Main.Panel1.ResumeLayout(False)
+        Me.Spl_Main.Panel2.ResumeLayout(False)
+        Me.Spl_Main.ResumeLayout(False)
+        CType(Me.Pic_LinePoint, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.Tab_DataList.ResumeLayout(False)
+        Me.Tbp_DataList1.ResumeLayout(False)
+        Me.Spl1.Panel1.ResumeLayout(False)
+        Me.Spl1.Panel1.PerformLayout()
+        Me.Spl1.Panel2.ResumeLayout(False)
+        Me.Spl1.ResumeLayout(False)
+        Me.Tbp_DataList2.ResumeLayout(False)
+        Me.Spl2.Panel1.ResumeLayout(False)
+        Me.Spl2.Panel1.PerformLayout()
+        Me.Spl2.Panel2.ResumeLayout(False)
+        Me.Spl2.ResumeLayout(False)
+        Me.Tbp_DataList3.ResumeLayout(False)
+        Me.Spl3.Panel1.ResumeLayout(False)
+        Me.Spl3.Panel1.PerformLayout()
+        Me.Spl3.Panel2.ResumeLayout(False)
+        Me.Spl3.ResumeLayout(False)
+        Me.Tbp_DataList4.ResumeLayout(False)
+        Me.Spl4.Panel1.ResumeLayout(False)
+        Me.Spl4.Panel1.PerformLayout()
+        Me.Spl4.Panel2.ResumeLayout(False)
+        Me.Spl4.ResumeLayout(False)
+        Me.Tbp_DataList5.ResumeLayout(False)
+        Me.Spl5.Panel1.ResumeLayout(False)
+        Me.Spl5.Panel1.PerformLayout()
+        Me.Spl5.Panel2.ResumeLayout(False)
+        Me.Spl5.ResumeLayout(False)
+        Me.Tbp_DataList6.ResumeLayout(False)
+        Me.Spl6.Panel1.ResumeLayout(False)
+        Me.Spl6.Panel1.PerformLayout()
+        Me.Spl6.Panel2.ResumeLayout(False)
+        Me.Spl6.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class

@@ -1,0 +1,56 @@
+Partial Class Usc_Preset
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Grp_PresetMain As System.Windows.Forms.GroupBox
+    Friend WithEvents Tst_PresetMain As System.Windows.Forms.ToolStrip
+    Friend WithEvents Tsb_Refresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Spl_PresetMain As System.Windows.Forms.SplitContainer
+    Friend WithEvents Trv_PresetNavi As System.Windows.Forms.TreeView
+    Friend WithEvents Pnl_PresetEdit As System.Windows.Forms.Panel
+    Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
+    Friend WithEvents Pnl_PresetEdit1 As System.Windows.Forms.Panel
+    Friend WithEvents Pnl_PresetEdit4 As System.Windows.Forms.Panel
+    Friend WithEvents Tsb_PresetNew As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_PresetSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_PresetDel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_PresetExp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_PresetImp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Tsb_PresetReset As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Grp_PresetEdit1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Lbl_DCRange As System.Windows.Forms.Label
+    Friend WithEvents Cmb_VoltRange As System.Windows.Forms.ComboBox
+    Friend WithEvents Lbl_Wiring As System.Windows.Forms.Label
+    Friend WithEvents Cmb_Wiring As System.Windows.Forms.ComboBox
+    Friend WithEvents Grp_PresetEdit2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Grp_PresetEdit4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Rad_Buzzer_OFF As System.Windows.Forms.RadioButton
+    Friend WithEvents Rad_Buzzer_ON As System.Windows.Forms.RadioButton
+    Friend WithEvents Lbl_VtRatio As System.Windows.Forms.Label
+    Friend WithEvents Num_VtRatio As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Txt_IdNumber1 As System.Windows.Forms.TextBox
+    Friend WithEvents Txt_IdNumber2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Iml_Select As System.Windows.Forms.ImageList
+    Friend WithEvents Dgr_PresetList As CyteVik.Cst_DataGridView
+    Friend WithEvents Lbl_FileName As System.Windows.Forms.Label
+    Friend WithEvents Rad_Clamp_OFF As System.Windows.Forms.RadioButton
+    Friend WithEvents Lbl_Clamp As System.Windows.Forms.Label
+    Friend WithEvents Rad_Clamp_ON As System.Windows.Forms.RadioButton
+    Friend WithEvents Btn_WiringImg As System.Windows.Forms.Button
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Cmb_Frequency As System.Windows.Forms.ComboBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Num_NominalVoltage As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Cmb_DCRange As System.Windows.Forms.ComboBox
+    Friend WithEvents Grp_ChannelEdit2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Lbl_Channel_1 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Channel_2 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Channel_3 As System.Windows.Forms.Label
+    Friend WithEvents Cmb_SensorType_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,54 @@
+Partial Class Usc_Preset
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents Num_CtRatio_1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Cmb_CurrentRange_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Lbl_Channel_4 As System.Windows.Forms.Label
+    Friend WithEvents Cmb_CurrentRange_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Num_CtRatio_2 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Cmb_SensorType_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Tsb_PCTimeSet As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Pnl_PresetEdit3 As System.Windows.Forms.Panel
+    Friend WithEvents Grp_PresetEdit3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents Dtp_JknEndTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dtp_JknEndDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dtp_JknStaTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dtp_JknStaDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Grp_Krk As System.Windows.Forms.GroupBox
+    Friend WithEvents Dtp_RzkEndTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dtp_RzkEndDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dtp_RzkStaTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Dtp_RzkStaDate As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents Rad_JknFlg As System.Windows.Forms.RadioButton
+    Friend WithEvents Rad_RzkFlg As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents Num_DemandVal As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Cmb_DemandUnit As System.Windows.Forms.ComboBox
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Cmb_DemandMeasureCycle As System.Windows.Forms.ComboBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents Btn_Harmonic_PermissibleRange_Edit As System.Windows.Forms.Button
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Panel16 As System.Windows.Forms.Panel
+    Friend WithEvents Rad_Harmonic_THD_R As System.Windows.Forms.RadioButton
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Rad_Harmonic_THD_F As System.Windows.Forms.RadioButton
+    Friend WithEvents Panel17 As System.Windows.Forms.Panel
+    Friend WithEvents Rad_Harmonic_MaxHold_OFF As System.Windows.Forms.RadioButton
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Rad_Harmonic_MaxHold_ON As System.Windows.Forms.RadioButton
+    Friend WithEvents Num_Transient As System.Windows.Forms.NumericUpDown
+End Class
