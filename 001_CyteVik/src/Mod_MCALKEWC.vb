@@ -70,6 +70,17 @@ Public Module Mod_MCALKEWC
         [ERR] = -999
     End Enum
 
+    ''' <summary>パック処理の結果 (DataPackRet の値)</summary>
+    Public Enum ApplicationResult
+        Application_Success = DataPackRet.OK
+        Application_Cancel = DataPackRet.CANCEL
+    End Enum
+
+    ''' <summary>測定モード (Com6315.RunMode の FILE = 0 が再生)</summary>
+    Public Enum RunModeType
+        [Stop] = 0
+    End Enum
+
     ''' <summary>パック DLL インポート</summary>
     ''' <remarks>日単位パック</remarks>
     Public Declare Unicode Function RealDataPack32 Lib "datapack32.dll" Alias "RealDataPack" (ByVal CWS_LogPath As System.Text.StringBuilder, ByVal CWS_StoragePath As System.Text.StringBuilder, ByVal Int_CutStartNo As Integer, ByVal Int_CutCnt As Integer, ByVal Int_CutMax As Integer, ByVal Int_CutRecordSize As Integer, ByVal Chr_Head() As Byte, ByVal Int_HeadSize As Integer, ByVal Int_RecordLen As Integer, ByVal Int_ItemCnt As Integer, ByVal Int_PackSize As Integer, ByVal CWS_PackPath As System.Text.StringBuilder, Optional ByRef pInt_PackFileSize As Integer = 0) As Integer
@@ -94,9 +105,12 @@ Public Module Mod_MCALKEWC
         GRAS_LINE_PF
         GRAS_LINE_NOUNIT
         GRAS_POINT
+        LINE
+        NORMAL
+        VALUE
     End Enum
     '描画種類
-    Public GraphTypeCode() As String = {"GRAS_LINE", "GRAS_LINE_PF", "GRAS_LINE_NOUNIT", "GRAS_POINT"}
+    Public GraphTypeCode() As String = {"GRAS_LINE", "GRAS_LINE_PF", "GRAS_LINE_NOUNIT", "GRAS_POINT", "LINE", "NORMAL", "VALUE"}
 
     ''' <summary>
     ''' Total digits, integer and decimal together, that AutoUnitFormat fits a number to. A value of
