@@ -535,6 +535,28 @@ Public Class Usc_EventGraphCell
         End Select
     End Sub
 
+    ''' <summary>
+    ''' The bottom 3 pixels start a resize and the area left of Chk_Select starts a move, the same
+    ''' zones as Usc_EventGraphCell_MouseMove.
+    ''' </summary>
+    Private Sub Usc_EventGraphCell_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If Prv_FullScaleMode Then
+            Exit Sub
+        End If
+        If e.Button <> Windows.Forms.MouseButtons.Left Then
+            Exit Sub
+        End If
+        If e.Y >= Me.ClientSize.Height - 3 Then
+            Prv_DragMode = DragMode.RESIZE
+        ElseIf e.X < Chk_Select.Left Then
+            Prv_DragMode = DragMode.MOVE
+        Else
+            Exit Sub
+        End If
+        Pos_Sta = e.Location
+        Prv_Draging = True
+    End Sub
+
     Private Sub Usc_EventGraphCell_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseUp
         If Prv_FullScaleMode Then
             Exit Sub

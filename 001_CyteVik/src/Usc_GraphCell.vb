@@ -1103,6 +1103,31 @@ Public Class Usc_GraphCell
     End Sub
 #End Region
 
+#Region "グラフセルマウスダウン処理(Usc_GraphCell_MouseDown)"
+    ''' <summary>
+    ''' グラフセルマウスダウン処理。下端の線でリサイズ、Chk_Select より左(Grip)で移動を開始する
+    ''' </summary>
+    ''' <param name="sender"></param>
+    ''' <param name="e"></param>
+    ''' <remarks></remarks>
+    Private Sub Usc_GraphCell_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If Prv_FullScaleMode Then Exit Sub
+        If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
+
+        ' The same zones as Usc_GraphCell_MouseMove: the bottom 3 pixels resize, the area left of
+        ' Chk_Select moves the cell.
+        If e.Y >= (Me.ClientSize.Height - 3) Then
+            Prv_DragMode = DragMode.RESIZE
+        ElseIf e.X < Chk_Select.Left Then
+            Prv_DragMode = DragMode.MOVE
+        Else
+            Exit Sub
+        End If
+        Pos_Sta = e.Location
+        Prv_Draging = True
+    End Sub
+#End Region
+
 #Region "グラフセルマウスアップ処理(Usc_GraphCell_MouseUp)"
     ''' <summary>
     ''' グラフセルマウスアップ処理
