@@ -87,20 +87,23 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Return plot
         End Function
 
-        ''' <summary>Where the scroll bar of a zoomed axis lies, and its zoom-reset button at the start.</summary>
+        ''' <summary>
+        ''' Where the scroll bar of a zoomed axis lies: beside the plot, between it and the labels (left of
+        ''' the plot for Y, right for Y2, below for X), with its zoom-reset button at the start.
+        ''' </summary>
         Private Function ScrollBarRectangle(axis As Axis, ByRef resetButton As RectangleF) As RectangleF
             Dim plot = PlotRectangle(axis.Area)
             Dim size = CSng(Math.Max(4, axis.ScrollBar.Size))
             Dim bar As RectangleF
             Select Case axis.AxisName
                 Case AxisName.X, AxisName.X2
-                    bar = New RectangleF(plot.Left, If(axis.AxisName = AxisName.X, plot.Bottom - size, plot.Top), plot.Width, size)
+                    bar = New RectangleF(plot.Left, If(axis.AxisName = AxisName.X, plot.Bottom, plot.Top - size), plot.Width, size)
                     resetButton = New RectangleF(bar.Left, bar.Top, size, size)
                 Case AxisName.Y
-                    bar = New RectangleF(plot.Left, plot.Top, size, plot.Height)
+                    bar = New RectangleF(plot.Left - size, plot.Top, size, plot.Height)
                     resetButton = New RectangleF(bar.Left, bar.Bottom - size, size, size)
                 Case Else
-                    bar = New RectangleF(plot.Right - size, plot.Top, size, plot.Height)
+                    bar = New RectangleF(plot.Right, plot.Top, size, plot.Height)
                     resetButton = New RectangleF(bar.Left, bar.Bottom - size, size, size)
             End Select
             If (axis.ScrollBar.ButtonStyle And ScrollBarButtonStyles.ResetZoom) = 0 Then resetButton = RectangleF.Empty
@@ -265,14 +268,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     DrawSeries(g, area, s)
                 Next
                 DrawCursors(g, area, plot)
-                For Each axis In area.Axes.Where(Function(a) a.ScrollBar.IsVisible)
-                    DrawScrollBar(g, axis)
-                Next
             End If
             g.Restore(state)
             If Not polar Then
                 For Each axis In area.Axes.Where(Function(a) Shown(a))
                     DrawAxis(g, axis, plot)
+                Next
+                For Each axis In area.Axes.Where(Function(a) a.ScrollBar.IsVisible)
+                    DrawScrollBar(g, axis)
                 Next
             End If
         End Sub
@@ -349,6 +352,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 End Select
             End Using
             If Not axis.LabelStyle.Enabled Then Return
+            If axis.ScrollBar.IsVisible Then
+                ' The labels stand beyond the scroll bar.
+                Dim gap = CSng(Math.Max(4, axis.ScrollBar.Size))
+                Select Case axis.AxisName
+                    Case AxisName.X : plot = New RectangleF(plot.X, plot.Y, plot.Width, plot.Height + gap)
+                    Case AxisName.Y : plot = New RectangleF(plot.X - gap, plot.Y, plot.Width + gap, plot.Height)
+                    Case AxisName.Y2 : plot = New RectangleF(plot.X, plot.Y, plot.Width + gap, plot.Height)
+                End Select
+            End If
             Dim labels As New List(Of KeyValuePair(Of Double, String))
             If axis.CustomLabels.Count > 0 Then
                 For Each cl In axis.CustomLabels
@@ -468,7 +480,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         ''' <summary>Angle in degrees clockwise from the top, radius on the Y axis.</summary>
         Private Sub DrawPolar(g As Graphics, area As ChartArea, plot As RectangleF)
-            Dim radius = Math.Min(plot.Width, plot.Height) / 2 - 4
+            Dim radius = Math.Min(plot.Width, plot.Height) / 2 - Font.Height - 8
             Dim centre As New PointF(plot.Left + plot.Width / 2, plot.Top + plot.Height / 2)
             Dim yAxis = area.AxisY
             Dim lo = If(yAxis.IsLogarithmic, yAxis.ActualMinimum, Math.Min(0, yAxis.ActualMinimum)), hi = yAxis.ActualMaximum
@@ -492,6 +504,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     g.DrawLine(grid, centre, toPoint(a, hi))
                 Next
             End Using
+            ' Custom labels of the X axis go round the circle in equal steps from the top.
+            Dim labels = area.AxisX.CustomLabels
+            For i = 0 To labels.Count - 1
+                Dim rad = i * 2 * Math.PI / labels.Count
+                Dim size = TextRenderer.MeasureText(labels(i).Text, Font)
+                Dim at As New PointF(CSng(centre.X + Math.Sin(rad) * (radius + size.Width / 2 + 2)), CSng(centre.Y - Math.Cos(rad) * (radius + size.Height / 2 + 2)))
+                TextRenderer.DrawText(g, labels(i).Text, Font, New Point(CInt(at.X - size.Width / 2), CInt(at.Y - size.Height / 2)), area.AxisX.LabelStyle.ForeColor)
+            Next
             For Each s In area.AreaSeries().Where(Function(x) x.Enabled)
                 Using pen As New Pen(If(s.Color.IsEmpty, Color.SteelBlue, s.Color), Math.Max(1, s.BorderWidth)) With {.DashStyle = DashOf(s.BorderDashStyle)}
                     Dim previous As PointF? = Nothing
