@@ -41,6 +41,17 @@ Public Class GraphCellTests
         Return cell
     End Function
 
+    ''' <summary>A voltage cell of the power viewer with one series per column, drawn.</summary>
+    Private Function VoltageCell(ParamArray columns As String()) As Usc_GraphCell
+        Dim cell = HostCell("Mdi_FSVWMAIN", "SCATE_V", columns)
+        Dim colours = {Color.Red, Color.Blue}
+        For i = 0 To columns.Length - 1
+            cell.AddGraphSeries(columns(i), columns(i) & "[V]", colours(i), 0)
+        Next
+        cell.RefreshGraph(True)
+        Return cell
+    End Function
+
     Private Shared Sub Mouse(target As Control, what As String, x As Double, y As Double)
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, CInt(x), CInt(y), 0)
         GetType(Control).GetMethod(what, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(MouseEventArgs)}, Nothing).Invoke(target, {e})
@@ -52,10 +63,7 @@ Public Class GraphCellTests
 
     <Fact>
     Public Sub CellDrawsItsSeriesAndShowsTheValuesAtTheCursor()
-        Dim cell = HostCell("Mdi_FSVWMAIN", "SCATE_V", "V1", "V2")
-        cell.AddGraphSeries("V1", "V1[V]", Color.Red, 0)
-        cell.AddGraphSeries("V2", "V2[V]", Color.Blue, 0)
-        cell.RefreshGraph(True)
+        Dim cell = VoltageCell("V1", "V2")
 
         Assert.Equal(120, cell.Cht_Graph.Series("S0_V1").Points.Count)
         Assert.Equal("[1]V1", cell.Dgr_Legend.Rows(0).Cells(2).Value)
@@ -74,9 +82,7 @@ Public Class GraphCellTests
 
     <Fact>
     Public Sub ClickingThePlotReportsThePointUnderTheMouse()
-        Dim cell = HostCell("Mdi_FSVWMAIN", "SCATE_V", "V1")
-        cell.AddGraphSeries("V1", "V1[V]", Color.Red, 0)
-        cell.RefreshGraph(True)
+        Dim cell = VoltageCell("V1")
         Dim clicked As Integer = -1
         AddHandler cell.ExEventChartClick, Sub(p, pos) clicked = pos
         Dim axisX = cell.Cht_Graph.ChartAreas(0).AxisX
@@ -86,9 +92,7 @@ Public Class GraphCellTests
 
     <Fact>
     Public Sub DraggingOnTheScaleZoomsTheValueAxisAndItsResetButtonUndoesIt()
-        Dim cell = HostCell("Mdi_FSVWMAIN", "SCATE_V", "V1")
-        cell.AddGraphSeries("V1", "V1[V]", Color.Red, 0)
-        cell.RefreshGraph(True)
+        Dim cell = VoltageCell("V1")
         Dim chart = cell.Cht_Graph
         Dim axisY = chart.ChartAreas(0).AxisY
         Assert.False(axisY.ScaleView.IsZoomed)
@@ -113,10 +117,7 @@ Public Class GraphCellTests
 
     <Fact>
     Public Sub SubWindowShowsTheValuesAtTheCursor()
-        Dim cell = HostCell("Mdi_FSVWMAIN", "SCATE_V", "V1", "V2")
-        cell.AddGraphSeries("V1", "V1[V]", Color.Red, 0)
-        cell.AddGraphSeries("V2", "V2[V]", Color.Blue, 0)
-        cell.RefreshGraph(True)
+        Dim cell = VoltageCell("V1", "V2")
         cell.DisplaySub = True
         cell.CursorPos = 11
 
