@@ -171,7 +171,7 @@ Public Class Usc_MachineData
         'ダウンロードする 
         Msg = New Frm_FCDFDLDT(My.Resources.AppName, Obj_Meter, SelectItemTypeDir(CInt(Enm_ItemType)), Com6315.Env.Path.PcData & Path.DirectorySeparatorChar & Str_SerialNo, DownloadFileList)
         ' Exit Sub here still runs the outer Finally, so the main form is enabled again.
-        If Msg.Sts <> Frm_FCDFDLDT.NewSts.DLOK Then
+        If Msg.Sts <> Frm_FCDFDLDT.NewSts.OK Then
           Exit Sub
         End If
 
