@@ -17,7 +17,7 @@ Module Program
             Return 1
         End If
         Dim serial = options("serial")
-        Dim model = If(options.ContainsKey("model"), options("model"), "ZT6315")
+        Dim model = If(options.ContainsKey("model"), options("model"), "PQ6315")
         Dim root = If(options.ContainsKey("root"), options("root"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), ".meterstandin", serial))
         Dim meter As New Meter(model, serial, root)
         If Not Directory.EnumerateFileSystemEntries(Path.Combine(root, "MEM")).Any AndAlso Not Directory.EnumerateFileSystemEntries(Path.Combine(root, "SD")).Any Then
