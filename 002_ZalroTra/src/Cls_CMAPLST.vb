@@ -23,7 +23,7 @@ Public Class Cls_CMAPLST
 
    ''' <summary>インデックサ(キー)
    ''' </summary>
-   Public ReadOnly Property Item(ByVal key As Object) As Object
+   Default Public ReadOnly Property Item(ByVal key As Object) As Object
       Get
          Dim vResult As Object = Nothing
          For Each xItem As Structure_Map In Prv_MapLst
@@ -40,7 +40,7 @@ Public Class Cls_CMAPLST
 
    ''' <summary>インデックサ(インデックス番号)
    ''' </summary>
-   Public ReadOnly Property Item(ByVal index As Integer) As Object
+   Default Public ReadOnly Property Item(ByVal index As Integer) As Object
       Get
          Dim vResult As Object = Nothing
          Dim xItem As Structure_Map

@@ -90,4 +90,53 @@ Public Class SerialLinkTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ProgramCommandsDriveAMeasurementOnTheMeter()
+        Using line As New MeterLine
+            Dim meter As New ZalroTra.Cls_CSALSRPT
+            Assert.True(meter.Open(line.Port))
+            Try
+                meter.IF_CMD_CommunicateStart()
+                meter.IF_CMD_GetModelName()
+                meter.IF_CMD_GetSerialNo()
+                Assert.Equal(line.Serial, meter.SerialNo)
+                Assert.True(meter.IsSerialNo(line.Serial))
+
+                Dim settings As String = Nothing
+                Assert.True(meter.IF_CMD_GetMainBodySetting(settings))
+                Assert.Contains("Wiring=", settings)
+                Assert.True(meter.IF_CMD_SetMainBodySetting(settings.Replace("Media=1", "Media=0")))
+
+                Assert.True(meter.IF_CMD_MeasureStart("23010009"))
+                Dim measuring, waiting, startBan, endBan As Boolean
+                Dim partner As String = Nothing
+                meter.IF_CMD_GetMeasureState(measuring, waiting, startBan, endBan, partner)
+                Assert.True(measuring)
+                Assert.Equal("23010009", partner)
+
+                Dim header As String = Nothing
+                Assert.True(meter.IF_CMD_GetMeasureHeader(header))
+                Dim info = ZalroTra.Com6315.GetHeadInf(header)
+                Assert.Equal(line.Serial, info.SERIAL_NUMBER)
+                Assert.Contains(info.WIRING(0), ZalroTra.Com6315.WiringCode)
+                Assert.Contains(header.Split({vbCrLf}, StringSplitOptions.None), Function(l) l.StartsWith("DATE,TIME,ELAPSED TIME,"))
+
+                Threading.Thread.Sleep(1100)
+                Dim record As String = Nothing
+                Assert.True(meter.IF_CMD_GetMeasureData(Now, 1, record))
+                Assert.True(IsDate(record.Substring(0, 10)))
+                Assert.Equal(":", record.Substring(25, 1))
+
+                Assert.True(meter.IF_CMD_MeasureEnd())
+                meter.IF_CMD_GetMeasureState(measuring, waiting, startBan, endBan, partner)
+                Assert.False(measuring)
+                ' The finished measurement is stored on the medium the settings name.
+                Assert.Single(IO.Directory.GetDirectories(IO.Path.Combine(line.Media, "MEM")))
+                meter.IF_CMD_CommunicateEnd()
+            Finally
+                meter.Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
