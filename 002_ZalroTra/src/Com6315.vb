@@ -823,7 +823,8 @@ Public Module Com6315
 			sb.AppendLine("INRUSH CURRENT,:,'" & INRUSH_CURRENT & ",")
 			sb.AppendLine("STOP,:,'" & STOP_TIME & ",")
 
-			Return sb.ToString
+			' The readers end each value at CRLF, so lines end in CRLF where NewLine is LF alone.
+			Return sb.ToString.Replace(Environment.NewLine, vbCrLf)
 		End Function
 	End Structure
 #End Region
