@@ -67,4 +67,28 @@ Public Class SettingsTests
         Assert.Equal("", Com6315.Fnc_GetHeadInf(text, "NO SUCH TAG"))
     End Sub
 
+    ''' <summary>Runs a step that shows a message box on failure on a background thread, so a failure cannot hang the run.</summary>
+    Private Shared Function Within(seconds As Integer, work As Func(Of Boolean)) As Boolean
+        Dim result As Boolean
+        Dim worker As New Threading.Thread(Sub() result = work()) With {.IsBackground = True}
+        worker.Start()
+        Return worker.Join(seconds * 1000) AndAlso result
+    End Function
+
+    <Fact>
+    Public Sub EnvSettingsShippedWithTheProgramAreReadChangedAndSaved()
+        Dim shipped = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "env.def")
+        Dim env As New Cls_CSALENVI
+        Assert.True(Within(30, Function() env.Load(shipped)))
+        Assert.Equal("PQ6315", env.GetValue("FileInfo", "Model", ""))
+        Assert.Contains("AVG_V1[V]", env.DicGraphDataName.Keys)
+
+        Dim copy = IO.Path.Combine(Conf, "env_copy.ini")
+        env.SetValue("Setting", "NumberOfDigits", "6")
+        Assert.True(Within(30, Function() env.Save(copy)))
+        Dim again As New Cls_CSALENVI
+        Assert.True(Within(30, Function() again.Load(copy)))
+        Assert.Equal("6", again.GetValue("Setting", "NumberOfDigits", ""))
+    End Sub
+
 End Class
