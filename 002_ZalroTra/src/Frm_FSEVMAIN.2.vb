@@ -4,7 +4,6 @@ Option Explicit On
 Partial Public Class Frm_FSEVMAIN
     Inherits System.Windows.Forms.Form
 #Region " Member "
-    Public Property RunMode As Integer '0 = Edit, 1 = List
     Public Property DataFolderName As String '操作対象ファイルのフォルダ
     Public Property DataFileName As String '操作対象を示すファイル名
     Public Property EventDataFileName As String '操作対象を示すファイル名
@@ -69,8 +68,8 @@ Partial Public Class Frm_FSEVMAIN
         Ary_EventAllData(Ix).Tables("GRAPH_DATA").Columns.Add("DataIndex")
     End Sub
 
-    Public Property PageDataRecNum As Integer '1画面のデータ個数
-    Public Property FileDataRecSta As Integer 'ファイル先頭を0としたデータの開始位置
+    Public Property PageDataRecNum As Integer = CONST_PAGE_DATA_REC_INIT '1画面のデータ個数
+    Public Property FileDataRecSta As Integer = 0 'ファイル先頭を0としたデータの開始位置
     Public Property CursorPos() As Integer
         Get
             CursorPos = _CursorPos
@@ -91,7 +90,7 @@ Partial Public Class Frm_FSEVMAIN
             End If
         End Set
     End Property
-    Public Property CursorPosSave As Integer
+    Public Property CursorPosSave As Integer = 1 '1スタートにしておく
     Public ReadOnly Property Flg_InitSync() As Boolean
         Get
             Flg_InitSync = _Flg_InitSync

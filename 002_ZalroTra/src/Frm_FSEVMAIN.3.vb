@@ -593,7 +593,7 @@ Partial Public Class Frm_FSEVMAIN
             If IsDate(Dat_StT_Ed) Then
                 '開始日付を表示
                 Dat_StT_Ed = CDate(Dat_StT_Ed).ToShortDateString
-                Str_Time = Right(Ary_DataFile(0).FileDateTimeTop, 8)
+                Str_Time = Strings.Right(Ary_DataFile(0).FileDateTimeTop, 8)
                 Str_StaDateTim = Dat_StT_Ed & " " & Str_Time
             Else
                 Str_StaDateTim = Ary_DataFile(0).FileDateTimeTop
@@ -604,7 +604,7 @@ Partial Public Class Frm_FSEVMAIN
             If IsDate(Dat_StT_Ed) Then
                 '終了日付を表示
                 Dat_StT_Ed = CDate(Dat_StT_Ed).ToShortDateString
-                Str_Time = Right(Ary_DataFile(0).FileDateTimeBtm, 8)
+                Str_Time = Strings.Right(Ary_DataFile(0).FileDateTimeBtm, 8)
                 Str_EndDateTim = Dat_StT_Ed & " " & Str_Time
             Else
                 Str_EndDateTim = Ary_DataFile(0).FileDateTimeBtm

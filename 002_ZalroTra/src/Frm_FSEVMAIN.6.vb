@@ -37,7 +37,6 @@ Partial Public Class Frm_FSEVMAIN
     ''' カーソルの位置設定プロパティ
     ''' </summary>
     ''' <remarks></remarks>
-    Public Property CursorPos() As Integer
 
 #End Region
 

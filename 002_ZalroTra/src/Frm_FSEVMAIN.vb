@@ -97,16 +97,13 @@ Partial Public Class Frm_FSEVMAIN
     Protected Ary_EventAllData() As DataSet = {}
     '発生状況Dgvデータ
 
-    Protected _PageDataRecNum As Integer = CONST_PAGE_DATA_REC_INIT
     '1頁表示するデータの数
 
-    Protected _FileDataRecSta As Integer = 0
     'ファイルデータ開始位置
 
     ' '' '2012/06/27 スクロールターゲット用　追加ここから
     Private _CursorPos As Integer = CONST_CURSOR_POSITION_INIT
     'カーソル位置保存変数
-    Private _CursorPosSave As Integer = 1 '1スタートにしておく
     'カーソル位置残す様   2012/11/16
     '' '2012/06/27　追加ここまで
 

@@ -398,8 +398,6 @@ Partial Public Class Frm_FSHMMAIN
             tgl.Parent.Parent.Parent.Tag = Prv_TargetFileName
         End If
     End Sub
-    Private Sub Usc_GraphMain_ExEventClose(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Usc_HarmonicGraphMain.ExEventClose
-    End Sub
     Private Sub Tab_DataList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tab_DataList.SelectedIndexChanged
         Dim tab As TabPage = Tab_DataList.SelectedTab
         ' Switching tabs takes the target file from the selected tab's Tag.

@@ -21,8 +21,6 @@ Partial Public Class Frm_FSPRCONF
     ''' <summary>
     ''' Wiring keys used for the column lookup when the data header holds no wiring.
     ''' </summary>
-    Property SumWiring1 As String
-    Property SumWiring2 As String
 
     'データファイル
     Private Prv_DataFile As Cls_CSALDATF

@@ -366,7 +366,7 @@ Partial Public Class Frm_FSVWMAIN
                         tmpDate = CDate(Str_FileDateTimeTop).ToShortDateString()
                         ' The last 8 characters of the stored text are kept as the time, placed
                         ' after the locale's short date.
-                        tmpTime = Right(Ary_DataFile(0).FileDateTimeTop, 8)
+                        tmpTime = Strings.Right(Ary_DataFile(0).FileDateTimeTop, 8)
                         tmpStr = tmpDate & " " & tmpTime
                     Else
                         tmpStr = Ary_DataFile(0).FileDateTimeTop
@@ -374,7 +374,7 @@ Partial Public Class Frm_FSVWMAIN
                     Str_FileDateTimeTop = Ary_DataFile(0).FileDateTimeBtm
                     If IsDate(Str_FileDateTimeTop) Then
                         tmpDate = CDate(Str_FileDateTimeTop).ToShortDateString()
-                        tmpTime = Right(Ary_DataFile(0).FileDateTimeBtm, 8)
+                        tmpTime = Strings.Right(Ary_DataFile(0).FileDateTimeBtm, 8)
                         tmpDate = tmpDate & " " & tmpTime
                     Else
                         tmpDate = Ary_DataFile(0).FileDateTimeBtm
@@ -511,7 +511,7 @@ Partial Public Class Frm_FSVWMAIN
         Str_FileDateTimeTop = Ary_DataFile(0).FileDateTimeTop
         If IsDate(Str_FileDateTimeTop) Then
             tmpDate = CDate(Str_FileDateTimeTop).ToShortDateString()
-            tmpTime = Right(Ary_DataFile(0).FileDateTimeTop, 8)
+            tmpTime = Strings.Right(Ary_DataFile(0).FileDateTimeTop, 8)
             tmpDateTimeTop = tmpDate & " " & tmpTime
         Else
             tmpDateTimeTop = Ary_DataFile(0).FileDateTimeTop
@@ -521,7 +521,7 @@ Partial Public Class Frm_FSVWMAIN
         Str_FileDateTimeEnd = Ary_DataFile(0).FileDateTimeBtm
         If IsDate(Str_FileDateTimeEnd) Then
             tmpDate = CDate(Str_FileDateTimeEnd).ToShortDateString()
-            tmpTime = Right(Ary_DataFile(0).FileDateTimeBtm, 8)
+            tmpTime = Strings.Right(Ary_DataFile(0).FileDateTimeBtm, 8)
             tmpDateTimeBtm = tmpDate & " " & tmpTime
         Else
             tmpDateTimeBtm = Ary_DataFile(0).FileDateTimeBtm

@@ -255,9 +255,9 @@ Partial Public Class Usc_Preset
 
                 ' Each part is zero-padded and Right keeps only its last characters: "7" and "45"
                 ' give "07-045", while "123" in the first box gives "23".
-                Data = Right("00" & Txt_IdNumber1.Text, 2) & _
+                Data = Strings.Right("00" & Txt_IdNumber1.Text, 2) & _
                        "-" & _
-                       Right("000" & Txt_IdNumber2.Text, 3)
+                       Strings.Right("000" & Txt_IdNumber2.Text, 3)
                 Prv_PresetIni.SetValue("Other", "ID", Data)
 
                 Data = SelectedComboKey(Cmb_Language)           ' 言語

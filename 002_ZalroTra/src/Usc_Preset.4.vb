@@ -36,7 +36,6 @@ Partial Public Class Usc_Preset
     Public Delegate Sub ExEventViewPermissibleRangeEventHandler(ByRef Prv_DisplayData_V() As String, ByRef Prv_DisplayData_A() As String)
     Public Delegate Sub ExEventViewWiringImageEventHandler(ByVal Cmb_Wiring As System.Windows.Forms.ComboBox)
 
-    Public Event ExEventViewWiringImageEvent As ExEventViewWiringImageEventHandler
 #End Region
 
 #Region "プロパティ宣言"
@@ -48,7 +47,7 @@ Partial Public Class Usc_Preset
     Private Sub Btn_WiringImg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_WiringImg.Click
         ' Listeners receive the wiring combo itself. The channel layout is then redone for the
         ' current wiring and clamp choice.
-        RaiseEvent ExEventViewWiringImageEvent(Cmb_Wiring)
+        RaiseEvent ExEventViewWiringImage(Cmb_Wiring)
 
         'CH表示の調整用
         Call Fnc_ViewChange()
