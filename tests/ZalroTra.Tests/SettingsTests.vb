@@ -91,4 +91,25 @@ Public Class SettingsTests
         Assert.Equal("6", again.GetValue("Setting", "NumberOfDigits", ""))
     End Sub
 
+    <Fact>
+    Public Sub PresetFilesAreReadAndWrittenInShiftJis()
+        Dim preset As New Cls_CSALPREI
+        Assert.True(Within(30, Function()
+                                   preset.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "preset.def"))
+                                   Return True
+                               End Function))
+        Assert.Equal("11", preset.GetVal("Basic", "Wiring", ""))
+        Assert.Equal(50, preset.GetVal("Measurement", "Harm.Vacc", "").Split(","c).Length)
+        preset.SetValue("Rec", "Interval", "9")
+        preset.SetValue("Other", "Memo", "測定")
+        Dim saved = IO.Path.Combine(Conf, "user.pre")
+        preset.Save(saved)
+
+        Dim again As New Cls_CSALPREI
+        again.Load(saved)
+        Assert.Equal("9", again.GetVal("Rec", "Interval", ""))
+        Assert.Equal("測定", again.GetVal("Other", "Memo", ""))
+        Assert.Contains("[Rec]", IO.File.ReadAllText(saved, Text.Encoding.GetEncoding("Shift_JIS")))
+    End Sub
+
 End Class
