@@ -21,7 +21,7 @@ Public Class Frm_FSDMMAIN
     ''' </summary>
     Protected Ary_Meter() As Cls_CSALSRPT = {}
 
-    Default Public ReadOnly Property Meter(ByVal Arg_SerialNo As String) As Cls_CSALSRPT
+    Public ReadOnly Property Meter(ByVal Arg_SerialNo As String) As Cls_CSALSRPT
         Get
             ' Looks up a detected meter by serial number in Ary_Meter.
             Return DirectCast(CyteVik.Mod_MCALSRPT.GetSerial(Arg_SerialNo, Ary_Meter), Cls_CSALSRPT)

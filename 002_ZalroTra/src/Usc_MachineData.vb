@@ -56,7 +56,7 @@ Public Class Usc_MachineData
     Set(ByVal value As String)
       Str_SerialNo = value
       'アクセスする機器情報セット 
-      Obj_Meter = Frm_FSDMMAIN.Obj_Csalsrpt(Str_SerialNo)
+      Obj_Meter = Frm_FSDMMAIN.Meter(Str_SerialNo)
       ' Obj_Meter must be assigned before this refresh, which uses it.
       Fnc_DataRefresh()
     End Set

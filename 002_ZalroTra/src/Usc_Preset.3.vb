@@ -672,7 +672,7 @@ Partial Public Class Usc_Preset
             Prv_SerialNo = mForm.MachineSerial
             ' Obj_Meter is replaced with the meter for the chosen serial, and later calls on this
             ' control use it.
-            Obj_Meter = My.Forms.Frm_FSDMMAIN(Prv_SerialNo)
+            Obj_Meter = My.Forms.Frm_FSDMMAIN.Meter(Prv_SerialNo)
 
             Obj_Meter.IF_CMD_CommunicateStart()
             If Obj_Meter.IsIF_CMD_NormalEnd = False Then
