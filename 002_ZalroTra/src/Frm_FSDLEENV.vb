@@ -3,6 +3,13 @@ Imports CyteVik
 Partial Public Class Frm_FSDLEENV
     Inherits System.Windows.Forms.Form
 
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents Pic_HeadImg_R As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_HeadImg_C As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_HeadImg_L As System.Windows.Forms.PictureBox
@@ -39,7 +46,7 @@ Partial Public Class Frm_FSDLEENV
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Close()
     End Sub
-    Private Sub Frm_FSDLEENV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Frm_FSDLEENV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Boolean.Parse throws unless the resource reads "True" or "False", in any case.
         Dim B_IsValidEN As Boolean = Boolean.Parse(My.Resources.IsValidEN)
 

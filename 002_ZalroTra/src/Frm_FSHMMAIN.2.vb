@@ -152,7 +152,7 @@ Partial Public Class Frm_FSHMMAIN
         End If
     End Sub
 
-    Private Sub Frm_FSHMMAIN_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Frm_FSHMMAIN_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
     End Sub
 

@@ -583,7 +583,7 @@ Partial Public Class Frm_FSHMMAIN
 
     End Sub
 
-    Private Sub Frm_FSHMMAIN_visibleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Frm_FSHMMAIN_visibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Me.Visible = True Then
             Me.Cursor = Cursors.Default
         Else
@@ -606,7 +606,7 @@ Partial Public Class Frm_FSHMMAIN
         Fnc_DisplayCursor(CursorPos)
     End Sub
 
-    Private Sub Frm_FSHMMAIN_Shown(sender As Object, e As EventArgs)
+    Private Sub Frm_FSHMMAIN_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Me.WindowState = FormWindowState.Maximized
     End Sub
 

@@ -3,6 +3,13 @@ Imports System.IO
 Partial Public Class Frm_FSHMMAIN
     Inherits System.Windows.Forms.Form
 
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents Tgl_A4_deg As System.Windows.Forms.CheckBox
     Friend WithEvents Tgl_A1_deg As System.Windows.Forms.CheckBox
     Friend WithEvents Tgl_A2_deg As System.Windows.Forms.CheckBox
@@ -212,7 +219,7 @@ Partial Public Class Frm_FSHMMAIN
 #Region " メソッド"
 
 
-    Private Sub Frm_FSHMMAIN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Frm_FSHMMAIN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dim Str_TempFilePathName = String.Empty
 
@@ -230,7 +237,7 @@ Partial Public Class Frm_FSHMMAIN
     End Sub
 
 
-    Private Sub Frm_FSHMMAIN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Frm_FSHMMAIN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' This removes the Close item from the window's system menu.
         Dim Hwnd As IntPtr = GetSystemMenu(Me.Handle, 0)

@@ -539,7 +539,7 @@ Partial Public Class Frm_FSVWMAIN
     End Sub
     '-----PG002 INT  END  2013/09/14-----
 
-    Private Sub Frm_FSVWMAIN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Frm_FSVWMAIN_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dim FrmItag As New Frm_FSDLITAG
         Dim FrmSync As New Frm_FSDLCSYN

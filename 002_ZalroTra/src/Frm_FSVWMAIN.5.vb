@@ -524,7 +524,7 @@ Partial Public Class Frm_FSVWMAIN
         Hsc_FileDataRecSta.Value = DisplayStartRecNo
         Fnc_DisplayDataFromFile()
     End Sub
-    Private Sub Frm_FSVWMAIN_EnabledChanged(sender As Object, e As EventArgs)
+    Private Sub Frm_FSVWMAIN_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
         If Me.Enabled Then
             Me.Cursor = Cursors.Default
         Else
@@ -542,7 +542,7 @@ Partial Public Class Frm_FSVWMAIN
         Call Fnc_DisplayCursor(CursorPos)
     End Sub
 
-    Private Sub Frm_FSVWMAIN_Shown(sender As Object, e As EventArgs)
+    Private Sub Frm_FSVWMAIN_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Me.WindowState = FormWindowState.Maximized
     End Sub
 

@@ -6,6 +6,13 @@ Imports System.Drawing.Printing
 Partial Public Class Frm_FSVWMAIN
     Inherits System.Windows.Forms.Form
 
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents Btn_PageForwardLarge As System.Windows.Forms.Button
     Friend WithEvents Btn_PageBackSmall As System.Windows.Forms.Button
     Friend WithEvents Btn_PageForwardSmall As System.Windows.Forms.Button
@@ -258,12 +265,12 @@ Partial Public Class Frm_FSVWMAIN
 
 #Region "フォーム処理"
 
-    Private Sub Frm_FSVWMAIN_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Frm_FSVWMAIN_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         'サマリーデータ作成用一時ファイル削除
         Call Fnc_Delete_SumDataFile()
     End Sub
 
-    Private Sub Frm_FSVWMAIN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Frm_FSVWMAIN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'フォームを閉じるボタンを無効化
         Dim Ptr_FoSysPrv As IntPtr = GetSystemMenu(Me.Handle, 0)
@@ -679,7 +686,7 @@ Partial Public Class Frm_FSVWMAIN
 
 #Region "カーソル移動処理"
 
-    Private Sub Frm_FSVWMAIN_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Frm_FSVWMAIN_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
     End Sub
 

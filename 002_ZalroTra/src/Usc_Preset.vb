@@ -3,6 +3,13 @@ Imports CyteVik
 Partial Public Class Usc_Preset
     Inherits System.Windows.Forms.UserControl
 
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents FileName As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Caption As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents UpdateTime As CyteVik.DataGridViewDateTimeColumn
@@ -174,7 +181,7 @@ Partial Public Class Usc_Preset
     '
     '// 機能     : ロードイベント
     '// 返り値   : なし
-    Private Sub Usc_Preset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Usc_Preset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Me.Grp_PresetMain.Dock = DockStyle.Fill
         ' All four page panels are moved into Pnl_PresetEdit. Because each is then docked to fill
