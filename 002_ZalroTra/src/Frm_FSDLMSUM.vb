@@ -91,7 +91,8 @@ Public Class Frm_FSDLMSUM
         If Wrk_Err = False Then
             ' This writes straight into DataFile1's header object, so afterwards it describes the
             ' merged file rather than file 1.
-            With Prv_DataFile1.MeasureData.HeadInfo
+            Dim Wrk_MeasureData As Frm_FSDMMAIN.Struct_MeasureData = Prv_DataFile1.MeasureData
+            With Wrk_MeasureData.HeadInfo
                 ' Values from both files are joined with ",'" into one header field. For example,
                 ' serials A1 and B2 become A1,'B2.
                 .SERIAL_NUMBER = Prv_DataFile1.MeasureData.HeadInfo.SERIAL_NUMBER & ",'" & Prv_DataFile2.MeasureData.HeadInfo.SERIAL_NUMBER
@@ -108,6 +109,7 @@ Public Class Frm_FSDLMSUM
                 .DEMAND_INTERVAL = "----"
                 Wrk_Header = .MakeHeaderText().ToString()
             End With
+            Prv_DataFile1.MeasureData = Wrk_MeasureData
 
             If Fnc_MakeDataFile(Wrk_Header, Prg_MakeDataFile) Then
             Else
