@@ -25,12 +25,9 @@ Public Class Cls_CSALWIRD
     End Sub
 
     ''' <summary>
-    ''' ╗©д╞сфђЯТЂ▌═Дгї▓┼╝░ы
+    ''' The .def file of a graph type.
     ''' </summary>
-    Public Sub Load(ByVal Arg_GraphCodeInfoName As String _
-                     , Optional ByVal Arg_Wiring As String = "")
-        Dim s_SepStrs() As String = New String() {}
-
+    Protected Shared Function DefFileName(ByVal Arg_GraphCodeInfoName As String, ByVal Arg_Wiring As String) As String
         Dim w_FileName As String
         ' The file depends on the graph type: GraphCodeInfoName(1) uses the harmonic file for the
         ' wiring, (2) uses the event file, and anything else uses wiring.def.
@@ -42,6 +39,17 @@ Public Class Cls_CSALWIRD
             Case Else
                 w_FileName = CONST_FILE_WIRE_DEF
         End Select
+        Return w_FileName
+    End Function
+
+    ''' <summary>
+    ''' ╗©д╞сфђЯТЂ▌═Дгї▓┼╝░ы
+    ''' </summary>
+    Public Sub Load(ByVal Arg_GraphCodeInfoName As String _
+                     , Optional ByVal Arg_Wiring As String = "")
+        Dim s_SepStrs() As String = New String() {}
+
+        Dim w_FileName As String = DefFileName(Arg_GraphCodeInfoName, Arg_Wiring)
 
         ' Read from beside the executable as UTF-16. A failure shows a message and leaves the
         ' entries read so far.

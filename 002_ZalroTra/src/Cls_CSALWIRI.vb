@@ -18,17 +18,8 @@ Public Class Cls_CSALWIRI
     ''' 設定ファイル名: Documents\&lt;CurrentPath&gt;\Conf\ plus the .def name of the graph type with .ini.
     ''' </summary>
     Private Shared Function IniPath(ByVal Arg_GraphCodeInfoName As String, ByVal Arg_Wiring As String) As String
-        Dim w_FileName As String
-        Select Case Arg_GraphCodeInfoName
-            Case Com6315.GraphCodeInfoName(1)
-                w_FileName = String.Format(CONST_FILE_WIRE_DEF_HARMONIC, Arg_Wiring)
-            Case Com6315.GraphCodeInfoName(2)
-                w_FileName = CONST_FILE_WIRE_DEF_EVENT
-            Case Else
-                w_FileName = CONST_FILE_WIRE_DEF
-        End Select
         Return System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & Path.DirectorySeparatorChar & CyteVik.Mod_MCALKEWC.CurrentPath _
-            & Path.DirectorySeparatorChar & Cls_CSALPRTI.CONST_FOLDER_CONF & Path.DirectorySeparatorChar & Path.ChangeExtension(w_FileName, "ini")
+            & Path.DirectorySeparatorChar & Cls_CSALPRTI.CONST_FOLDER_CONF & Path.DirectorySeparatorChar & Path.ChangeExtension(DefFileName(Arg_GraphCodeInfoName, Arg_Wiring), "ini")
     End Function
 
     ''' <summary>
