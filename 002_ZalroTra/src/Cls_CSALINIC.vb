@@ -182,8 +182,9 @@ Public Class Cls_CSALINIC
 
             Next
 
-            ' Overwrites the whole file in the given encoding.
-            My.Computer.FileSystem.WriteAllText(Arg_FileName, w_String.ToString, False, Arg_Encode)
+            ' Overwrites the whole file in the given encoding. Lines end in CRLF on every platform,
+            ' as the meter and the readers of a preset sent to it expect.
+            My.Computer.FileSystem.WriteAllText(Arg_FileName, w_String.ToString.Replace(Environment.NewLine, vbCrLf), False, Arg_Encode)
 
         Catch ex As System.Exception
             Throw ex

@@ -410,7 +410,7 @@ Partial Class Frm_FSDLEENV
         '
         'Iml_Select
         '
-        Me.Iml_Select.ImageStream = CType(resources.GetObject("Iml_Select.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.Iml_Select.Images.AddRange(New System.Drawing.Image() {My.Resources.select_off, My.Resources.select_on})
         Me.Iml_Select.TransparentColor = System.Drawing.Color.Transparent
         Me.Iml_Select.Images.SetKeyName(0, "arrow_off.png")
         Me.Iml_Select.Images.SetKeyName(1, "arrow_on.png")

@@ -24,6 +24,12 @@ Partial Public Class Frm_FSDLEENV
     Dim DtS_Harmonic As DataSet
 
     ''' <summary>
+    ''' Number of plain harmonic rows ([EditGraphGridHarmonic]) at the head of DtS_Harmonic; the
+    ''' colour rows ([EditGraphGridHarmonicColor]) follow from this index.
+    ''' </summary>
+    Private Const CONST_DISPNAME_HARMONIC As Integer = 21
+
+    ''' <summary>
     ''' The shared settings are only overwritten and saved after validation passes. On failure the
     ''' dialog stays open.
     ''' </summary>

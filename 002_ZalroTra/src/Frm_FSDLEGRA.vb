@@ -27,7 +27,7 @@ Partial Public Class Frm_FSDLEGRA
     ''' tab counts as active when its wiring equals either slot.
     ''' </summary>
     Protected _Wiring(1) As String
-    Public Property Wiring(ByVal Arg_Idx As Integer) As String
+    Default Public Property Wiring(ByVal Arg_Idx As Integer) As String
         Get
             Return _Wiring(Arg_Idx)
         End Get

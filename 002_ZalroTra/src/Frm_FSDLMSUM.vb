@@ -63,8 +63,9 @@ Public Class Frm_FSDLMSUM
         ' The close item is removed from the system menu so the dialog can only end through the
         ' merge finishing or the Cancel button. This keeps the output file from being left half
         ' written by a plain window close.
-        hMenu = GetSystemMenu(Me.Handle, 0)
-        RemoveMenu(hMenu, SC_CLOSE, MF_BYCOMMAND)
+        ' Not called: user32 has no GetSystemMenu on Mono, where the call throws and Load stops.
+        'hMenu = GetSystemMenu(Me.Handle, 0)
+        'RemoveMenu(hMenu, SC_CLOSE, MF_BYCOMMAND)
 
         Prv_Cancel = False
 

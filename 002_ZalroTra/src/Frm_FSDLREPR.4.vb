@@ -16,6 +16,38 @@ Partial Public Class Frm_FSDLREPR
     ''' </summary>
     Private Dic_RptPrmData As New Dictionary(Of String, String())
     Private Bol_EnFile As Boolean = False
+    ''' <summary>
+    ''' False makes FormClosing keep the form open once (the OK data check failed).
+    ''' </summary>
+    Private Bol_ChkData As Boolean
+    '''読み書きするレポートパラメータファイル
+    Private Str_RptPrmFile As String
+    '''測定開始・終了日時 ("yyyy/MM/dd HH:mm:ss")
+    Private Prv_StartDate As String
+    Private Prv_StopDate As String
+    '''取り外し・戻しのためのタブページ
+    Private Obj_Tab_Inte As TabPage
+    Private Obj_Tab_Even As TabPage
+    '''リスト画面(Frm_FSDLLIST)に渡す入力条件
+    Private Str_Prv_DataType As String
+    Private Dbl_Prv_Min As Double
+    Private Dbl_Prv_Max As Double
+    Private Int_Prv_DPlaces As Integer
+    Private Int_Prv_MinCnt As Integer
+    Private Int_Prv_MaxCnt As Integer
+
+    Private _MeasureData As Frm_FSDMMAIN.Struct_MeasureData
+    ''' <summary>
+    ''' 対象の測定データ (開く側が表示前に設定する)
+    ''' </summary>
+    Public Property MeasureData() As Frm_FSDMMAIN.Struct_MeasureData
+        Get
+            Return _MeasureData
+        End Get
+        Set(ByVal Value As Frm_FSDMMAIN.Struct_MeasureData)
+            _MeasureData = Value
+        End Set
+    End Property
 
     Public Sub New()
         InitializeComponent()

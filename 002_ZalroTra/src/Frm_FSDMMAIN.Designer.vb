@@ -93,14 +93,14 @@ Partial Class Frm_FSDMMAIN
         Me.Trv_MainNavi.ImageList = Me.Iml_Select
         Me.Trv_MainNavi.ItemHeight = 32
         Me.Trv_MainNavi.Name = "Trv_MainNavi"
-        Me.Trv_MainNavi.Nodes.AddRange(New System.Windows.Forms.TreeNode() {CType(resources.GetObject("Trv_MainNavi.Nodes"), System.Windows.Forms.TreeNode), CType(resources.GetObject("Trv_MainNavi.Nodes1"), System.Windows.Forms.TreeNode), CType(resources.GetObject("Trv_MainNavi.Nodes2"), System.Windows.Forms.TreeNode)})
+        Me.Trv_MainNavi.Nodes.AddRange(New System.Windows.Forms.TreeNode() {New System.Windows.Forms.TreeNode("Setup") With {.Name = My.Resources.ConstMeterName}, New System.Windows.Forms.TreeNode("Download") With {.Name = "DOWNLOAD"}, New System.Windows.Forms.TreeNode("Analyze", New System.Windows.Forms.TreeNode() {New System.Windows.Forms.TreeNode("Serial No.") With {.Name = "ALLSERIAL"}, New System.Windows.Forms.TreeNode("ID") With {.Name = "ALLID"}, New System.Windows.Forms.TreeNode("Wiring") With {.Name = "ALLWIRING"}}) With {.Name = "ALLDATA"}})
         Me.Trv_MainNavi.ShowLines = False
         Me.Trv_MainNavi.ShowPlusMinus = False
         Me.Trv_MainNavi.ShowRootLines = False
         '
         'Iml_Select
         '
-        Me.Iml_Select.ImageStream = CType(resources.GetObject("Iml_Select.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.Iml_Select.Images.AddRange(New System.Drawing.Image() {My.Resources.select_off, My.Resources.select_on})
         Me.Iml_Select.TransparentColor = System.Drawing.Color.Transparent
         Me.Iml_Select.Images.SetKeyName(0, "arrow_off.png")
         Me.Iml_Select.Images.SetKeyName(1, "arrow_on.png")

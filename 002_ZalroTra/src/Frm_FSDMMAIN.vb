@@ -1245,7 +1245,10 @@ CONNECT_LOOP_END:
     End Function
 
 
-    Public Sub GetMeasureDataFromFile(ByVal Arg_FilePath As String, ByRef Arg_MeasureData As Struct_MeasureData)
+    ''' <summary>
+    ''' Shared: reads only the files, so Cls_CSALDATF can call it on any thread without the form.
+    ''' </summary>
+    Public Shared Sub GetMeasureDataFromFile(ByVal Arg_FilePath As String, ByRef Arg_MeasureData As Struct_MeasureData)
         Dim Din_DateFolder As DirectoryInfo
         Dim Str_CASName As String
         Dim Str_Value As String

@@ -606,5 +606,281 @@ Partial Public Class Frm_FSENMAIN
         Usc_EN_Freq.Chr_Chr2.Width = Usc_EN_Freq.Flp_Flp.Width - Int_Prv_FC_Interval
 
     End Sub
+    ''' <summary>
+    ''' 電圧セッションの表示処理
+    ''' </summary>
+    ''' <param name="Int_DspNo">ページ内のインデックス</param>
+    ''' <param name="Int_DspPageNo">表示ページ</param>
+    Private Sub DspVoltSection(ByRef Int_DspNo As Integer, _
+                               ByRef Int_DspPageNo As Integer)
+        Usc_EN_Volt.Lbl_Ttl.Text = Str_TestName(1)
+        DspSectionTyp1(Usc_EN_Volt, Int_DspNo, Int_DspPageNo)
+    End Sub
+
+    ''' <summary>
+    ''' フリッカセッションの表示処理
+    ''' </summary>
+    ''' <param name="Int_DspNo">ページ内のインデックス</param>
+    ''' <param name="Int_DspPageNo">表示ページ</param>
+    Private Sub DspFlickerSection(ByRef Int_DspNo As Integer, _
+                                  ByRef Int_DspPageNo As Integer)
+        Usc_EN_Flicker.Lbl_Ttl.Text = Str_TestName(2)
+        DspSectionTyp1(Usc_EN_Flicker, Int_DspNo, Int_DspPageNo)
+    End Sub
+
+    ''' <summary>
+    ''' 不平衡セッションの表示処理
+    ''' </summary>
+    ''' <param name="Int_DspNo">ページ内のインデックス</param>
+    ''' <param name="Int_DspPageNo">表示ページ</param>
+    Private Sub DspVunbSection(ByRef Int_DspNo As Integer, _
+                               ByRef Int_DspPageNo As Integer)
+        Usc_EN_Vunb.Lbl_Ttl.Text = Str_TestName(3)
+        DspSectionTyp1(Usc_EN_Vunb, Int_DspNo, Int_DspPageNo)
+    End Sub
+
+    ''' <summary>
+    ''' 高調波セッションの表示処理
+    ''' </summary>
+    ''' <param name="Int_DspNo">ページ内のインデックス</param>
+    ''' <param name="Int_DspPageNo">表示ページ</param>
+    Private Sub DspHarmSection(ByRef Int_DspNo As Integer, _
+                               ByRef Int_DspPageNo As Integer)
+        Usc_EN_Harm.Lbl_Ttl.Text = Str_TestName(4)
+        DspSectionTyp1(Usc_EN_Harm, Int_DspNo, Int_DspPageNo)
+    End Sub
+
+    ''' <summary>
+    ''' 区間試験項目(試験1・試験2)の表示処理
+    ''' </summary>
+    ''' <param name="Usc_Name">表示先の項目</param>
+    ''' <param name="Int_DspNo">項目番号(表示した項目ごとに1進む)</param>
+    ''' <param name="Int_DspPageNo">詳細ページ数の累計(項目の頁は累計+2、1頁目は一覧)</param>
+    Private Sub DspSectionTyp1(ByVal Usc_Name As Usc_EN_Interval, _
+                               ByRef Int_DspNo As Integer, _
+                               ByRef Int_DspPageNo As Integer)
+        Dim Dic_Test1 As Dictionary(Of String, String()) = Nothing
+        Dim Dic_Test2 As Dictionary(Of String, String()) = Nothing
+        Dim Int_PageCnt1 As Integer = 0
+        Dim Int_PageCnt2 As Integer = 0
+
+        ' The item decides which EN data sections it shows; tests 1 and 2 share one item.
+        If Usc_Name Is Usc_EN_Freq Then
+            Dic_Test1 = Dic_Prv_Freq1
+            Dic_Test2 = Dic_Prv_Freq2
+            Int_PageCnt1 = Ary_TestPageCnt(Enm_PrintTest.Tab_Freq_Test1)
+            Int_PageCnt2 = Ary_TestPageCnt(Enm_PrintTest.Tab_Freq_Test2)
+        ElseIf Usc_Name Is Usc_EN_Volt Then
+            Dic_Test1 = Dic_Prv_Volt1
+            Dic_Test2 = Dic_Prv_Volt2
+            Int_PageCnt1 = Ary_TestPageCnt(Enm_PrintTest.Tab_Volt_Test1)
+            Int_PageCnt2 = Ary_TestPageCnt(Enm_PrintTest.Tab_Volt_Test2)
+        ElseIf Usc_Name Is Usc_EN_Flicker Then
+            Dic_Test1 = Dic_Prv_Flicker1
+            Int_PageCnt1 = Ary_TestPageCnt(Enm_PrintTest.Tab_Flick_Test)
+        ElseIf Usc_Name Is Usc_EN_Vunb Then
+            Dic_Test1 = Dic_Prv_Vunb1
+            Int_PageCnt1 = Ary_TestPageCnt(Enm_PrintTest.Tab_Vunb_Test)
+        Else
+            Dic_Test1 = Dic_Prv_Harm1
+            Dic_Test2 = Dic_Prv_Harm2
+            Int_PageCnt1 = Ary_TestPageCnt(Enm_PrintTest.Tab_Harm_Test1)
+            Int_PageCnt2 = Ary_TestPageCnt(Enm_PrintTest.Tab_Harm_Test2)
+        End If
+
+        If Dic_Test2 Is Nothing Then Dic_Test2 = New Dictionary(Of String, String())
+
+        ' 試験なし
+        If Dic_Test1.Count = 0 AndAlso Dic_Test2.Count = 0 Then
+            Usc_Name.Visible = False
+            Exit Sub
+        End If
+
+        Usc_Name.Visible = True
+        Int_DspNo = Int_DspNo + 1
+        Usc_Name.Lbl_No.Text = Int_DspNo.ToString & "."
+
+        ' 試験1
+        Usc_Name.Pnl_Pnl1.Visible = (Dic_Test1.Count > 0)
+        If Dic_Test1.Count > 0 Then
+            Usc_Name.Judgment1 = DspSectionTyp1_Test(Dic_Test1, Usc_Name.Lbl_Value1, Usc_Name.Lbl_Page1, Usc_Name.Chr_Chr1, Usc_Name.Pic_Pic1, Int_DspPageNo)
+            Int_DspPageNo = Int_DspPageNo + Int_PageCnt1
+        End If
+
+        ' 試験2
+        Usc_Name.Pnl_Pnl2.Visible = (Dic_Test2.Count > 0)
+        If Dic_Test2.Count > 0 Then
+            Usc_Name.Judgment2 = DspSectionTyp1_Test(Dic_Test2, Usc_Name.Lbl_Value2, Usc_Name.Lbl_Page2, Usc_Name.Chr_Chr2, Usc_Name.Pic_Pic2, Int_DspPageNo)
+            Int_DspPageNo = Int_DspPageNo + Int_PageCnt2
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' 区間試験1件の表示(値・頁・グラフ)
+    ''' </summary>
+    ''' <returns>判定(Usc_EN_Interval.Judgment_Pass/Fail/none)</returns>
+    Private Function DspSectionTyp1_Test(ByVal Dic_Test As Dictionary(Of String, String()), _
+                                         ByVal Lbl_Value As Label, _
+                                         ByVal Lbl_Page As Label, _
+                                         ByVal Chr_Chart As System.Windows.Forms.DataVisualization.Charting.Chart, _
+                                         ByVal Pic_Img As PictureBox, _
+                                         ByVal Int_DspPageNo As Integer) As Integer
+        Dim Arr_Work() As String = New String() {}
+        Dim Wrk_ChrInf As Sct_ChrInf
+        Dim Str_Value As String = ""
+
+        ' 範囲内の割合(相ごと、%)
+        If Dic_Test.ContainsKey(CONST_STR_SEC_VALUE) Then
+            Arr_Work = Dic_Test(CONST_STR_SEC_VALUE)
+        End If
+        Wrk_ChrInf.Obj_Chart = Chr_Chart
+        Wrk_ChrInf.Str_ChartAreas = Chr_Chart.ChartAreas(0).Name
+        Wrk_ChrInf.Str_Series = Chr_Chart.Series(0).Name
+        Wrk_ChrInf.Int_PointCnt = Arr_Work.Length
+        Wrk_ChrInf.Bol_YttlON = True
+        ReDim Wrk_ChrInf.Dbl_Points(Arr_Work.Length - 1)
+        ReDim Wrk_ChrInf.Str_Xttls(Arr_Work.Length - 1)
+        For Idx As Integer = 0 To Arr_Work.Length - 1
+            If Arr_Work.Length = 1 Then
+                Wrk_ChrInf.Str_Xttls(Idx) = ""
+            Else
+                Wrk_ChrInf.Str_Xttls(Idx) = "V" & (Idx + 1).ToString
+            End If
+            If Not Utl_TryParseDouble(Arr_Work(Idx), Wrk_ChrInf.Dbl_Points(Idx)) Then
+                Wrk_ChrInf.Dbl_Points(Idx) = 0
+            End If
+            If Str_Value <> "" Then Str_Value = Str_Value & " / "
+            Str_Value = Str_Value & (Wrk_ChrInf.Str_Xttls(Idx) & " " & Utl_LocalizeDecSepa(Arr_Work(Idx)) & " %").Trim
+        Next
+        Lbl_Value.Text = Str_Value
+
+        ' 要求値(%)
+        Wrk_ChrInf.Dbl_Request = 0
+        If Dic_Test.ContainsKey(CONST_STR_SEC_REQUEST) Then
+            Utl_TryParseDouble(Dic_Test(CONST_STR_SEC_REQUEST)(0), Wrk_ChrInf.Dbl_Request)
+        End If
+        DspChart(Wrk_ChrInf)
+
+        ' 印刷用イメージ
+        Dim Bmp_Chart As New Bitmap(Chr_Chart.Width, Chr_Chart.Height)
+        Chr_Chart.DrawToBitmap(Bmp_Chart, New Rectangle(0, 0, Chr_Chart.Width, Chr_Chart.Height))
+        Pic_Img.Image = Bmp_Chart
+
+        ' 詳細の頁(1頁目は一覧)
+        Lbl_Page.Text = "P." & (Int_DspPageNo + 2).ToString
+
+        Return DspJudgment(Dic_Test)
+    End Function
+
+    ''' <summary>
+    ''' 判定(RESULTキー)をUsc_EN_*の判定値へ
+    ''' </summary>
+    Private Function DspJudgment(ByVal Dic_Test As Dictionary(Of String, String())) As Integer
+        If Not Dic_Test.ContainsKey(Str_Key_Result) Then
+            Return Usc_EN_Interval.Judgment_none
+        End If
+        If Dic_Test(Str_Key_Result)(0) = Str_Res_OK Then
+            Return Usc_EN_Interval.Judgment_Pass
+        End If
+        Return Usc_EN_Interval.Judgment_Fail
+    End Function
+
+    ''' <summary>
+    ''' 範囲内の割合の棒グラフ(要求値の線つき)
+    ''' </summary>
+    Private Sub DspChart(ByVal Arg_ChrInf As Sct_ChrInf)
+        Dim Stl_Request As New System.Windows.Forms.DataVisualization.Charting.StripLine
+
+        With Arg_ChrInf.Obj_Chart
+            .Legends(0).Enabled = False
+            .Series(Arg_ChrInf.Str_Series).Points.Clear()
+            .Series(Arg_ChrInf.Str_Series).ChartType = DataVisualization.Charting.SeriesChartType.Column
+            .Series(Arg_ChrInf.Str_Series).Color = ColorTranslator.FromHtml("0x" & Str_Color_Freq1)
+            For Idx As Integer = 0 To Arg_ChrInf.Int_PointCnt - 1
+                .Series(Arg_ChrInf.Str_Series).Points.AddXY(Idx + 1, Arg_ChrInf.Dbl_Points(Idx))
+                .Series(Arg_ChrInf.Str_Series).Points(Idx).AxisLabel = Arg_ChrInf.Str_Xttls(Idx)
+            Next
+            With .ChartAreas(Arg_ChrInf.Str_ChartAreas)
+                .AxisY.Minimum = 0
+                .AxisY.Maximum = 100
+                .AxisY.LabelStyle.Enabled = Arg_ChrInf.Bol_YttlON
+                .AxisY.MajorGrid.LineDashStyle = DataVisualization.Charting.ChartDashStyle.Dash
+                .AxisX.MajorGrid.Enabled = False
+                If .AxisY.StripLines.Count > 0 Then
+                    .AxisY.StripLines.RemoveAt(0)
+                End If
+                ' 要求値の線
+                Stl_Request.Interval = 0
+                Stl_Request.IntervalOffset = Arg_ChrInf.Dbl_Request
+                Stl_Request.StripWidth = 0.3
+                Stl_Request.BackColor = Color.Red
+                Stl_Request.BorderColor = Color.Red
+                .AxisY.StripLines.Add(Stl_Request)
+            End With
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' 事象試験項目(瞬時電圧上昇・低下・停電)の表示処理
+    ''' </summary>
+    ''' <param name="Usc_Name">表示先の項目</param>
+    ''' <param name="Int_DspNo">項目番号(表示した項目ごとに1進む)</param>
+    ''' <param name="Int_DspPageNo">詳細ページ数の累計(項目の頁は累計+2、1頁目は一覧)</param>
+    Private Sub DspSectionTyp2(ByVal Usc_Name As Usc_EN_Event, _
+                               ByRef Int_DspNo As Integer, _
+                               ByRef Int_DspPageNo As Integer)
+        Dim Dic_Test As Dictionary(Of String, String()) = Dic_Prv_Swell1
+        Dim Int_PageCnt As Integer = Ary_TestPageCnt(Enm_PrintTest.Tab_Swell_Test)
+        Dim Lbl_DataTtl() As Label = {Usc_Name.Lbl_DataTtl1, Usc_Name.Lbl_DataTtl2, Usc_Name.Lbl_DataTtl3}
+        Dim Lbl_Count() As Label = {Usc_Name.Lbl_Count1, Usc_Name.Lbl_Count2, Usc_Name.Lbl_Count3}
+        Dim Lbl_Value() As Label = {Usc_Name.Lbl_Value1, Usc_Name.Lbl_Value2, Usc_Name.Lbl_Value3}
+        Dim Lbl_ValueUnit() As Label = {Usc_Name.Lbl_ValueUnit1, Usc_Name.Lbl_ValueUnit2, Usc_Name.Lbl_ValueUnit3}
+        Dim Lbl_Kikan() As Label = {Usc_Name.Lbl_Kikan1, Usc_Name.Lbl_Kikan2, Usc_Name.Lbl_Kikan3}
+        Dim Lbl_KikanUnit() As Label = {Usc_Name.Lbl_KikanUnit1, Usc_Name.Lbl_KikanUnit2, Usc_Name.Lbl_KikanUnit3}
+
+        If Usc_Name Is Usc_EN_Dip Then
+            Dic_Test = Dic_Prv_Dip1
+            Int_PageCnt = Ary_TestPageCnt(Enm_PrintTest.Tab_Dip_Test)
+        ElseIf Usc_Name Is Usc_EN_Int Then
+            Dic_Test = Dic_Prv_Int1
+            Int_PageCnt = Ary_TestPageCnt(Enm_PrintTest.Tab_Int_Test)
+        End If
+
+        ' 試験なし
+        If Dic_Test.Count = 0 Then
+            Usc_Name.Visible = False
+            Exit Sub
+        End If
+
+        Int_DspNo = Int_DspNo + 1
+        Usc_Name.Lbl_No.Text = Int_DspNo.ToString & "."
+
+        ' 相ごとの件数・最大(最小)値(%)・最長継続時間(s)
+        For Idx As Integer = 0 To 2
+            Lbl_DataTtl(Idx).Text = "V" & (Idx + 1).ToString
+            Lbl_Count(Idx).Text = DspSectionTyp2_Value(Dic_Test, CONST_STR_SEC_COUNT, Idx)
+            Lbl_Value(Idx).Text = DspSectionTyp2_Value(Dic_Test, CONST_STR_SEC_VALUE, Idx)
+            Lbl_ValueUnit(Idx).Text = "%"
+            Lbl_Kikan(Idx).Text = DspSectionTyp2_Value(Dic_Test, CONST_STR_SEC_TIME, Idx)
+            Lbl_KikanUnit(Idx).Text = My.Resources.Str_Sec.Trim
+        Next
+
+        Usc_Name.Lbl_Page.Text = "P." & (Int_DspPageNo + 2).ToString
+        Int_DspPageNo = Int_DspPageNo + Int_PageCnt
+
+        Usc_Name.Judgment = DspJudgment(Dic_Test)
+
+    End Sub
+
+    ''' <summary>
+    ''' 事象試験の相の値(ないときは"-")
+    ''' </summary>
+    Private Function DspSectionTyp2_Value(ByVal Dic_Test As Dictionary(Of String, String()), ByVal Str_Key As String, ByVal Idx As Integer) As String
+        If Dic_Test.ContainsKey(Str_Key) AndAlso Dic_Test(Str_Key).Length > Idx Then
+            Return Utl_LocalizeDecSepa(Dic_Test(Str_Key)(Idx))
+        End If
+        Return "-"
+    End Function
 #End Region
 End Class

@@ -211,8 +211,11 @@ Partial Public Class Frm_FSENMAIN
         ' 6.
         Int_AllPageCount = Int_AllPageCount + 1
         Dim Str_FileName As String = Str_ENPath & CONST_STR_DATA_FILE
-        Call GetEnDat(Str_FileName) 'データファイル読込
-        Call DspEnDat() 'リスト上部の表示
+        ' Before the first evaluation (Tsb_DisplayEdit) there is no data file yet.
+        If File.Exists(Str_FileName) Then
+            Call GetEnDat(Str_FileName) 'データファイル読込
+            Call DspEnDat() 'リスト上部の表示
+        End If
         ' Chart widths are set only when the tab control is at least 780 wide; when it is
         ' narrower, they keep their current widths.
         If Tbc_Test_Detail.Width >= 780 Then
@@ -365,7 +368,7 @@ Partial Public Class Frm_FSENMAIN
 
     End Sub
 
-    Private Sub Tsb_DisplayEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tsb_DisplayEdit.Click
+    Private Sub Tsb_DisplayEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tsb_DisplayEdit.Click, Tmi_Edit_Menu_Report_Parameter.Click
 
         Dim _ProcMode As Boolean = False
         Dim curr_cursor As System.Windows.Forms.Cursor

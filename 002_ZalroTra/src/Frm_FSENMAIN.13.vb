@@ -11,6 +11,78 @@ Partial Public Class Frm_FSENMAIN
 #Region "Valiable"
     Public Str_ENPath As String = String.Empty
     ''' <summary>
+    ''' The data set the results belong to; set by the opener with Str_ENPath (its folder).
+    ''' </summary>
+    Public MeasureData As Frm_FSDMMAIN.Struct_MeasureData
+    ''' <summary>
+    ''' Result files of AMP2en.exe, appended to Str_ENPath (the data set folder).
+    ''' </summary>
+    Private ReadOnly Str_FilePath_Freq1 As String = System.IO.Path.DirectorySeparatorChar & "en_freq1.txt"
+    Private ReadOnly Str_FilePath_Freq2 As String = System.IO.Path.DirectorySeparatorChar & "en_freq2.txt"
+    Private ReadOnly Str_FilePath_Volt1 As String = System.IO.Path.DirectorySeparatorChar & "en_volt1.txt"
+    Private ReadOnly Str_FilePath_Volt2 As String = System.IO.Path.DirectorySeparatorChar & "en_volt2.txt"
+    Private ReadOnly Str_FilePath_Flicker As String = System.IO.Path.DirectorySeparatorChar & "en_flicker.txt"
+    Private ReadOnly Str_FilePath_Vunb As String = System.IO.Path.DirectorySeparatorChar & "en_vunb.txt"
+    Private ReadOnly Str_FilePath_Harm1 As String = System.IO.Path.DirectorySeparatorChar & "en_harm1.txt"
+    Private ReadOnly Str_FilePath_Harm2 As String = System.IO.Path.DirectorySeparatorChar & "en_harm2.txt"
+    Private ReadOnly Str_FilePath_Swell As String = System.IO.Path.DirectorySeparatorChar & "en_swell.txt"
+    Private ReadOnly Str_FilePath_Dip As String = System.IO.Path.DirectorySeparatorChar & "en_dip.txt"
+    Private ReadOnly Str_FilePath_Int As String = System.IO.Path.DirectorySeparatorChar & "en_int.txt"
+    Private ReadOnly Str_FilePath_Freq_Trend As String = System.IO.Path.DirectorySeparatorChar & "en_freq.plt"
+    Private ReadOnly Str_FilePath_Volt_Trend As String = System.IO.Path.DirectorySeparatorChar & "en_volt.plt"
+    Private ReadOnly Str_FilePath_Flick_Trend As String = System.IO.Path.DirectorySeparatorChar & "en_flicker.plt"
+    Private ReadOnly Str_FilePath_Vunb_Trend As String = System.IO.Path.DirectorySeparatorChar & "en_vunb.plt"
+    Private ReadOnly Str_FilePath_Thdv_Trend As String = System.IO.Path.DirectorySeparatorChar & "en_thdv.plt"
+    Private ReadOnly CONST_STR_DATA_FILE As String = System.IO.Path.DirectorySeparatorChar & "en_data.txt"
+    ''' <summary>
+    ''' Trend table names and the gap mark of the trend files.
+    ''' </summary>
+    Private Const Str_TestName_Freq_Trend As String = "FreqTrend"
+    Private Const Str_TestName_Volt_Trend As String = "VoltTrend"
+    Private Const Str_TestName_Flick_Trend As String = "FlickerTrend"
+    Private Const Str_TestName_VUnb_Trend As String = "VUnbTrend"
+    Private Const Str_TestName_Harm_Trend As String = "HarmTrend"
+    Private Const Str_TestName_Harm2 As String = "HarmTest2"
+    Private Const Str_PLT_Bar As String = "-"
+    Private Const Str_Res_NG As String = "NG"
+    Private Const Str_Unit_Hz As String = "Hz"
+    Private Const Str_Unit_Plt As String = "Plt"
+    Private Const Str_Unit_Percent As String = "\%"
+    Private Ary_Data() As String
+    ''' <summary>
+    ''' Tab page names, the same as the Enm_PrintTest members.
+    ''' </summary>
+    Private Const Str_Tab_Freq1 As String = "Tab_Freq_Test1"
+    Private Const Str_Tab_Freq2 As String = "Tab_Freq_Test2"
+    Private Const Str_Tab_Volt1 As String = "Tab_Volt_Test1"
+    Private Const Str_Tab_Volt2 As String = "Tab_Volt_Test2"
+    Private Const Str_Tab_Flick As String = "Tab_Flick_Test"
+    Private Const Str_Tab_Vunb As String = "Tab_Vunb_Test"
+    Private Const Str_Tab_Harm1 As String = "Tab_Harm_Test1"
+    Private Const Str_Tab_Harm2 As String = "Tab_Harm_Test2"
+    Private Const Str_Tab_Swell As String = "Tab_Swell_Test"
+    Private Const Str_Tab_Dip As String = "Tab_Dip_Test"
+    Private Const Str_Tab_Int As String = "Tab_Int_Test"
+    ''' <summary>
+    ''' Printed tabs, their page counts and all pages (the summary page included).
+    ''' </summary>
+    Private Ary_TabName() As String = New String() {}
+    Private Ary_DspReoprtPage_Cnt() As Integer = New Integer() {}
+    Private Int_AllPageCount As Integer = 1
+    Private Const CONST_PRT_PAGE_MAX As Integer = 999
+    Private Prv_LstPrt_Current_Pac As Integer = 1
+    Private Prv_LstPrt_Row_Sta As Integer = 1
+    ''' <summary>
+    ''' Sizes of the summary item control as designed (Fnc_GetRepInitSize).
+    ''' </summary>
+    Private Int_Prv_Pnl_Height As Integer
+    Private Int_Prv_Pnl1_Height As Integer
+    Private Int_Prv_Pnl2_Height As Integer
+    Private Int_Prv_Chr1_Height As Integer
+    Private Int_Prv_Chr2_Height As Integer
+    Private Int_Prv_Flp_Height As Integer
+    Private Int_Prv_FC_Interval As Integer
+    ''' <summary>
     ''' These are the section names for the normal tests. The event form below replaces [DATA] with
     ''' one section per phase, [V1] to [V3].
     ''' </summary>
@@ -85,6 +157,49 @@ Partial Public Class Frm_FSENMAIN
 #End Region
 
     Private Const CONST_STR_SEC_RESULT As String = "RESULT"
+    ''' <summary>
+    ''' Sections and [INFO] keys of the EN data file (CONST_STR_DATA_FILE).
+    ''' </summary>
+    Private Const CONST_STR_SEC_INFO As String = "[INFO]"
+    Private Const CONST_STR_SEC_FREQ1 As String = "[FREQ1]"
+    Private Const CONST_STR_SEC_FREQ2 As String = "[FREQ2]"
+    Private Const CONST_STR_SEC_VOLT1 As String = "[VOLT1]"
+    Private Const CONST_STR_SEC_VOLT2 As String = "[VOLT2]"
+    Private Const CONST_STR_SEC_FLICKER1 As String = "[FLICKER1]"
+    Private Const CONST_STR_SEC_VUNB1 As String = "[VUNB1]"
+    Private Const CONST_STR_SEC_HARM1 As String = "[HARM1]"
+    Private Const CONST_STR_SEC_HARM2 As String = "[HARM2]"
+    Private Const CONST_STR_SEC_SWELL1 As String = "[SWELL1]"
+    Private Const CONST_STR_SEC_DIP1 As String = "[DIP1]"
+    Private Const CONST_STR_SEC_INT1 As String = "[INT1]"
+    Private Const CONST_STR_SEC_SITE As String = "SITE"
+    Private Const CONST_STR_SEC_OPERATOR As String = "OPERATOR"
+    Private Const CONST_STR_SEC_NOTES As String = "NOTES"
+    Private Const CONST_STR_SEC_TERGET As String = "TARGET"
+    Private Const CONST_STR_SEC_PERIOD_INTERVAL As String = "INTERVAL"
+    Private Const CONST_STR_SEC_PERIOD_EVENT As String = "EVENT"
+    Private Const CONST_STR_SEC_WITHEVENT As String = "WITHEVENT"
+    Private Const CONST_STR_SEC_INP As String = "INP"
+    Private Const CONST_STR_SEC_INH As String = "INH"
+    Private Const CONST_STR_SEC_EVT As String = "EVT"
+    Private Const CONST_STR_SEC_WIRING As String = "WIRING"
+    Private Const CONST_STR_SEC_FREQ As String = "FREQ"
+    Private Const CONST_STR_SEC_VOLT As String = "VOLT"
+    Private Const CONST_STR_SEC_THD As String = "THD"
+    Private Const CONST_STR_SEC_HIS As String = "HYSTERESIS"
+    Private Const CONST_STR_SEC_SWELL As String = "SWELL"
+    Private Const CONST_STR_SEC_DIP As String = "DIP"
+    Private Const CONST_STR_SEC_INT As String = "INTERRUPTION"
+    Private Const CONST_STR_SEC_EN As String = "EN"
+    Private Const CONST_STR_SEC_JUDGMENT As String = "JUDGMENT"
+    ''' <summary>
+    ''' Keys of a test section of the EN data file: share within limits (or counts) per phase and
+    ''' the required share.
+    ''' </summary>
+    Private Const CONST_STR_SEC_VALUE As String = "VALUE"
+    Private Const CONST_STR_SEC_REQUEST As String = "REQUEST"
+    Private Const CONST_STR_SEC_COUNT As String = "COUNT"
+    Private Const CONST_STR_SEC_TIME As String = "TIME"
     Public Str_Glb_EnDatFolder As String = String.Empty
     Private Dic_Prv_Info As New Dictionary(Of String, String())
     Private Dic_Prv_Freq1 As New Dictionary(Of String, String())

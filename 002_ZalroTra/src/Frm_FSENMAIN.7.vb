@@ -450,4 +450,216 @@ Partial Public Class Frm_FSENMAIN
 
         End If
     End Sub
+    ''' <summary>
+    ''' 一覧(1頁目) 測定情報の印刷
+    ''' </summary>
+    ''' <param name="e">印刷イベント</param>
+    ''' <param name="Arg_PrintInf">行の高さ・本文フォント</param>
+    ''' <param name="Sng_Top_Page">印刷位置(測定情報の下へ進む)</param>
+    ''' <remarks>表示中の測定情報ラベルを画面と同じ並びで印刷する(タイトル・判定は印刷済み)</remarks>
+    Private Sub PrDoc_List_PrintInfo(ByVal e As System.Drawing.Printing.PrintPageEventArgs, _
+                                     ByVal Arg_PrintInf As Sct_PrtInf, _
+                                     ByRef Sng_Top_Page As Single)
+        Dim Sng_Left As Single = e.MarginBounds.Left
+        Dim Sng_Bottom As Single = 0
+        Dim Sng_Y As Single
+        Dim Int_Top As Integer = Integer.MaxValue
+
+        ' 一番上のラベル(タイトル以外)を基準にする
+        For Each Ctl As Control In Pnl_Info.Controls
+            If TypeOf Ctl Is Label AndAlso Ctl.Visible AndAlso Ctl IsNot Lbl_Title AndAlso Ctl IsNot Lbl_Judgment Then
+                Int_Top = Math.Min(Int_Top, Ctl.Top)
+            End If
+        Next
+        If Int_Top = Integer.MaxValue Then Exit Sub
+
+        Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height / 2
+        For Each Ctl As Control In Pnl_Info.Controls
+            If TypeOf Ctl Is Label AndAlso Ctl.Visible AndAlso Ctl IsNot Lbl_Title AndAlso Ctl IsNot Lbl_Judgment Then
+                Sng_Y = Sng_Top_Page + (Ctl.Top - Int_Top)
+                Using Brs As New SolidBrush(Ctl.ForeColor)
+                    e.Graphics.DrawString(Ctl.Text, Arg_PrintInf.PrtFont_Body, Brs, Sng_Left + Ctl.Left, Sng_Y)
+                End Using
+                Sng_Bottom = Math.Max(Sng_Bottom, Sng_Y + Arg_PrintInf.Sng_Item_Height)
+            End If
+        Next
+
+        Sng_Top_Page = Sng_Bottom + Arg_PrintInf.Sng_Item_Height
+        ' 区切り線
+        e.Graphics.DrawLine(New Pen(Color.Black, 1), Sng_Left, Sng_Top_Page, e.MarginBounds.Right, Sng_Top_Page)
+        Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height
+
+    End Sub
+
+    ''' <summary>
+    ''' 一覧(1頁目) 区間試験項目の印刷
+    ''' </summary>
+    ''' <param name="e">印刷イベント</param>
+    ''' <param name="Arg_PrintInf">行の高さ・本文フォント</param>
+    ''' <param name="Sng_Top_Page">印刷位置(項目の下へ進む)</param>
+    ''' <param name="Usc_Name">印刷する項目</param>
+    Private Sub PrDoc_List_Print(ByVal e As System.Drawing.Printing.PrintPageEventArgs, _
+                                 ByVal Arg_PrintInf As Sct_PrtInf, _
+                                 ByRef Sng_Top_Page As Single, _
+                                 ByVal Usc_Name As Usc_EN_Interval)
+        Dim Wrk_Ctrl As Sct_PrtCtrlTyp1
+
+        With Wrk_Ctrl
+            .Bol_Visible = Usc_Name.Visible
+            .Str_No = Usc_Name.Lbl_No.Text
+            .Str_Ttl = Usc_Name.Lbl_Ttl.Text
+            .Bol_Visible1 = Usc_Name.Pnl_Pnl1.Visible
+            .Str_Hantei1 = Usc_Name.Lbl_Hantei1.Text
+            .Str_Value1 = Usc_Name.Lbl_Value1.Text
+            .Bol_PageVisible1 = Usc_Name.Lbl_Page1.Visible
+            .Str_Page1 = Usc_Name.Lbl_Page1.Text
+            .Chr_Chr1 = Usc_Name.Chr_Chr1
+            .Pic_Pic1 = Usc_Name.Pic_Pic1
+            .Bol_Visible2 = Usc_Name.Pnl_Pnl2.Visible
+            .Str_Hantei2 = Usc_Name.Lbl_Hantei2.Text
+            .Str_Value2 = Usc_Name.Lbl_Value2.Text
+            .Bol_PageVisible2 = Usc_Name.Lbl_Page2.Visible
+            .Str_Page2 = Usc_Name.Lbl_Page2.Text
+            .Chr_Chr2 = Usc_Name.Chr_Chr2
+            .Pic_Pic2 = Usc_Name.Pic_Pic2
+            .Lbl_Judgment1 = Usc_Name.Lbl_Judgment1
+            .Lbl_Judgment2 = Usc_Name.Lbl_Judgment2
+        End With
+
+        If Not Wrk_Ctrl.Bol_Visible Then Exit Sub
+
+        Dim Sng_Left As Single = e.MarginBounds.Left
+        Dim Fnt_Bold As New Font(Arg_PrintInf.PrtFont_Body, FontStyle.Bold)
+
+        ' 項目番号・見出し
+        Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height
+        e.Graphics.DrawString(Wrk_Ctrl.Str_No, Fnt_Bold, Brushes.Black, Sng_Left, Sng_Top_Page)
+        e.Graphics.DrawString(Wrk_Ctrl.Str_Ttl, Fnt_Bold, Brushes.Black, Sng_Left + 25, Sng_Top_Page)
+        Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height
+
+        If Wrk_Ctrl.Bol_Visible1 Then
+            PrDoc_List_Print_Row(e, Arg_PrintInf, Sng_Top_Page, Wrk_Ctrl.Str_Hantei1, Wrk_Ctrl.Lbl_Judgment1, Wrk_Ctrl.Str_Value1, Wrk_Ctrl.Bol_PageVisible1, Wrk_Ctrl.Str_Page1, Wrk_Ctrl.Pic_Pic1)
+        End If
+        If Wrk_Ctrl.Bol_Visible2 Then
+            PrDoc_List_Print_Row(e, Arg_PrintInf, Sng_Top_Page, Wrk_Ctrl.Str_Hantei2, Wrk_Ctrl.Lbl_Judgment2, Wrk_Ctrl.Str_Value2, Wrk_Ctrl.Bol_PageVisible2, Wrk_Ctrl.Str_Page2, Wrk_Ctrl.Pic_Pic2)
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' 区間試験項目の1試験(判定・値・頁・グラフ)の印刷
+    ''' </summary>
+    Private Sub PrDoc_List_Print_Row(ByVal e As System.Drawing.Printing.PrintPageEventArgs, _
+                                     ByVal Arg_PrintInf As Sct_PrtInf, _
+                                     ByRef Sng_Top_Page As Single, _
+                                     ByVal Str_Hantei As String, _
+                                     ByVal Lbl_Judge As Label, _
+                                     ByVal Str_Value As String, _
+                                     ByVal Bol_PageVisible As Boolean, _
+                                     ByVal Str_Page As String, _
+                                     ByVal Pic_Img As PictureBox)
+        Dim Sng_Left As Single = e.MarginBounds.Left + 25
+        Dim Sng_Right As Single = e.MarginBounds.Right
+        Dim Sng_ImgHeight As Single = Arg_PrintInf.Sng_Item_Height * 3
+        Dim Sng_ImgWidth As Single
+
+        e.Graphics.DrawString(Str_Hantei, Arg_PrintInf.PrtFont_Body, Brushes.Black, Sng_Left, Sng_Top_Page)
+        If Lbl_Judge IsNot Nothing Then
+            Using Brs As New SolidBrush(Lbl_Judge.ForeColor)
+                e.Graphics.DrawString(Lbl_Judge.Text, New Font(Arg_PrintInf.PrtFont_Body, FontStyle.Bold), Brs, Sng_Left + 110, Sng_Top_Page)
+            End Using
+        End If
+        e.Graphics.DrawString(Str_Value, Arg_PrintInf.PrtFont_Body, Brushes.Black, Sng_Left, Sng_Top_Page + Arg_PrintInf.Sng_Item_Height)
+        If Bol_PageVisible Then
+            e.Graphics.DrawString(Str_Page, Arg_PrintInf.PrtFont_Body, Brushes.Black, Sng_Right - 40, Sng_Top_Page)
+        End If
+
+        ' グラフ(高さ3行に縮小)
+        If Pic_Img.Image IsNot Nothing Then
+            Sng_ImgWidth = CSng(Pic_Img.Image.Width * Sng_ImgHeight / Math.Max(Pic_Img.Image.Height, 1))
+            Sng_ImgWidth = Math.Min(Sng_ImgWidth, Sng_Right - 50 - (Sng_Left + 200))
+            e.Graphics.DrawImage(Pic_Img.Image, Sng_Left + 200, Sng_Top_Page, Sng_ImgWidth, Sng_ImgHeight)
+        End If
+
+        Sng_Top_Page = Sng_Top_Page + Sng_ImgHeight + 2
+
+    End Sub
+
+    ''' <summary>
+    ''' 一覧(1頁目) 事象試験項目の印刷
+    ''' </summary>
+    ''' <param name="e">印刷イベント</param>
+    ''' <param name="Arg_PrintInf">行の高さ・本文フォント</param>
+    ''' <param name="Sng_Top_Page">印刷位置(項目の下へ進む)</param>
+    ''' <param name="Usc_Name">印刷する項目</param>
+    Private Sub PrDoc_List_Print(ByVal e As System.Drawing.Printing.PrintPageEventArgs, _
+                                 ByVal Arg_PrintInf As Sct_PrtInf, _
+                                 ByRef Sng_Top_Page As Single, _
+                                 ByVal Usc_Name As Usc_EN_Event)
+        Dim Wrk_Ctrl As Sct_PrtCtrlTyp2
+
+        With Wrk_Ctrl
+            .Bol_Visible = Usc_Name.Visible
+            .Str_No = Usc_Name.Lbl_No.Text
+            .Str_Ttl = Usc_Name.Lbl_Ttl.Text
+            .Str_CountTtl = Usc_Name.Lbl_CountTtl.Text
+            .Str_ValueTtl = Usc_Name.Lbl_ValueTtl.Text
+            .Str_KikanTtl = Usc_Name.Lbl_KikanTtl.Text
+            .Str_DataTtl1 = Usc_Name.Lbl_DataTtl1.Text
+            .Str_Count1 = Usc_Name.Lbl_Count1.Text
+            .Str_Value1 = Usc_Name.Lbl_Value1.Text
+            .Str_ValueUnit1 = Usc_Name.Lbl_ValueUnit1.Text
+            .Str_Kikan1 = Usc_Name.Lbl_Kikan1.Text
+            .Str_KikanUnit1 = Usc_Name.Lbl_KikanUnit1.Text
+            .Str_DataTtl2 = Usc_Name.Lbl_DataTtl2.Text
+            .Str_Count2 = Usc_Name.Lbl_Count2.Text
+            .Str_Value2 = Usc_Name.Lbl_Value2.Text
+            .Str_ValueUnit2 = Usc_Name.Lbl_ValueUnit2.Text
+            .Str_Kikan2 = Usc_Name.Lbl_Kikan2.Text
+            .Str_KikanUnit2 = Usc_Name.Lbl_KikanUnit2.Text
+            .Str_DataTtl3 = Usc_Name.Lbl_DataTtl3.Text
+            .Str_Count3 = Usc_Name.Lbl_Count3.Text
+            .Str_Value3 = Usc_Name.Lbl_Value3.Text
+            .Str_ValueUnit3 = Usc_Name.Lbl_ValueUnit3.Text
+            .Str_Kikan3 = Usc_Name.Lbl_Kikan3.Text
+            .Str_KikanUnit3 = Usc_Name.Lbl_KikanUnit3.Text
+            .Str_Page = Usc_Name.Lbl_Page.Text
+            .Lbl_Judgment = Usc_Name.Lbl_Judgment
+        End With
+
+        If Not Wrk_Ctrl.Bol_Visible Then Exit Sub
+
+        Dim Sng_Left As Single = e.MarginBounds.Left
+        Dim Sng_Right As Single = e.MarginBounds.Right
+        Dim Fnt_Bold As New Font(Arg_PrintInf.PrtFont_Body, FontStyle.Bold)
+        Dim Sf_Right As New StringFormat
+        Dim Sng_Col() As Single = {Sng_Left + 25, Sng_Left + 200, Sng_Left + 380, Sng_Left + 560}
+        Sf_Right.Alignment = StringAlignment.Far
+
+        ' 項目番号・見出し・判定・頁
+        Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height
+        e.Graphics.DrawString(Wrk_Ctrl.Str_No, Fnt_Bold, Brushes.Black, Sng_Left, Sng_Top_Page)
+        e.Graphics.DrawString(Wrk_Ctrl.Str_Ttl, Fnt_Bold, Brushes.Black, Sng_Left + 25, Sng_Top_Page)
+        If Wrk_Ctrl.Lbl_Judgment IsNot Nothing Then
+            Using Brs As New SolidBrush(Wrk_Ctrl.Lbl_Judgment.ForeColor)
+                e.Graphics.DrawString(Wrk_Ctrl.Lbl_Judgment.Text, Fnt_Bold, Brs, Sng_Left + 200, Sng_Top_Page)
+            End Using
+        End If
+        e.Graphics.DrawString(Wrk_Ctrl.Str_Page, Arg_PrintInf.PrtFont_Body, Brushes.Black, Sng_Right - 40, Sng_Top_Page)
+        Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height
+
+        ' 表(見出し + 3相)
+        Dim Ary_Line(,) As String = {{"", Wrk_Ctrl.Str_CountTtl, Wrk_Ctrl.Str_ValueTtl, Wrk_Ctrl.Str_KikanTtl}, _
+                                     {Wrk_Ctrl.Str_DataTtl1, Wrk_Ctrl.Str_Count1, Wrk_Ctrl.Str_Value1 & " " & Wrk_Ctrl.Str_ValueUnit1, Wrk_Ctrl.Str_Kikan1 & " " & Wrk_Ctrl.Str_KikanUnit1}, _
+                                     {Wrk_Ctrl.Str_DataTtl2, Wrk_Ctrl.Str_Count2, Wrk_Ctrl.Str_Value2 & " " & Wrk_Ctrl.Str_ValueUnit2, Wrk_Ctrl.Str_Kikan2 & " " & Wrk_Ctrl.Str_KikanUnit2}, _
+                                     {Wrk_Ctrl.Str_DataTtl3, Wrk_Ctrl.Str_Count3, Wrk_Ctrl.Str_Value3 & " " & Wrk_Ctrl.Str_ValueUnit3, Wrk_Ctrl.Str_Kikan3 & " " & Wrk_Ctrl.Str_KikanUnit3}}
+        For Idx_Row As Integer = 0 To 3
+            e.Graphics.DrawString(Ary_Line(Idx_Row, 0), Arg_PrintInf.PrtFont_Body, Brushes.Black, Sng_Col(0), Sng_Top_Page)
+            For Idx_Col As Integer = 1 To 3
+                e.Graphics.DrawString(Ary_Line(Idx_Row, Idx_Col), Arg_PrintInf.PrtFont_Body, Brushes.Black, Sng_Col(Idx_Col), Sng_Top_Page, Sf_Right)
+            Next
+            Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height
+        Next
+
+    End Sub
 End Class

@@ -632,4 +632,128 @@ Partial Public Class Frm_FSEVMAIN
 
     End Sub
 
+#Region "フルスケール表示"
+    Private Sub Tsb_DisplayFullScale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tsb_DisplayFullScale.Click
+        Call Tsb_DisplayFullScale_Click(sender, e, False)
+    End Sub
+
+    ''' <summary>
+    ''' 電力データを縮小(full scale)し、イベント発生状況と共にフルスケール画面に表示する
+    ''' </summary>
+    ''' <param name="Arg_Init">True: 起動時の表示 (MDI親の有効/無効は呼び出し元が行う)</param>
+    Private Sub Tsb_DisplayFullScale_Click(ByVal sender As System.Object, ByVal e As System.EventArgs, ByVal Arg_Init As Boolean)
+        Dim Process_Result As Integer
+        Dim SystemPath As New System.Text.StringBuilder(Com6315.Env.PathApplication)
+        Dim PackFileName As System.Text.StringBuilder
+        Dim FullScalName As System.Text.StringBuilder
+        Dim NewFrm_FSFSEVMAIN As Frm_FSFSEVMAIN
+
+        If Ary_DataFile.Length <= 0 OrElse Ary_DataFile(0).Status = False Then Exit Sub
+
+        If Not Arg_Init Then
+            MdiParent.Enabled = False
+        End If
+
+        NewFrm_FSFSEVMAIN = Me.Instance_Frm_FSFSEVMAIN
+        NewFrm_FSFSEVMAIN.MdiParent = Me.MdiParent
+        ' RunMode empties the full-scale form's arrays, so it is set before the files are added.
+        NewFrm_FSFSEVMAIN.RunMode = RunMode
+
+        '電力データ(0番目)を縮小する
+        PackFileName = New System.Text.StringBuilder(Ary_DataFile(0).FileName)
+        FullScalName = New System.Text.StringBuilder(Path.ChangeExtension(Ary_DataFile(0).FileName, "cas"))
+        Process_Result = NormalDataPack(SystemPath, PackFileName, Ary_DataFile(0).MeasureData.HeadInfo.START_POS, Ary_DataFile(0).RecSize, GetGraphDataNames(PackFileName.ToString).Length - 1, 500, FullScalName, 0)
+
+        ' 0 is success, 1 a cancel and any other value an error, as in the other viewers.
+        If Process_Result = 0 Then
+            NewFrm_FSFSEVMAIN.AddDataFile(FullScalName.ToString)
+            'イベント発生状況の枠と全イベントデータを渡す
+            NewFrm_FSFSEVMAIN.AddGraphData()
+            NewFrm_FSFSEVMAIN.Ary_EventAllData = Me.Ary_EventAllData
+            NewFrm_FSFSEVMAIN.Show()
+            NewFrm_FSFSEVMAIN.RefreshDisplay()
+        End If
+        NewFrm_FSFSEVMAIN = Nothing
+
+        If Not Arg_Init Then
+            MdiParent.Enabled = True
+        End If
+
+        If Process_Result = 0 Then
+            Tsb_SubGraphSort.PerformClick()
+        ElseIf Process_Result = 1 Then
+            MessageBox.Show(My.Resources.ExecuteCancel, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show(My.Resources.FullScaleError, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' フルスケール画面のカーソル位置へ表示開始位置を移動する
+    ''' </summary>
+    Public Sub MoveDisplay(ByVal Arg_FullScaleCursorPos As Integer, ByVal Arg_FullScaleRecNum As Integer)
+        ' Only file mode follows the full-scale cursor.
+        If RunMode <> 0 Then Exit Sub
+        Dim DisplayStartRecNo As Integer
+        ' The full-scale cursor is mapped proportionally onto the file's records.
+        DisplayStartRecNo = CInt(Ary_DataFile(0).FileRec * (Arg_FullScaleCursorPos / Arg_FullScaleRecNum))
+        If DisplayStartRecNo < Hsc_FileDataRecSta.Minimum Then
+            DisplayStartRecNo = Hsc_FileDataRecSta.Minimum
+        ElseIf DisplayStartRecNo > Hsc_FileDataRecSta.Maximum Then
+            DisplayStartRecNo = Hsc_FileDataRecSta.Maximum
+        End If
+        Hsc_FileDataRecSta.Value = DisplayStartRecNo
+        Usc_EventGraphCell_Value.Btn_CSV.Enabled = False
+        Usc_EventGraphCell_Wave.Btn_CSV.Enabled = False
+        Fnc_DisplayDataFromFile()
+    End Sub
+#End Region
+
+#Region "ページ送り"
+    Private Sub Btn_PageBack_Click(sender As Object, e As EventArgs) Handles Btn_PageBackLarge.Click, Btn_PageBackSmall.Click, Btn_PageForwardLarge.Click, Btn_PageForwardSmall.Click
+        Dim DisplayStartRecNo As Integer
+        ' Large buttons move half a page and small buttons a quarter, clamped to the scroll range.
+        If CType(sender, Control) Is Btn_PageBackLarge Then
+            DisplayStartRecNo = Math.Max(Hsc_FileDataRecSta.Value - PageDataRecNum \ 2, Hsc_FileDataRecSta.Minimum)
+        ElseIf CType(sender, Control) Is Btn_PageBackSmall Then
+            DisplayStartRecNo = Math.Max(Hsc_FileDataRecSta.Value - PageDataRecNum \ 4, Hsc_FileDataRecSta.Minimum)
+        ElseIf CType(sender, Control) Is Btn_PageForwardLarge Then
+            DisplayStartRecNo = Math.Min(Hsc_FileDataRecSta.Value + PageDataRecNum \ 2, Hsc_FileDataRecSta.Maximum)
+        ElseIf CType(sender, Control) Is Btn_PageForwardSmall Then
+            DisplayStartRecNo = Math.Min(Hsc_FileDataRecSta.Value + PageDataRecNum \ 4, Hsc_FileDataRecSta.Maximum)
+        Else
+            DisplayStartRecNo = Hsc_FileDataRecSta.Value
+        End If
+        Hsc_FileDataRecSta.Value = DisplayStartRecNo
+        Usc_EventGraphCell_Value.Btn_CSV.Enabled = False
+        Usc_EventGraphCell_Wave.Btn_CSV.Enabled = False
+        Fnc_DisplayDataFromFile()
+    End Sub
+#End Region
+
+    Private Sub Frm_FSEVMAIN_EnabledChanged(sender As Object, e As EventArgs) Handles Me.EnabledChanged
+        If Me.Enabled Then
+            Me.Cursor = Cursors.Default
+        Else
+            Me.Cursor = Cursors.WaitCursor
+        End If
+    End Sub
+
+    Private Sub Tsb_CheckAll_Click(sender As Object, e As EventArgs) Handles Tsb_CheckAll.Click
+        Usc_GraphMain.SetAllCheck(True)
+    End Sub
+
+    Private Sub Tsb_UncheckAll_Click(sender As Object, e As EventArgs) Handles Tsb_UncheckAll.Click
+        Usc_GraphMain.SetAllCheck(False)
+    End Sub
+
+    Private Sub Usc_GraphMain_ExEventScaleResize() Handles Usc_GraphMain.ExEventScaleResize
+        Application.DoEvents()
+        Call Fnc_DisplayCursor(CursorPos)
+    End Sub
+
+    Private Sub Frm_FSEVMAIN_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Me.WindowState = FormWindowState.Maximized
+    End Sub
+
 End Class

@@ -184,7 +184,7 @@ Partial Public Class Frm_FSEVMAIN
 
                         ' This is the first sample of the previous block, not the one just before
                         ' this block.
-                        Str_BeforeWave = Arg_DataSet.Tables(Int_AddCount).Rows(0).ItemArray.Item(((Int_AddCount2 - 1) * Int_Culling) + Str_BinaryHeader.Length).ToString
+                        Str_BeforeWave = Arg_DataSet.Tables(Int_AddCount).Rows(0).ItemArray(((Int_AddCount2 - 1) * Int_Culling) + Str_BinaryHeader.Length).ToString
 
                     End If
 
@@ -205,7 +205,7 @@ Partial Public Class Frm_FSEVMAIN
                         ReDim Dbl_CullingData(Int_Culling - 1)
 
                         ' This is the sample just after this block, the first of the next block.
-                        Str_AfterWave = Arg_DataSet.Tables(Int_AddCount).Rows(0).ItemArray.Item(((Int_AddCount2 + 1) * Int_Culling) + Str_BinaryHeader.Length).ToString
+                        Str_AfterWave = Arg_DataSet.Tables(Int_AddCount).Rows(0).ItemArray(((Int_AddCount2 + 1) * Int_Culling) + Str_BinaryHeader.Length).ToString
 
                     End If
 
@@ -252,11 +252,11 @@ Partial Public Class Frm_FSEVMAIN
 
                         ' Same rule at the far edge, judged against the first sample of the next
                         ' block. The point moves to three quarters of the way in, index 6 of 8.
-                        ' CInt rounds halves to even, so the exact index depends on the block
-                        ' length.
+                        ' CInt rounds halves to even, so a block of 2 would give index 2; the
+                        ' index is kept on the block's last sample.
                         If Str_AfterWave IsNot Nothing And Dbl_Max < CDbl(Str_AfterWave) Then
 
-                            Int_LenMax_X = CInt(Dbl_CullingData.Length * 3 / 4)
+                            Int_LenMax_X = Math.Min(CInt(Dbl_CullingData.Length * 3 / 4), Dbl_CullingData.Length - 1)
                             Dbl_Max = Dbl_CullingData(Int_LenMax_X)
 
                         End If
@@ -276,7 +276,7 @@ Partial Public Class Frm_FSEVMAIN
 
                         If Str_AfterWave IsNot Nothing And CDbl(Str_AfterWave) < Dbl_Min Then
 
-                            Int_LenMin_X = CInt(Dbl_CullingData.Length * 3 / 4)
+                            Int_LenMin_X = Math.Min(CInt(Dbl_CullingData.Length * 3 / 4), Dbl_CullingData.Length - 1)
                             Dbl_Min = Dbl_CullingData(Int_LenMin_X)
 
                         End If
@@ -701,6 +701,173 @@ Partial Public Class Frm_FSEVMAIN
 
         End With
 
+    End Sub
+
+    ''' <summary>
+    ''' 凡例の最大最小値の表示文字列を作る
+    ''' </summary>
+    Private Function Fnc_ValueChange(ByVal Arg_Value As Double) As String
+        Return AutoUnitFormat(Arg_Value, CONST_FORMAT_GRAPH_NUM)
+    End Function
+
+    ''' <summary>
+    ''' イベント一覧で選んだイベントの値(VAL)と波形(WAV)を読み込んで描画する
+    ''' </summary>
+    Private Sub Dgv_EventType_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Dgv_EventType.CellClick
+        If e.RowIndex < 0 Then Exit Sub
+
+        ' Column 5 holds the event's record number in the VAL/WAV files; -1 means its time was not
+        ' found there, and nothing is drawn.
+        Int_Index = CInt(Dgv_EventType.Rows(e.RowIndex).Cells(Enm_EventListCol.EventIndex).Value)
+        If Int_Index < 0 Then Exit Sub
+
+        Dim Old_Cursor As Cursor = Cursor.Current
+        Cursor.Current = Cursors.WaitCursor
+
+        ' A new event starts with fresh axis limits and with every line shown in its own colour.
+        Dbl_KeepMaxY_Val = Double.MinValue
+        Dbl_KeepMinY_Val = Double.MaxValue
+        Dbl_KeepMaxY2_Val = Double.MinValue
+        Dbl_KeepMinY2_Val = Double.MaxValue
+        Dbl_KeepMaxY_Wav = Double.MinValue
+        Dbl_KeepMinY_Wav = Double.MaxValue
+        Dbl_KeepMaxY2_Wav = Double.MinValue
+        Dbl_KeepMinY2_Wav = Double.MaxValue
+        ReDim Bol_DgrVisible(-1)
+        ReDim Str_RegendColor(-1)
+
+        '値データ
+        Dts_ValueData = Fnc_ReadBinaryData(Ary_DataFile(Enm_Graph.TYPE_EVENT).MeasureData.HeadInfo.VAL_DATA, Int_Index)
+        Call DrawChartValue(Dts_ValueData)
+        Usc_EventGraphCell_Value.Btn_CSV.Enabled = True
+
+        '波形データ
+        Call Fnc_ReadWavData()
+
+        Cursor.Current = Old_Cursor
+    End Sub
+
+    ''' <summary>
+    ''' 選択中のイベント(Int_Index)の波形データを読み込み、全データを描画する
+    ''' </summary>
+    Private Sub Fnc_ReadWavData()
+        Dts_WaveData = Fnc_ReadBinaryData(Ary_DataFile(Enm_Graph.TYPE_EVENT).MeasureData.HeadInfo.WAV_DATA, Int_Index)
+        Call DrawChartWav(Dts_WaveData)
+        Usc_EventGraphCell_Wave.Btn_CSV.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' VAL/WAVファイルから1イベント分のレコードを読み込む
+    ''' </summary>
+    ''' <param name="Arg_DataInfo">ヘッダのVAL-DATA/WAV-DATA (0:ファイル名 1:レコード長)</param>
+    ''' <param name="Arg_Index">レコード番号(0～)</param>
+    ''' <returns>チャンネル毎のテーブル。1行目に Str_BinaryHeader の項目と値が並ぶ</returns>
+    ''' <remarks>ファイル先頭はファイル名(14byte)+改行、レコードはチャンネル毎に
+    ''' ヘッダ(64byte、カンマ区切り)+データ(DATASIZE byte × VALUE CNT)+改行</remarks>
+    Private Function Fnc_ReadBinaryData(ByVal Arg_DataInfo() As String, ByVal Arg_Index As Integer) As DataSet
+        Dim Rt_DataSet As New DataSet
+        Dim Fs As IO.FileStream
+        Dim Byt_Record() As Byte
+        Dim Int_RecSize As Integer = CInt(Arg_DataInfo(1).Replace("'", ""))
+        Dim Int_Pos As Integer = 0
+
+        Fs = New IO.FileStream(Ary_DataFile(Enm_Graph.TYPE_EVENT).MeasureData.FolderName & IO.Path.DirectorySeparatorChar & Arg_DataInfo(0), IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+        Byt_Record = Fnc_BinaryRead(Fs, CONST_FILENAME_LEN + CONST_ENTER_LEN + CLng(Arg_Index) * Int_RecSize, Int_RecSize)
+        Fs.Close()
+
+        Do While Int_Pos + CONST_HEADER_LEN <= Byt_Record.Length
+            Dim Str_Head() As String = System.Text.Encoding.ASCII.GetString(Byt_Record, Int_Pos, CONST_HEADER_LEN).Split(","c)
+            Dim Dbl_Coefficient As Double = Double.Parse(Str_Head(4), Globalization.CultureInfo.InvariantCulture)
+            Dim Int_Size As Integer = CInt(Str_Head(6))
+            Dim Int_Count As Integer = CInt(Str_Head(7))
+            Dim Dtb_Channel As New DataTable(Str_Head(3).Trim)
+            Dim Obj_Item(Str_BinaryHeader.Length + Int_Count - 1) As Object
+
+            For Int_Col As Integer = 0 To Obj_Item.Length - 1
+                If Int_Col < Str_BinaryHeader.Length Then
+                    Dtb_Channel.Columns.Add(Str_BinaryHeader(Int_Col))
+                    Obj_Item(Int_Col) = Str_Head(Int_Col).Trim
+                Else
+                    Dtb_Channel.Columns.Add((Int_Col - Str_BinaryHeader.Length + 1).ToString)
+                    Obj_Item(Int_Col) = (BitConverter.ToInt16(Byt_Record, Int_Pos + CONST_HEADER_LEN + (Int_Col - Str_BinaryHeader.Length) * Int_Size) * Dbl_Coefficient).ToString
+                End If
+            Next
+            Dtb_Channel.Rows.Add(Obj_Item)
+            Rt_DataSet.Tables.Add(Dtb_Channel)
+
+            Int_Pos += CONST_HEADER_LEN + Int_Size * Int_Count + CONST_ENTER_LEN
+        Loop
+
+        Return Rt_DataSet
+    End Function
+
+    ''' <summary>
+    ''' 値(実効値)グラフの描写
+    ''' </summary>
+    Private Sub DrawChartValue(ByRef Arg_DataSet As DataSet)
+        Dim Srs_Series As Series
+        Dim Dbl_AllData As Double()
+        Dim Dbl_Period As Double
+        Dim Str_Color As String
+
+        With Usc_EventGraphCell_Value
+            .Cht_Graph.Visible = True
+            .Cht_Graph.ChartAreas(0).Visible = True
+            .Cht_Graph.Series.Clear()
+            .Dgr_Legend.Rows.Clear()
+
+            For Int_AddCount As Integer = 0 To Arg_DataSet.Tables.Count - 1
+                Srs_Series = New Series
+                Srs_Series.Name = Arg_DataSet.Tables(Int_AddCount).TableName.Trim
+                Srs_Series.ChartType = SeriesChartType.FastLine
+
+                ' Column 5 is the period of one value in ns, shown on the X labels in ms.
+                Dbl_Period = CDbl(Arg_DataSet.Tables(Int_AddCount).Rows(0).Item(5)) / 1000000
+                ReDim Dbl_AllData(Arg_DataSet.Tables(Int_AddCount).Columns.Count - Str_BinaryHeader.Length - 1)
+                For Int_Col As Integer = 0 To Dbl_AllData.Length - 1
+                    Dbl_AllData(Int_Col) = CDbl(Arg_DataSet.Tables(Int_AddCount).Rows(0).Item(Int_Col + Str_BinaryHeader.Length))
+                    Srs_Series.Points.AddXY(Int_Col + 1, Dbl_AllData(Int_Col))
+                    Srs_Series.Points(Int_Col).AxisLabel = ((Int_Col + 1) * Dbl_Period).ToString("#,##0.0") & " " & CONST_UNIT_X_MILLI
+                Next
+                .Cht_Graph.Series.Add(Srs_Series)
+
+                ' V と Aで 左右の軸を分ける
+                If Srs_Series.Name.StartsWith("V") Then
+                    Srs_Series.YAxisType = AxisType.Primary
+                    Dbl_KeepMaxY_Val = Math.Max(Dbl_KeepMaxY_Val, Dbl_AllData.Max)
+                    Dbl_KeepMinY_Val = Math.Min(Dbl_KeepMinY_Val, Dbl_AllData.Min)
+                Else
+                    Srs_Series.YAxisType = AxisType.Secondary
+                    Dbl_KeepMaxY2_Val = Math.Max(Dbl_KeepMaxY2_Val, Dbl_AllData.Max)
+                    Dbl_KeepMinY2_Val = Math.Min(Dbl_KeepMinY2_Val, Dbl_AllData.Min)
+                End If
+
+                Str_Color = DicValue(Com6315.Env.DicGraphColor1Event, Srs_Series.Name, "------")
+                If Str_Color = "------" Then
+                    Srs_Series.Color = Color.Red
+                Else
+                    Srs_Series.Color = ColorTranslator.FromHtml("0x" & Str_Color)
+                End If
+
+                '凡例 (表示、色、名称、最大最小、値、単位)
+                .Dgr_Legend.Rows.Add()
+                .Dgr_Legend.Rows(Int_AddCount).Cells(0).Value = New Bitmap(My.Resources.select_on)
+                .Dgr_Legend.Rows(Int_AddCount).Cells(0).Tag = True
+                .Dgr_Legend.Rows(Int_AddCount).Cells(1).Style.BackColor = Srs_Series.Color
+                .Dgr_Legend.Rows(Int_AddCount).Cells(1).Style.SelectionBackColor = Srs_Series.Color
+                .Dgr_Legend.Rows(Int_AddCount).Cells(2).Value = Srs_Series.Name
+                .Dgr_Legend.Rows(Int_AddCount).Cells(3).Value = CONST_MAX & Environment.NewLine & CONST_MIN
+                .Dgr_Legend.Rows(Int_AddCount).Cells(4).Value = Fnc_ValueChange(Dbl_AllData.Max) & Environment.NewLine & Fnc_ValueChange(Dbl_AllData.Min)
+                .Dgr_Legend.Rows(Int_AddCount).Cells(5).Value = Srs_Series.Name.Substring(Srs_Series.Name.IndexOf("["c) + 1, Srs_Series.Name.IndexOf("]"c) - Srs_Series.Name.IndexOf("["c) - 1) & Environment.NewLine _
+                                                              & Srs_Series.Name.Substring(Srs_Series.Name.IndexOf("["c) + 1, Srs_Series.Name.IndexOf("]"c) - Srs_Series.Name.IndexOf("["c) - 1)
+            Next
+
+            ' 軸の表示設定
+            Call Fnc_SetScaleY(.Cht_Graph.ChartAreas(0).AxisY, Dbl_KeepMaxY_Val, Dbl_KeepMinY_Val)
+            Call Fnc_SetScaleY(.Cht_Graph.ChartAreas(0).AxisY2, Dbl_KeepMaxY2_Val, Dbl_KeepMinY2_Val)
+            Call Fnc_DisplayScaleY(.Cht_Graph.ChartAreas(0).AxisY, "V")
+            Call Fnc_DisplayScaleY(.Cht_Graph.ChartAreas(0).AxisY2, "A")
+        End With
     End Sub
 
 End Class

@@ -799,44 +799,6 @@ EndLine:
 
 #End Region
 
-    ''' <summary>USC_EventGraphが閉じた時のイベント
-    ''' </summary>
-    ''' <param name="sender">USC_EventGraph</param>
-    ''' <param name="e">空</param>
-    ''' <remarks></remarks>
-    Private Sub Usc_GraphMain_ExEventClose(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-                                            Handles Usc_GraphMain.ExEventClose
-        Dim Con_Control As Control
-        Dim Int_File As Integer
-        Dim Int_Set As Integer
-        ' Every control in Flp_Body must be a Usc_EventGraphCell. Each cell's visibility is stored
-        ' under every data file's wiring key.
-        For Each Con_Control In Usc_GraphMain.Flp_Body.Controls
-            'Graphのボタンの状態を記録する
-            With CType(Con_Control, Usc_EventGraphCell)
-                For Int_File = 0 To Ary_DataFile.Length - 1
-                    CType(Me.ParentForm, Mdi_FSEVMAIN).ViewWiringIni.SetValue(Ary_DataFile(Int_File).MeasureData.HeadInfo.WIRING(0), _
-                                                   CType(CType(Con_Control, Usc_EventGraphCell), Usc_EventGraphCell).SubCategoryCode, _
-                                                   CType(CType(Con_Control, Usc_EventGraphCell), Usc_EventGraphCell).Visible.ToString())
-                Next
-            End With
-            'Listの状態を記録する
-            For Int_Set = 0 To Ary_DataFile.Length - 1
-                ' Only the first data file refreshes the list columns, and this runs once per
-                ' graph cell.
-                Select Case Int_Set
-                    Case 0
-                        Usc_DataList1.DisplayDataListColumn( _
-                            CType(Me.MdiParent, Mdi_FSEVMAIN).ViewWiringIni.GetDictionary(Ary_DataFile(Int_Set).MeasureData.HeadInfo.WIRING(0)), _
-                            Com6315.GraphCodeInfoName(0))
-                End Select
-            Next
-        Next
-        ' The settings are written once, after all cells are recorded. The form must be an MDI
-        ' child of Mdi_FSEVMAIN, since both ParentForm and MdiParent are cast to it.
-        CType(Me.MdiParent, Mdi_FSEVMAIN).ViewWiringIni.Save(Com6315.GraphCodeInfoName(0), "")
-    End Sub
-
 #Region "Visible Changed"
     '---------------------------------------------------------------------------------------
     '	Function:		Sub Frm_FSEVMAIN_VisibleChanged()

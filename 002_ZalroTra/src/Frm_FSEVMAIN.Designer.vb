@@ -381,7 +381,7 @@ Partial Class Frm_FSEVMAIN
         Me.Usc_GraphMain.DisplayGraphDataNum = 0
         resources.ApplyResources(Me.Usc_GraphMain, "Usc_GraphMain")
         Me.Usc_GraphMain.Name = "Usc_GraphMain"
-        Me.Usc_GraphMain.RunMode = ZalroTra.Usc_EventGraph.RUNMODE.TREND
+        Me.Usc_GraphMain.RunMode = ZalroTra.Mod_Graph6315.RunModeCategory.CATE_WORKGRAPH
         '
         'Tab_DataList
         '

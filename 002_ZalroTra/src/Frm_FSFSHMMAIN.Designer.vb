@@ -62,7 +62,7 @@ Partial Class Frm_FSFSHMMAIN
         Me.Usc_HarmonicGraphMain.DisplayGraphDataNum = 0
         resources.ApplyResources(Me.Usc_HarmonicGraphMain, "Usc_HarmonicGraphMain")
         Me.Usc_HarmonicGraphMain.Name = "Usc_HarmonicGraphMain"
-        Me.Usc_HarmonicGraphMain.RunMode = ZalroTra.Usc_HarmonicGraph.runMode.SINGLE
+        Me.Usc_HarmonicGraphMain.RunMode = ZalroTra.Usc_HarmonicGraph.FUNCTION_MODE.NORMAL
         '
         'Frm_FSFSHMMAIN
         '

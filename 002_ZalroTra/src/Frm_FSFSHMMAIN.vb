@@ -431,9 +431,9 @@ Public Class Frm_FSFSHMMAIN
 
 
     Private Sub Frm_FSFSHMMAIN_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        ' The graph control is switched to MULTI at load, overriding the designer's SINGLE,
+        ' The graph control is switched to full-scale mode (PRINT_PREVIEW) at load, overriding the designer's NORMAL,
         ' independent of this form's RunMode.
-        Usc_HarmonicGraphMain.RunMode = Usc_HarmonicGraph.runMode.MULTI
+        Usc_HarmonicGraphMain.RunMode = Usc_HarmonicGraph.FUNCTION_MODE.PRINT_PREVIEW
         Usc_HarmonicGraphMain.Dock = System.Windows.Forms.DockStyle.Fill
     End Sub
 

@@ -13,8 +13,8 @@ Partial Public Class Frm_FSHMMAIN
     Protected Ary_DataFile() As Cls_CSALDATF
     Protected Ary_GraphData() As DataSet
     Private Const CONST_FILENAME_LEN As Integer = 14
-    Private Const CONST_HM_TEMP As String = "INH_"
-    Private Const CONST_TEMP_FOLDER As String = "TEMP"
+    Friend Const CONST_HM_TEMP As String = "INH_"
+    Friend Const CONST_TEMP_FOLDER As String = "TEMP"
     Private DS_HarmonicsData As DataSet
     Public Ary_Threshold_V() As String
     Public Ary_Threshold_A() As String

@@ -53,11 +53,11 @@ Partial Public Class Frm_FSHMMAIN
 
         ' The search covers every folder below OriginalDir, TempDir included. With no match, the
         ' handler waits for temp file creation to finish and then converts each file in TempDir.
-        ' The wait blocks the UI thread in 500 ms steps until another thread clears
+        ' The wait blocks the UI thread in 500 ms steps until the worker thread sets
         ' Bol_MakeTempFile, and no messages are processed meanwhile.
         If DirTempFiles.Length <= 0 Then
             'フルスケール描画チェック
-            While Bol_MakeTempFile = True
+            While Bol_MakeTempFile = False
                 '排他制御
                 Threading.Thread.CurrentThread.Sleep(500)
             End While

@@ -10,6 +10,34 @@ Partial Public Class Frm_FSHMMAIN
         InitializeComponent()
     End Sub
 
+    Private _RunMode As Integer
+    Private _ReportSkip As Integer
+    Private _DataFolderName As String
+    Private _DataFileName As String
+    Private _DataFileHeaderLength As Integer
+    Private _PageDataRecNum As Integer
+    Private _FileDataRecSta As Integer
+    Private _CursorPos As Integer
+    Private _CursorPosSave As Integer
+    Private _Flg_InitSync As Boolean
+    Private _instance_Frm_FSFSHMMAIN As Frm_FSFSHMMAIN
+
+    Private Const CONST_PAGE_DATA_REC_INIT As Integer = 100
+    '前回状態が無かったとき
+    Private Const CONST_HM_SEARCH_FILE As String = CONST_HM_TEMP & "*.cas"
+    'フルスケール用に変換済みのファイル
+    Private ReadOnly CONST_HARMONIC_NAME As String() = {My.Resources.CONST_HARMONIC_NAME_Vrms, My.Resources.CONST_HARMONIC_NAME_Arms, My.Resources.CONST_HARMONIC_NAME_P, _
+                                                        My.Resources.CONST_HARMONIC_NAME_Vdeg, My.Resources.CONST_HARMONIC_NAME_Adeg, My.Resources.CONST_HARMONIC_NAME_VAdeg}
+    '一覧タブの名称 (Usc_DataList1～6)
+
+    Private Prv_Bmp_Graph As Bitmap     '印刷用ファイル作成用ビットマップオブジェクト
+    Private Prv_FSHMPRCONF As New Frm_FSHMPRCONF '高調波一覧の印刷設定
+    Private Dic_CasFileInfo As New Dictionary(Of String, String()) '一時ファイル名 → {変換ファイル名, 列数, ヘッダ長, レコード長}
+
+    Private Const SC_CLOSE As Long = &HF060&
+    Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Long) As IntPtr
+    Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Long, ByVal wFlags As Long) As Long
+
     Friend WithEvents Tgl_A4_deg As System.Windows.Forms.CheckBox
     Friend WithEvents Tgl_A1_deg As System.Windows.Forms.CheckBox
     Friend WithEvents Tgl_A2_deg As System.Windows.Forms.CheckBox

@@ -16,14 +16,14 @@ Partial Public Class Frm_FSPRCONF
     ''' Cell text for which Fnc_Out_Item draws nothing at all.
     ''' </summary>
     Private Const CONST_VAL_INVISIBLE As String = "invisible"
-    Private CONST_VAL_NAN As String
+    Private CONST_VAL_NAN As String = Double.NaN.ToString
 
     ''' <summary>
     ''' Wiring keys used for the column lookup when the data header holds no wiring.
     ''' </summary>
 
     'データファイル
-    Private Prv_DataFile As Cls_CSALDATF
+    Private Prv_DataFile As New Cls_CSALDATF
     '進捗状況バー
     Private Prv_ProgBar As CyteVik.Mod_MCALKEWC.Cls_ToolStripProgressBar
 

@@ -13,6 +13,9 @@ Partial Public Class Frm_FSPRCONF
     ''' page.
     ''' </summary>
     Private Prv_LstPrt_Page_All As Integer
+    Private Prv_LstPrt_Page_Sta As Integer 'ページの指定(開始)
+    Private Prv_LstPrt_Page_End As Integer 'ページの指定(終了)
+    Private Prv_LstPrt_Row_Pcnt As Integer '行方向のページ数(60行/ページ)
     Private Prv_LstPrt_Col_Pcnt As Integer
     Private Prv_LstPrt_Current_Page As Integer
     Private Prv_LstPrt_Current_Row As Integer

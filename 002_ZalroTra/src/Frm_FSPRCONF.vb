@@ -6,6 +6,10 @@ Imports CyteVik.Mod_MCALUTIL
 Partial Public Class Frm_FSPRCONF
     Inherits System.Windows.Forms.Form
 
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Lbl_PayMoney_Night As System.Windows.Forms.Label
     Friend WithEvents Lbl_PayMoney_Day As System.Windows.Forms.Label
@@ -34,6 +38,58 @@ Partial Public Class Frm_FSPRCONF
     Friend WithEvents Pic_HeadImg_R As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_HeadImg_C As System.Windows.Forms.PictureBox
     Friend WithEvents Pic_HeadImg_L As System.Windows.Forms.PictureBox
+
+    'データファイル名
+    Private Prv_DataFileName As String
+    '合算時の結線・クランプ (DataFileName設定でクリア)
+    Private Prv_SumWiring1 As String
+    Private Prv_SumClamp1 As String
+    Private Prv_SumWiring2 As String
+    Private Prv_SumClamp2 As String
+    '印刷設定ファイル(print.ini)
+    Private Prv_PrintIni As New Cls_CSALPRTI
+    'グラフデータ(出力データ項目名称の列)
+    Private Prv_GraphData As DataTable
+    '出力対象の数
+    Private Prv_Cnt_OutputItem As Integer
+    '帳票印刷制御 (True: 次の印刷ページでFnc_CalcReportを実行)
+    Private Prv_ReportInit As Boolean
+
+    '帳票の出力値 (Fnc_CalcReportで文字列として設定)
+    Private Prv_WP, Prv_WQ, Prv_WS As String
+    Private Prv_WP_Weekday_avg, Prv_WQ_Weekday_avg, Prv_WS_Weekday_avg As String
+    Private Prv_WP_Weekend_avg, Prv_WQ_Weekend_avg, Prv_WS_Weekend_avg As String
+    Private Prv_WP_Month_avg, Prv_WQ_Month_avg, Prv_WS_Month_avg As String
+    Private Prv_WP_Night, Prv_WQ_Night, Prv_WS_Night As String
+    Private Prv_WP_D_Mon, Prv_WQ_D_Mon, Prv_WS_D_Mon, Prv_WP_N_Mon, Prv_WQ_N_Mon, Prv_WS_N_Mon As String
+    Private Prv_WP_D_Tue, Prv_WQ_D_Tue, Prv_WS_D_Tue, Prv_WP_N_Tue, Prv_WQ_N_Tue, Prv_WS_N_Tue As String
+    Private Prv_WP_D_Wed, Prv_WQ_D_Wed, Prv_WS_D_Wed, Prv_WP_N_Wed, Prv_WQ_N_Wed, Prv_WS_N_Wed As String
+    Private Prv_WP_D_Thu, Prv_WQ_D_Thu, Prv_WS_D_Thu, Prv_WP_N_Thu, Prv_WQ_N_Thu, Prv_WS_N_Thu As String
+    Private Prv_WP_D_Fri, Prv_WQ_D_Fri, Prv_WS_D_Fri, Prv_WP_N_Fri, Prv_WQ_N_Fri, Prv_WS_N_Fri As String
+    Private Prv_WP_D_Sat, Prv_WQ_D_Sat, Prv_WS_D_Sat, Prv_WP_N_Sat, Prv_WQ_N_Sat, Prv_WS_N_Sat As String
+    Private Prv_WP_D_Sun, Prv_WQ_D_Sun, Prv_WS_D_Sun, Prv_WP_N_Sun, Prv_WQ_N_Sun, Prv_WS_N_Sun As String
+    Private Prv_OIL_Weekday_D, Prv_OIL_Weekday_N, Prv_OIL_Weekend_D, Prv_OIL_Weekend_N, Prv_OIL_GOKEI As String
+    Private Prv_CO2_Weekday_D, Prv_CO2_Weekday_N, Prv_CO2_Weekend_D, Prv_CO2_Weekend_N, Prv_CO2_GOKEI As String
+    Private Prv_WP_Weekday_D, Prv_WP_Weekday_N, Prv_WP_Weekend_D, Prv_WP_Weekend_N, Prv_WP_GOKEI As String
+    Private Prv_Kin_Weekday_D, Prv_Kin_Weekday_N, Prv_Kin_Weekend_D, Prv_Kin_Weekend_N, Prv_Kin_GOKEI As String
+    Private Prv_P_max, Prv_P_min, Prv_P_avg, Prv_Q_max, Prv_Q_min, Prv_Q_avg As String
+    Private Prv_S_max, Prv_S_min, Prv_S_avg, Prv_PF_max, Prv_PF_min, Prv_PF_avg As String
+    Private Prv_V1_max, Prv_V1_min, Prv_V1_avg, Prv_V2_max, Prv_V2_min, Prv_V2_avg, Prv_V3_max, Prv_V3_min, Prv_V3_avg As String
+    Private Prv_A1_max, Prv_A1_min, Prv_A1_avg, Prv_A2_max, Prv_A2_min, Prv_A2_avg As String
+    Private Prv_A3_max, Prv_A3_min, Prv_A3_avg, Prv_A4_max, Prv_A4_min, Prv_A4_avg As String
+    Private Prv_P1_max, Prv_P1_min, Prv_P1_avg, Prv_P2_max, Prv_P2_min, Prv_P2_avg As String
+    Private Prv_P3_max, Prv_P3_min, Prv_P3_avg, Prv_P4_max, Prv_P4_min, Prv_P4_avg As String
+    Private Prv_Q1_max, Prv_Q1_min, Prv_Q1_avg, Prv_Q2_max, Prv_Q2_min, Prv_Q2_avg As String
+    Private Prv_Q3_max, Prv_Q3_min, Prv_Q3_avg, Prv_Q4_max, Prv_Q4_min, Prv_Q4_avg As String
+    Private Prv_S1_max, Prv_S1_min, Prv_S1_avg, Prv_S2_max, Prv_S2_min, Prv_S2_avg As String
+    Private Prv_S3_max, Prv_S3_min, Prv_S3_avg, Prv_S4_max, Prv_S4_min, Prv_S4_avg As String
+    Private Prv_PF1_max, Prv_PF1_min, Prv_PF1_avg, Prv_PF2_max, Prv_PF2_min, Prv_PF2_avg As String
+    Private Prv_PF3_max, Prv_PF3_min, Prv_PF3_avg, Prv_PF4_max, Prv_PF4_min, Prv_PF4_avg As String
+
+    '最大値の初期値 (範囲内に値がないことを示す)
+    Private Const CONST_DEF_MAX As Double = -9999999999.0
+    '一覧印刷の最大ページ数
+    Private Const CONST_PRT_PAGE_MAX As Integer = 9999
 
 #Region "プロパティ"
     '****************************************************************************
@@ -97,7 +153,7 @@ Partial Public Class Frm_FSPRCONF
 #End Region
 
 
-    Private Sub Frm_FSPRCONF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Frm_FSPRCONF_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' With On Error Resume Next, any failing statement in this handler is skipped and loading
@@ -407,7 +463,7 @@ Partial Public Class Frm_FSPRCONF
     '****************************************************************************
     Private Sub Frm_FSPRCONF_FormClosing(ByVal sender As System.Object, _
                                          ByVal e As System.Windows.Forms.FormClosingEventArgs _
-                                         )
+                                         ) Handles Me.FormClosing
         ' A user close is cancelled and the form only hidden, so its settings survive for the next
         ' showing. The owner is brought forward, which requires Owner to be set. All other reasons
         ' leave Cancel false and let the form really close with the application or its owner.

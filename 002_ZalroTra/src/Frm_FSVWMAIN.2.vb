@@ -13,15 +13,25 @@ Partial Public Class Frm_FSVWMAIN
     Protected _DataFileName As String
     Protected _DataFolderNamePart As String
     Protected _DataFileNamePart As String
-    Protected Ary_DataFile() As Cls_CSALDATF
-    Protected Ary_GraphData() As DataSet
+    Private _RunMode As Integer
+    Private _ReportSkip As Integer
+    Private _IniFileName As String
+    Private _IniFileNamePart As String
+    Private _FileDataRecSta As Integer
+    Private _CursorPos As Integer
+    Private _CursorPosSave As Integer
+    Private _Flg_InitSync As Boolean
+    Private _instance_Frm_FSFSMAIN As Frm_FSFSMAIN
+    Private Prv_Bmp_Graph As Bitmap
+    Protected Ary_DataFile() As Cls_CSALDATF = {}
+    Protected Ary_GraphData() As DataSet = {}
 
     Private Const CONST_PAGE_DATA_REC_INIT As Integer = 100
     Private Const CONST_PAGE_DATA_REC_NUM_SYNC_DEF As String = "50"
 
     Private Prv_RealGraphDisplay As Integer
 
-    Private Prv_FSPRCONF As Frm_FSPRCONF
+    Private Prv_FSPRCONF As New Frm_FSPRCONF
 
     Private Prv_GraphDataSum As DataSet
     Private Prv_SumDataFileName As String

@@ -5,7 +5,7 @@ Partial Public Class Frm_FSVWMAIN
 
     Private Prv_Dte_StartTime As Date
     Private Prv_Flg_StartTime As Boolean
-    Private Prv_NoDataTable As Hashtable
+    Private Prv_NoDataTable As New Hashtable
     Private Prv_Ary_RealHead() As String
 
     Private Prv_Ary_CutFolderName() As String

@@ -9,6 +9,11 @@ Partial Public Class Frm_FSVWMAIN
     'Windows フォーム デザイナーで必要です。
     Private components As System.ComponentModel.IContainer
 
+    'Win API
+    Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Long) As IntPtr
+    Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Long, ByVal wFlags As Long) As Long
+    Private Const SC_CLOSE As Long = &HF060&
+
     Public Sub New()
         InitializeComponent()
     End Sub
@@ -273,8 +278,9 @@ Partial Public Class Frm_FSVWMAIN
     Private Sub Frm_FSVWMAIN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'フォームを閉じるボタンを無効化
-        Dim Ptr_FoSysPrv As IntPtr = GetSystemMenu(Me.Handle, 0)
-        RemoveMenu(Ptr_FoSysPrv, SC_CLOSE, 0)
+        ' Not called: user32 has no GetSystemMenu on Mono, where the call throws and Load stops.
+        'Dim Ptr_FoSysPrv As IntPtr = GetSystemMenu(Me.Handle, 0)
+        'RemoveMenu(Ptr_FoSysPrv, SC_CLOSE, 0)
 
         Usc_GraphMain.CallMdi = Me.MdiParent
 

@@ -485,10 +485,9 @@ Partial Public Class Frm_FSDLEENV
 
         '編集：画面グリッド設定(高調波用)
         Str_SettingKey = "EditGraphGridHarmonic"
-        ' Rows 0 to 37 of the table are taken as the plain harmonic entries. The load order must
-        ' stay plain entries first and colour entries after, and at least 38 plain rows must have
-        ' been loaded.
-        For intCnt = 0 To 37
+        ' The first CONST_DISPNAME_HARMONIC rows of the table are the plain harmonic entries. The
+        ' load order must stay plain entries first and colour entries after.
+        For intCnt = 0 To CONST_DISPNAME_HARMONIC - 1
             Str_SettingKey = DtS_Harmonic.Tables(0).Rows(intCnt).Item("KEY").ToString
             Str_Value = ""
             Str_Value &= DtS_Harmonic.Tables(0).Rows(intCnt).Item("DATA_NAME").ToString

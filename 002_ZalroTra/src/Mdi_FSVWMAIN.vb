@@ -24,7 +24,7 @@ Public Class Mdi_FSVWMAIN
     ''' shown.
     ''' </summary>
     Public Pub_FSVWMAIN As New Frm_FSVWMAIN                   '実行画面
-    Public Pub_StopSync As DialogResult                       '同期停止　Yes:停止するNo:しない
+    Public Pub_StopSync As DialogResult                       '同期停止　Yes:継続する No:停止する（Frm_FSDLCSYN）
     Private Prv_Flg_IndicateClose As Boolean = True           '閉動中フラグ
     '''実行モード プロパティ
     Public Property RunMode() As Integer

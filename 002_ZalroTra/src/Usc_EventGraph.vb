@@ -374,11 +374,11 @@ Public Class Usc_EventGraph
         'Subカテゴリ、グラフレジェンド設定
         With Arg_GraphCell
             .SubCategoryCode = Arg_SubCategoryCode
-            .SubCategoryName = DicValue(Com6315.Env.DicSubCategoryAliasEvent, Arg_SubCategoryCode)
-            .CategoryCode = DicValue(Com6315.Env.DicSubCategoryCategoryCodeEvent, Arg_SubCategoryCode)
+            .SubCategoryName = DicValue(Com6315.Env.DicSubCategoryAliasEvent, Arg_SubCategoryCode, "***")
+            .CategoryCode = DicValue(Com6315.Env.DicSubCategoryCategoryCodeEvent, Arg_SubCategoryCode, "***")
             ' Sub-categories without a graph type default to VALUE.
             .GraphType = DicValue(Com6315.Env.DicSubCategoryGraphTypeEvent, Arg_SubCategoryCode, Mod_MCALKEWC.GraphType.VALUE.ToString)
-            .Unit = DicValue(Com6315.Env.DicGraphUnitEvent, Arg_SubCategoryCode)
+            .Unit = DicValue(Com6315.Env.DicGraphUnitEvent, Arg_SubCategoryCode, "***")
             .ZeroBase = Com6315.SettingZeroBase
             ' Pass 0 adds every colour-1 series before pass 1 adds the colour-2 ones, and each
             ' call is given its pass number. Pass 2 adds nothing. A colour missing from its
@@ -397,14 +397,14 @@ Public Class Usc_EventGraph
                                     Else
                                         ' The stored colour is read as hexadecimal after "0x" is
                                         ' prefixed.
-                                        .AddGraphSeries(StrDicKey, DicValue(Com6315.Env.DicGraphAliasEvent, StrDicKey), ColorTranslator.FromHtml("0x" & StrDicValue), IdxCnt)
+                                        .AddGraphSeries(StrDicKey, DicValue(Com6315.Env.DicGraphAliasEvent, StrDicKey, "***"), ColorTranslator.FromHtml("0x" & StrDicValue), IdxCnt)
                                     End If
                                 Case 1
                                     StrDicValue = DicValue(Com6315.Env.DicGraphColor2Event, StrDicKey, "------")
                                     If StrDicValue = "------" Then
                                         Continue For
                                     Else
-                                        .AddGraphSeries(StrDicKey, DicValue(Com6315.Env.DicGraphAliasEvent, StrDicKey), ColorTranslator.FromHtml("0x" & StrDicValue), IdxCnt)
+                                        .AddGraphSeries(StrDicKey, DicValue(Com6315.Env.DicGraphAliasEvent, StrDicKey, "***"), ColorTranslator.FromHtml("0x" & StrDicValue), IdxCnt)
                                     End If
                                 Case Else
                                     Continue For
@@ -772,6 +772,18 @@ Public Class Usc_EventGraph
                         Me.Cursor = Cursors.Default
                 End Select
         End Select
+    End Sub
+
+    Private Sub Cht_GraphHead_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If RunMode <> Mod_Graph6315.RunModeCategory.CATE_WORKGRAPH Then Exit Sub
+
+        'チャートエリア上で左ボタンを押したら目盛変更のドラッグを開始する(MouseUpで終了)
+        If e.Button = MouseButtons.Left And _
+           Prv_HorizontalPositionInGraphHead = HorizontalPositionInGraphHead.CHART Then
+            Pos_StaInGraph = e.Location
+            Prv_DragingInGraphHead = True
+            Prv_DragModeInGraphHead = DragModeInGraphHead.SCALE_CHANGE
+        End If
     End Sub
 
     Private Sub Cht_GraphHead_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Cht_GraphHead.MouseUp

@@ -156,14 +156,14 @@ Public Class Usc_FSDLEGRA
             CallerMdiName = _CallMdi.Name.ToString
             ' The even and odd check menu items are shown only for the harmonic mode.
             If CallerMdiName = "Mdi_FSVWMAIN" Then
-                rtnCnt = GetKeyValueArray("EditGraphNaviPower", ItemParams)
-                Dic = DicSubCategoryAlias
+                rtnCnt = Env.GetKeyValueArray("EditGraphNaviPower", ItemParams)
+                Dic = Env.DicSubCategoryAlias
                 Cms_EditGraph.Items("Tlb_CheckNoEven").Visible = False
                 Cms_EditGraph.Items("Tlb_CheckEven").Visible = False
 
             ElseIf CallerMdiName = "Mdi_FSEVMAIN" Then
-                rtnCnt = GetKeyValueArray("EditGraphNaviEvent", ItemParams)
-                Dic = DicSubCategoryAliasEvent
+                rtnCnt = Env.GetKeyValueArray("EditGraphNaviEvent", ItemParams)
+                Dic = Env.DicSubCategoryAliasEvent
                 Cms_EditGraph.Items("Tlb_CheckNoEven").Visible = False
                 Cms_EditGraph.Items("Tlb_CheckEven").Visible = False
 
@@ -173,7 +173,7 @@ Public Class Usc_FSDLEGRA
                 ' because its final Array.Copy moves zero elements. Example: A,B,C,D,E becomes
                 ' A,C,D,E and then A,C,D.
                 Dim ItemParamsErr() As String = Nothing
-                rtnCnt = GetKeyValueArray("EditGraphNaviHarmonic", ItemParams)
+                rtnCnt = Env.GetKeyValueArray("EditGraphNaviHarmonic", ItemParams)
                 '項目エラー削除する場合
                 ReDim ItemParamsErr(ItemParams.GetUpperBound(0) - 1)
                 Array.Copy(ItemParams, 0, ItemParamsErr, 0, 1)
@@ -189,7 +189,7 @@ Public Class Usc_FSDLEGRA
                 ' rtnCnt must follow the shortened array, since the count returned by
                 ' GetKeyValueArray is now too large by two.
                 rtnCnt = ItemParams.Length
-                Dic = DicSubCategoryAliasHarmonic
+                Dic = Env.DicSubCategoryAliasHarmonic
                 Cms_EditGraph.Items("Tlb_CheckNoEven").Visible = True
                 Cms_EditGraph.Items("Tlb_CheckEven").Visible = True
             End If
@@ -315,14 +315,14 @@ Public Class Usc_FSDLEGRA
 
                 Select Case _CallMdi.Name.ToString
                     Case "Mdi_FSVWMAIN"
-                        GraphName = DicGraphName(Key)
-                        GraphAlias = DicGraphAlias(Key)
+                        GraphName = Env.DicGraphName(Key)
+                        GraphAlias = Env.DicGraphAlias(Key)
                     Case "Mdi_FSEVMAIN"
-                        GraphName = DicGraphNameEvent(Key)
-                        GraphAlias = DicGraphAliasEvent(Key)
+                        GraphName = Env.DicGraphNameEvent(Key)
+                        GraphAlias = Env.DicGraphAliasEvent(Key)
                     Case "Mdi_FSHMMAIN"
-                        GraphName = DicGraphNameHarmonic(Key)
-                        GraphAlias = DicGraphAliasHarmonic(Key)
+                        GraphName = Env.DicGraphNameHarmonic(Key)
+                        GraphAlias = Env.DicGraphAliasHarmonic(Key)
                 End Select
 
                 ItemParam(2) = GraphName
@@ -404,13 +404,13 @@ Public Class Usc_FSDLEGRA
 
                     CallerMdiName = _CallMdi.name.ToString
                     If CallerMdiName = "Mdi_FSVWMAIN" Then
-                        Dic = DicGraphCategory
+                        Dic = Env.DicGraphCategory
 
                     ElseIf CallerMdiName = "Mdi_FSHMMAIN" Then
-                        Dic = DicGraphCategoryHarmonic
+                        Dic = Env.DicGraphCategoryHarmonic
 
                     ElseIf CallerMdiName = "Mdi_FSEVMAIN" Then
-                        Dic = DicGraphCategoryEvent
+                        Dic = Env.DicGraphCategoryEvent
                     End If
 
                     ' "***" never equals a node key, which starts with CAT, so rows whose key is
@@ -431,13 +431,13 @@ Public Class Usc_FSDLEGRA
                     NodeKey = Dgr_EditGraph.Rows(CntIndex).Cells(1).Value.ToString
                     CallerMdiName = _CallMdi.name.ToString
                     If CallerMdiName = "Mdi_FSVWMAIN" Then
-                        Dic = DicGraphSubCategory
+                        Dic = Env.DicGraphSubCategory
 
                     ElseIf CallerMdiName = "Mdi_FSHMMAIN" Then
-                        Dic = DicGraphSubCategoryHarmonic
+                        Dic = Env.DicGraphSubCategoryHarmonic
 
                     ElseIf CallerMdiName = "Mdi_FSEVMAIN" Then
-                        Dic = DicGraphSubCategoryEvent
+                        Dic = Env.DicGraphSubCategoryEvent
                     End If
                     If DicValue(Dic, NodeKey, "***") = Key Then
 

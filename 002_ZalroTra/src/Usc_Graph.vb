@@ -40,6 +40,12 @@ Public Class Usc_Graph
         OFF = 0
         SCALE_CHANGE
     End Enum
+
+    ''' <summary>RunMode の値（Normal：ファイル表示．MonitorR：全体表示）</summary>
+    Public Enum Enm_DisplayMode As Integer
+        Normal = 0
+        MonitorR = 3
+    End Enum
 #End Region
 
 #Region "呼び出し元共通"
@@ -776,6 +782,19 @@ Public Class Usc_Graph
                 Case Else
                     Me.Cursor = Cursors.Default
             End Select
+        End If
+    End Sub
+
+    Private Sub Cht_GraphHead_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        If RunMode = 0 Then
+            ' A left press in the chart zone (found by MouseMove) starts the scale drag that
+            ' MouseUp ends.
+            If e.Button = Windows.Forms.MouseButtons.Left And _
+               Prv_HorizontalPositionInGraphHead = HorizontalPositionInGraphHead.CHART Then
+                Pos_StaInGraph = e.Location
+                Prv_DragingInGraphHead = True
+                Prv_DragModeInGraphHead = DragModeInGraphHead.SCALE_CHANGE
+            End If
         End If
     End Sub
 

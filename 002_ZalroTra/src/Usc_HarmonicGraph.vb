@@ -45,6 +45,22 @@ Public Class Usc_HarmonicGraph
         SCALE_CHANGE       '軸拡大縮小
     End Enum
 
+    ''' <summary>
+    ''' 動作モード (RunMode)。NORMAL はファイル表示、PRINT_PREVIEW はフルスケール表示 (Frm_FSFSHMMAIN)
+    ''' </summary>
+    Public Enum FUNCTION_MODE
+        NORMAL = Com6315.RunMode.FILE
+        PRINT_PREVIEW = Com6315.RunMode.FULLSCALE
+    End Enum
+
+    ''' <summary>
+    ''' グラフ移動先 (Usc_GraphCell.ExEventMove の position)
+    ''' </summary>
+    Private Enum ScaleCellMovePosition
+        CellTop = Usc_GraphCell.MovePosition.UPPER
+        CellBottom = Usc_GraphCell.MovePosition.BOTTOM
+    End Enum
+
     Public Event ExEventScaleChangeX(ByVal Arg_Move As Integer)
     Public Event ExEventScaleResize()
 
@@ -942,6 +958,19 @@ Public Class Usc_HarmonicGraph
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
+    Private Sub Cht_GraphHead_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+        Select Case RunMode
+            Case FUNCTION_MODE.NORMAL
+                'チャートエリア上で左ボタンを押したら目盛変更のドラッグを開始する(MouseUpで終了)
+                If e.Button = MouseButtons.Left And _
+                   Prv_HorizontalPositionInGraphHead = HorizontalPositionInGraphHead.CHART Then
+                    Pos_StaInGraph = e.Location
+                    Prv_DragingInGraphHead = True
+                    Prv_DragModeInGraphHead = DragModeInGraphHead.SCALE_CHANGE
+                End If
+        End Select
+    End Sub
+
     Private Sub Cht_GraphHead_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Cht_GraphHead.MouseUp
         Select Case RunMode
             Case FUNCTION_MODE.NORMAL

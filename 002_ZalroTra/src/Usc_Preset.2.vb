@@ -491,6 +491,7 @@ Partial Public Class Usc_Preset
                                 Prv_PresetIni.Prv_IniData(ReadStatus).Key = Mid(Data, 1, Count)
                                 Prv_PresetIni.Prv_IniData(ReadStatus).Value = Mid(Data, Count + 2)
                                 ReadStatus = ReadStatus + 1
+                                Prv_PresetIni.Prv_CntData = ReadStatus
                             End If
                         End If
                     Next

@@ -209,6 +209,9 @@ Partial Public Class Usc_Preset
 
     Private Sub Dgr_PresetList_RowEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Dgr_PresetList.RowEnter
 
+        ' Mono raises RowEnter for a row added with Rows.Add(values) before its values are set;
+        ' the row is entered again once it holds its file name.
+        If Dgr_PresetList.Item("FullPathFileName", e.RowIndex).Value Is Nothing Then Exit Sub
         Dim wFile As String = Dgr_PresetList.Item("FullPathFileName", e.RowIndex).Value.ToString
         ' The file name is stored before the preset is loaded. Replace removes every occurrence of
         ' the extension text, not only a trailing one.
