@@ -909,7 +909,9 @@ CONNECT_LOOP_END:
 
         Dim stt_temp As String = System.IO.Path.GetTempFileName
         '■コマンドプロンプトの命令はここに書く 
-        Dim psi As New ProcessStartInfo("ports.com.exe", "/file=" & stt_temp)
+        ' The lister is started from the program folder by its full path (Mono does not look in
+        ' the program folder for a bare file name).
+        Dim psi As New ProcessStartInfo(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "ports.com.exe"), "/file=" & stt_temp)
         psi.CreateNoWindow = True
         psi.UseShellExecute = False
 

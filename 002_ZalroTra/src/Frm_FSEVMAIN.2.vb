@@ -114,7 +114,8 @@ Partial Public Class Frm_FSEVMAIN
         Dim i As Integer
 
         ' Takes Close off the system menu, so this window is not closed from there.
-        Call RemoveMenu(GetSystemMenu(Me.Handle, 0&), SC_CLOSE, 0)
+        ' Not called: user32 has no GetSystemMenu on Mono, where the call throws and Load stops.
+        'Call RemoveMenu(GetSystemMenu(Me.Handle, 0&), SC_CLOSE, 0)
         ''子画面にMDI親を通知する
         Usc_GraphMain.CallMdiEv = Me.MdiParent
         Fnc_Initialize()

@@ -268,8 +268,9 @@ Partial Public Class Frm_FSHMMAIN
     Private Sub Frm_FSHMMAIN_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' This removes the Close item from the window's system menu.
-        Dim Hwnd As IntPtr = GetSystemMenu(Me.Handle, 0)
-        RemoveMenu(Hwnd, SC_CLOSE, 0)
+        ' Not called: user32 has no GetSystemMenu on Mono, where the call throws and Load stops.
+        'Dim Hwnd As IntPtr = GetSystemMenu(Me.Handle, 0)
+        'RemoveMenu(Hwnd, SC_CLOSE, 0)
 
         Usc_HarmonicGraphMain.CallMdiHm = Me.MdiParent
 
