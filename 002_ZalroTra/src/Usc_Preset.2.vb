@@ -655,7 +655,7 @@ Partial Public Class Usc_Preset
             ' データがない場合、デフォルトを作る
 
             ' ファイル名を〔no-name〕に
-            Dim default_fullpath_file As String = Application.StartupPath & Path.DirectorySeparatorChar & CONST_PRESET_DEF
+            Dim default_fullpath_file As String = My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & CONST_PRESET_DEF
 
             ' With no presets, the screen is filled from the default preset in the startup folder.
             Fnc_SetPresetEdit(default_fullpath_file)

@@ -260,7 +260,7 @@ Partial Class Usc_Preset
         Me.Trv_PresetNavi.HideSelection = False
         Me.Trv_PresetNavi.ImageList = Me.Iml_Select
         Me.Trv_PresetNavi.Name = "Trv_PresetNavi"
-        Me.Trv_PresetNavi.Nodes.AddRange(New System.Windows.Forms.TreeNode() {CType(resources.GetObject("Trv_PresetNavi.Nodes"), System.Windows.Forms.TreeNode), CType(resources.GetObject("Trv_PresetNavi.Nodes1"), System.Windows.Forms.TreeNode), CType(resources.GetObject("Trv_PresetNavi.Nodes2"), System.Windows.Forms.TreeNode), CType(resources.GetObject("Trv_PresetNavi.Nodes3"), System.Windows.Forms.TreeNode)})
+        Me.Trv_PresetNavi.Nodes.AddRange(New System.Windows.Forms.TreeNode() {New System.Windows.Forms.TreeNode("Basic", 0, 1) With {.Name = "Basic", .Tag = "EDIT1"}, New System.Windows.Forms.TreeNode("Measurement", 0, 1) With {.Name = "Measurement", .Tag = "EDIT2"}, New System.Windows.Forms.TreeNode("Recording", 0, 1) With {.Name = "Rec", .Tag = "EDIT3"}, New System.Windows.Forms.TreeNode("Other", 0, 1) With {.Name = "Other", .Tag = "EDIT4"}})
         Me.Trv_PresetNavi.ShowLines = False
         Me.Trv_PresetNavi.ShowPlusMinus = False
         Me.Trv_PresetNavi.ShowRootLines = False

@@ -296,7 +296,7 @@ Partial Public Class Usc_Preset
         Dim s As String
         ' For example, a startup folder of C:\App gives C:\App\preset.def, the file that a new
         ' preset starts from.
-        s = Application.StartupPath & IO.Path.DirectorySeparatorChar & CONST_PRESET_DEF
+        s = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar & CONST_PRESET_DEF
         '新規作成時は既定PRESET情報を設定
         Call Fnc_SetPresetEdit(s)
 

@@ -27,11 +27,11 @@ Public Class Meter
         Next
     End Sub
 
-    ''' <summary>The settings after a reset: 3P4W, 1 min. interval (Interval = index into the INTERVAL list of Recording), harmonics and events recorded.</summary>
+    ''' <summary>The settings after a reset: 3P4W, 600V, 50Hz, 30 min. demand cycle, 1 min. interval, harmonics and events recorded; the values are the list codes the program's preset files use (preset.def; Interval = index into the INTERVAL list of Recording).</summary>
     Public Shared ReadOnly Property DefaultSettings As String
         Get
-            Return String.Join(vbCrLf, {"[Basic]", "Wiring=11", "VoltRange=600", "NominalVoltage=230", "Freq=50",
-                                         "[Measurement]", "Dem.MCyc=30", "Dem.WCyc=1",
+            Return String.Join(vbCrLf, {"[Basic]", "Wiring=11", "VoltRange=0", "NominalVoltage=230", "Freq=0",
+                                         "[Measurement]", "Dem.MCyc=13", "Dem.WCyc=11",
                                          "[Rec]", "Item.Harm=1", "Item.Events=1", "Interval=7", "Media=1", "Type=0", ""})
         End Get
     End Property
