@@ -211,11 +211,8 @@ Partial Public Class Frm_FSENMAIN
         ' 6.
         Int_AllPageCount = Int_AllPageCount + 1
         Dim Str_FileName As String = Str_ENPath & CONST_STR_DATA_FILE
-        ' Before the first evaluation (Tsb_DisplayEdit) there is no data file yet.
-        If File.Exists(Str_FileName) Then
-            Call GetEnDat(Str_FileName) 'データファイル読込
-            Call DspEnDat() 'リスト上部の表示
-        End If
+        Call GetEnDat(Str_FileName) 'データファイル読込
+        Call DspEnDat() 'リスト上部の表示
         ' Chart widths are set only when the tab control is at least 780 wide; when it is
         ' narrower, they keep their current widths.
         If Tbc_Test_Detail.Width >= 780 Then

@@ -11,11 +11,11 @@ Partial Public Class Frm_FSENMAIN
 #Region "Valiable"
     Public Str_ENPath As String = String.Empty
     ''' <summary>
-    ''' The data set the results belong to; set by the opener with Str_ENPath (its folder).
+    ''' The data set the results belong to; set by the opener with Str_ENPath (its "en" folder).
     ''' </summary>
     Public MeasureData As Frm_FSDMMAIN.Struct_MeasureData
     ''' <summary>
-    ''' Result files of AMP2en.exe, appended to Str_ENPath (the data set folder).
+    ''' Result files of AMP2en.exe, appended to Str_ENPath (the "en" folder in the data set folder).
     ''' </summary>
     Private ReadOnly Str_FilePath_Freq1 As String = System.IO.Path.DirectorySeparatorChar & "en_freq1.txt"
     Private ReadOnly Str_FilePath_Freq2 As String = System.IO.Path.DirectorySeparatorChar & "en_freq2.txt"

@@ -255,9 +255,19 @@ Public Class Usc_LocalData
         Frm_Harmonic.Show()
       Case 3
         'EN50160
+        If Not Directory.Exists(D_Data.FolderName & Path.DirectorySeparatorChar & "en") Then
+          '評価結果が無い: レポートパラメータを設定して AMP2en.exe で評価する
+          Dim Dlg As New Frm_FSDLREPR
+          Dlg.MeasureData = D_Data
+          If Dlg.ShowDialog = DialogResult.Cancel Then Exit Sub
+          Dim psi As New ProcessStartInfo(My.Application.Info.DirectoryPath & Path.DirectorySeparatorChar & "AMP2en.exe", """" & D_Data.FolderName & Path.DirectorySeparatorChar & STR_RPT_PRM_FNAM & """")
+          psi.CreateNoWindow = True
+          psi.UseShellExecute = False
+          Frm_FSENPROG.OpenProgress(Me.ParentForm, Process.Start(psi))
+        End If
         Dim Frm_EN As New Frm_FSENMAIN
         Frm_EN.MeasureData = D_Data
-        Frm_EN.Str_ENPath = D_Data.FolderName
+        Frm_EN.Str_ENPath = D_Data.FolderName & Path.DirectorySeparatorChar & "en"
         Frm_EN.Show()
       Case Else
         '電力

@@ -3,7 +3,7 @@
 ' the EN50160 defaults) and the data set in the same folder (INI header, INP power records, INH
 ' harmonic blocks, EVT events with their VAL half-cycle RMS records, SUP thresholds; layout as
 ' stubs/MeterStandIn/Recording.vb writes it), evaluates each enabled test and writes the result
-' files the viewer Frm_FSENMAIN reads from that folder:
+' files the viewer Frm_FSENMAIN reads, into the folder "en" in that folder (Str_ENPath):
 '   en_data.txt            [INFO] and one section per test ([FREQ1] ... [INT1]: VALUE, REQUEST,
 '                          COUNT, TIME, RESULT)
 '   en_<test>.txt          [PARAM] [RESULT] [DATA] (interval tests) or [PARAM] [RESULT] [V1]-[V3]
@@ -48,6 +48,7 @@ Module Program
     Private ReadOnly HarmLimits As Double() = {2, 5, 1, 6, 0.5, 5, 0.5, 1.5, 0.5, 3.5, 0.5, 3, 0.5, 0.5, 0.5, 2, 0.5, 1.5, 0.5, 0.5, 0.5, 1.5, 0.5, 1.5}
 
     Private Folder As String
+    Private OutFolder As String
     Private ReadOnly Prm As New Dictionary(Of String, String())
     Private ReadOnly Head As New Dictionary(Of String, String())
     Private Columns As New Dictionary(Of String, Integer)
@@ -66,9 +67,11 @@ Module Program
         Try
             Dim prmFile = Path.GetFullPath(args(0).Trim(""""c))
             Folder = Path.GetDirectoryName(prmFile)
+            OutFolder = Path.Combine(Folder, "en")
+            Directory.CreateDirectory(OutFolder)
             Progress(0)
             For Each name In AllFiles
-                If File.Exists(Path.Combine(Folder, name)) Then File.Delete(Path.Combine(Folder, name))
+                If File.Exists(Path.Combine(OutFolder, name)) Then File.Delete(Path.Combine(OutFolder, name))
             Next
             If File.Exists(prmFile) Then ReadParameters(prmFile)
             ReadHeader()
@@ -256,7 +259,7 @@ Module Program
     End Function
 
     Private Sub Trend(fileName As String, records As List(Of Tuple(Of DateTime, String())), phases As String())
-        Using w As New StreamWriter(Path.Combine(Folder, fileName), False, Enc)
+        Using w As New StreamWriter(Path.Combine(OutFolder, fileName), False, Enc)
             For Each r In records
                 Dim values = phases.Select(Function(p) Text(Value(r, p), "0.0####")).ToList
                 w.WriteLine(Join(values) & ",0")
@@ -309,7 +312,7 @@ Module Program
         Dim lo = all.Min(), hi = all.Max()
         If hi <= lo Then hi = lo + 1
         Dim width = (hi - lo) / 20
-        Using w As New StreamWriter(Path.Combine(Folder, fileName), False, Enc)
+        Using w As New StreamWriter(Path.Combine(OutFolder, fileName), False, Enc)
             w.WriteLine("[PARAM]")
             w.WriteLine("PERIOD=" & span(0).ToString(DateFormat, Inv) & "," & span(1).ToString(DateFormat, Inv))
             w.WriteLine("REQUEST=" & Text(request, "0.0##"))
@@ -395,7 +398,7 @@ Module Program
         Dim limitTexts = Param(INTERVAL_HARMONICS_TEST2_RANGE)
         Dim phaseOk = {True, True, True}
         Dim lowest = {100.0, 100.0, 100.0}
-        Using w As New StreamWriter(Path.Combine(Folder, FileHarm2), False, Enc)
+        Using w As New StreamWriter(Path.Combine(OutFolder, FileHarm2), False, Enc)
             w.WriteLine("[PARAM]")
             w.WriteLine("PERIOD=" & span(0).ToString(DateFormat, Inv) & "," & span(1).ToString(DateFormat, Inv))
             w.WriteLine("REQUEST=" & Text(request, "0.0##"))
@@ -584,7 +587,7 @@ Module Program
             ok = ok AndAlso verdict = "OK"
         Next
 
-        Using w As New StreamWriter(Path.Combine(Folder, fileName), False, Enc)
+        Using w As New StreamWriter(Path.Combine(OutFolder, fileName), False, Enc)
             w.WriteLine("[PARAM]")
             w.WriteLine("PERIOD=" & span(0).ToString(DateFormat, Inv) & "," & span(1).ToString(DateFormat, Inv))
             w.WriteLine("TIME=" & Join(timeClasses.Select(Function(t) Text(t, "0.0##"))))
@@ -643,7 +646,7 @@ Module Program
         lines.Add("EN=1")
         lines.Add("JUDGMENT=" & If(AllOk AndAlso Sections.Count > 0, "OK", "NG"))
         lines.AddRange(Sections)
-        File.WriteAllLines(Path.Combine(Folder, FileData), lines, Enc)
+        File.WriteAllLines(Path.Combine(OutFolder, FileData), lines, Enc)
     End Sub
 #End Region
 
