@@ -453,9 +453,7 @@ Partial Public Class Frm_FSENMAIN
 
         Dim tSBtn As ToolStripButton
         Dim tsbPDFbtn As ToolStripButton
-        ' Controls.Item(1) is taken to be the dialog's tool strip; DirectCast throws
-        ' InvalidCastException if that control is of another type.
-        Dim tHost As ToolStrip = DirectCast(PrintfPrvDlg.Controls.Item(1), ToolStrip)
+        Dim tHost As ToolStrip = Fnc_PreviewToolStrip(PrintfPrvDlg)
 
         '# ファイルの印刷用ボタンをコピーしてから、古いボタンを削除する。
         ImgBtn = tHost.Items(0).Image

@@ -232,6 +232,8 @@ Public Class Frm_FSENPRCONF
             ' controls can be shown again. Every other reason falls through and the form really
             ' closes.
             Case CloseReason.UserClosing
+                ' Mono closes an OK button's dialog as UserClosing (.NET: None); that close goes ahead.
+                If Me.DialogResult = DialogResult.OK Then Exit Select
                 Me.Hide()
                 e.Cancel = True
                 '残りの選択肢はすべてただ閉じる

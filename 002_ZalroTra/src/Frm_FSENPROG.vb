@@ -22,6 +22,9 @@ Public Class Frm_FSENPROG
         If Not proc.HasExited Then
             ' Exited then runs on this form's thread, and the handler uses this to find the form
             ' to close.
+            ' Its window is made first: Mono runs Exited on the pool thread while a form has none, and the
+            ' Close there would dispose the form before ShowDialog.
+            Dim Hwnd As IntPtr = frm.Handle
             proc.SynchronizingObject = frm
             frm.ShowDialog(owner)
         End If

@@ -1,6 +1,6 @@
 ' Stand-in for AMP2en.exe, the EN50160 evaluator: "AMP2en <data folder>/en.properties" reads the
-' report parameters (key=value1,value2 lines, keys of Mod_Def_PDFREPORT; missing file or keys take
-' the EN50160 defaults) and the data set in the same folder (INI header, INP power records, INH
+' report parameters (key=value1,value2 lines, keys of Mod_Def_PDFREPORT; missing keys take the
+' EN50160 defaults; no INTERVAL_ key at all: no interval tests) and the data set in the same folder (INI header, INP power records, INH
 ' harmonic blocks, EVT events with their VAL half-cycle RMS records, SUP thresholds; layout as
 ' stubs/MeterStandIn/Recording.vb writes it), evaluates each enabled test and writes the result
 ' files the viewer Frm_FSENMAIN reads, into the folder "en" in that folder (Str_ENPath):
@@ -199,7 +199,8 @@ Module Program
         Dim span = Period(INTERVAL_PERIOD, first, last)
         Dim inPeriod = Records.Where(Function(r) r.Item1 >= span(0) AndAlso r.Item1 <= span(1)).ToList
         Info.Add("INTERVAL=" & span(0).ToString(DateFormat, Inv) & "," & span(1).ToString(DateFormat, Inv))
-        If Records.Count = 0 Then Exit Sub
+        ' Frm_FSDLREPR writes INTERVAL_ keys only for data recorded every 10 sec. or faster.
+        If Records.Count = 0 OrElse Not Prm.Keys.Any(Function(k) k.StartsWith(INTERVAL_SELECT_KEY)) Then Exit Sub
 
         Dim volts = {"AVG_V1[V]", "AVG_V2[V]", "AVG_V3[V]"}
         If Enabled(INTERVAL_FREQUENCY_ENABLE) Then
@@ -387,7 +388,7 @@ Module Program
     End Function
 
     Private Sub HarmonicTest2()
-        If Not Enabled(INTERVAL_HARMONICS_ENABLE, INTERVAL_HARMONICS_TEST2_ENABLE) Then Exit Sub
+        If Not Enabled(INTERVAL_HARMONICS_ENABLE, INTERVAL_HARMONICS_TEST2_ENABLE) OrElse Not Prm.Keys.Any(Function(k) k.StartsWith(INTERVAL_SELECT_KEY)) Then Exit Sub
         Dim first = If(Records.Count > 0, Records.First.Item1, DateTime.MinValue)
         Dim last = If(Records.Count > 0, Records.Last.Item1, DateTime.MaxValue)
         Dim span = Period(INTERVAL_PERIOD, first, last)

@@ -1,0 +1,139 @@
+Imports System.Drawing.Printing
+Imports System.Globalization
+Imports ZalroTra
+
+''' <summary>The EN50160 viewer (Frm_FSENMAIN) as Usc_LocalData opens it, evaluated through the AMP2en stand-in.</summary>
+Public Class EnViewerTests
+
+    Private Shared ReadOnly IntervalTabs As String() = {"Tab_Freq_Test1", "Tab_Freq_Test2", "Tab_Volt_Test1", "Tab_Volt_Test2", "Tab_Flick_Test", "Tab_Vunb_Test", "Tab_Harm_Test1", "Tab_Harm_Test2"}
+    Private Shared ReadOnly EventTabs As String() = {"Tab_Swell_Test", "Tab_Dip_Test", "Tab_Int_Test"}
+
+    ''' <summary>A data set the meter stand-in recorded every 10 sec. (interval code 3), filed in PcData.</summary>
+    Private Shared Function RecordTenSeconds(span As TimeSpan) As String
+        Dim media = IO.Path.Combine(IO.Path.GetTempPath(), "meter-" & Guid.NewGuid.ToString("N"))
+        Dim meter As New MeterStandIn.Meter("PQ6315", ProgramRun.Serial, media)
+        meter.Answer("G1", Text.Encoding.ASCII.GetBytes(MeterStandIn.Meter.DefaultSettings.Replace("Interval=7", "Interval=3")), True)
+        MeterStandIn.Recording.RecordPast(meter, span, IO.Path.Combine(media, "MEM"))
+        Dim target = IO.Path.Combine(ProgramRun.DataRoot, "PcData", ProgramRun.Serial, Guid.NewGuid.ToString("N").Substring(0, 8))
+        IO.Directory.CreateDirectory(target)
+        For Each file In IO.Directory.GetFiles(IO.Directory.GetDirectories(IO.Path.Combine(media, "MEM"))(0))
+            IO.File.Copy(file, IO.Path.Combine(target, IO.Path.GetFileName(file)))
+        Next
+        IO.Directory.Delete(media, True)
+        Return target
+    End Function
+
+    ''' <summary>Selects the data set and clicks EN50160 in the data list; the report parameters asked for first are taken with OK.</summary>
+    Private Shared Function Open(folder As String, Optional parameters As Func(Of Form, Boolean) = Nothing) As Frm_FSENMAIN
+        Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
+        main.Usc_LocalData.SetSelection(folder, False)
+        Dim before = Application.OpenForms.OfType(Of Frm_FSENMAIN).ToArray
+        ProgramRun.Answer(If(parameters, Function(f) If(TypeOf f Is Frm_FSDLREPR, ProgramRun.Click(f, "Btn_OK"), False)))
+        CType(ProgramRun.Field(main.Usc_LocalData, "Tsb_OpenEN"), ToolStripButton).PerformClick()
+        Return Application.OpenForms.OfType(Of Frm_FSENMAIN).Except(before).Single
+    End Function
+
+    Private Shared Function TabShown(en As Frm_FSENMAIN, name As String) As Boolean
+        Return CType(ProgramRun.Field(en, name), C1.Win.C1Command.C1DockingTabPage).TabVisible
+    End Function
+
+    Private Shared Function Cell(en As Frm_FSENMAIN, table As String, label As String) As String
+        Return CType(ProgramRun.Field(ProgramRun.Field(en, table), label), Label).Text
+    End Function
+
+    <Fact>
+    Public Sub EvaluationFillsEachTabWithTheData()
+        Dim folder = RecordTenSeconds(TimeSpan.FromMinutes(30))
+        Dim en = Open(folder)
+        Assert.All(IntervalTabs.Concat(EventTabs), Sub(t) Assert.True(TabShown(en, t), t))
+        Dim lines = IO.File.ReadAllLines(IO.Directory.GetFiles(folder, "INP*.PQD")(0))
+        Dim at = Array.IndexOf(lines(1).Split(","c), "AVG_f[Hz]")
+        Dim freq = lines.Skip(2).Select(Function(l) Double.Parse(l.Split(","c)(at), CultureInfo.InvariantCulture)).ToArray
+        Assert.Equal(freq.Min.ToString("0.00"), Cell(en, "Usc_Interval_Freq_Test1", "Lbl_Row2_Col2"))
+        Assert.Equal(freq.Max.ToString("0.00"), Cell(en, "Usc_Interval_Freq_Test1", "Lbl_Row3_Col2"))
+        Assert.Equal(freq.Length.ToString, Cell(en, "Usc_Interval_Freq_Test1", "Lbl_Row5_Col2"))
+    End Sub
+
+    ''' <summary>Data recorded less often than every 10 sec. has no interval parameters, so only the event tests are evaluated.</summary>
+    <Fact>
+    Public Sub SlowRecordsGetOnlyTheEventTests()
+        Dim intervalPage As Boolean = True
+        Dim en = Open(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)),
+                      Function(f)
+                          If Not TypeOf f Is Frm_FSDLREPR Then Return False
+                          intervalPage = CType(ProgramRun.Field(f, "Tab_Control"), TabControl).TabPages.ContainsKey(CONST_TAB_INTE_NAM)
+                          Return ProgramRun.Click(f, "Btn_OK")
+                      End Function)
+        Assert.False(intervalPage)
+        Assert.All(IntervalTabs, Sub(t) Assert.False(TabShown(en, t), t))
+        Assert.All(EventTabs, Sub(t) Assert.True(TabShown(en, t), t))
+    End Sub
+
+    ''' <summary>A narrower voltage range and a dip duration taken out in the list editor, saved and re-evaluated.</summary>
+    <Fact>
+    Public Sub ChangedParameterChangesTheVerdict()
+        Dim folder = RecordTenSeconds(TimeSpan.FromMinutes(30))
+        Dim en = Open(folder)
+        Dim verdict = Cell(en, "Usc_Interval_Volt_Test1", "Lbl_Result_Col2")
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is Frm_FSDLREPR Then Return False
+                              f.BeginInvoke(New Action(Sub()
+                                                           Dim pages = CType(ProgramRun.Field(f, "Tab_Control"), TabControl)
+                                                           pages.SelectedTab = pages.TabPages(CONST_TAB_EVEN_NAM)
+                                                           ProgramRun.Click(f, "Btn_Dip_Kikan_Edit")
+                                                           CType(ProgramRun.Field(f, "Num_Voltage_Range1_From"), NumericUpDown).Value = -1
+                                                           CType(ProgramRun.Field(f, "Num_Voltage_Range1_To"), NumericUpDown).Value = 1
+                                                           ProgramRun.Click(f, "Btn_OK")
+                                                       End Sub))
+                              Return True
+                          End Function)
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is Frm_FSDLLIST Then Return False
+                              Dim list = CType(ProgramRun.Field(f, "Lst_Data"), ListBox)
+                              list.SelectedIndex = list.Items.Count - 1
+                              ProgramRun.Click(f, "Btn_Delete")
+                              Return ProgramRun.Click(f, "Btn_OK")
+                          End Function)
+        CType(ProgramRun.Field(en, "Tsb_DisplayEdit"), ToolStripButton).PerformClick()
+        Dim saved = IO.File.ReadAllLines(IO.Path.Combine(folder, STR_RPT_PRM_FNAM))
+        Assert.Contains(INTERVAL_VOLTAGE_TEST1_RANGE & "=-1,1", saved)
+        Assert.Contains(EVENT_DIP_TEST1_TIME & "=0.01,0.20,0.50,1.00,5.00", saved)
+        Assert.NotEqual(verdict, Cell(en, "Usc_Interval_Volt_Test1", "Lbl_Result_Col2"))
+    End Sub
+
+    ''' <summary>
+    ''' Print from the tool bar: the header dialog, the preview with its print and PDF buttons, then
+    ''' the pages as the preview, printer and PDF draw them (Mono has no printer, so on a bitmap).
+    ''' </summary>
+    <Fact>
+    Public Sub PrintBuildsTheReportPages()
+        Dim en = Open(RecordTenSeconds(TimeSpan.FromMinutes(20)))
+        Dim buttons As String() = Nothing
+        ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSENPRCONF, ProgramRun.Click(f, "Btn_OK"), False))
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is PrintPreviewDialog Then Return False
+                              buttons = f.Controls.OfType(Of ToolStrip).Single.Items.Cast(Of ToolStripItem).Select(Function(i) i.ToolTipText).ToArray
+                              f.Close()
+                              Return True
+                          End Function)
+        CType(ProgramRun.Field(en, "Tsb_PrintList"), ToolStripButton).PerformClick()
+        Assert.Equal({"Print", "PDF output"}, buttons.Take(2))
+
+        Dim pages = 0
+        Dim more = True
+        Do While more AndAlso pages < 50
+            Using page As New Bitmap(827, 1169), g = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                Dim e As New PrintPageEventArgs(g, New Rectangle(50, 20, 727, 1129), New Rectangle(0, 0, 827, 1169), New PageSettings)
+                ProgramRun.Run(en, "PrDoc_List_PrintPage", en, e)
+                more = e.HasMorePages
+                pages += 1
+                Assert.True(page.GetPixel(413, 584).ToArgb <> Color.White.ToArgb OrElse Enumerable.Range(0, 100).Any(Function(y) page.GetPixel(200, 100 + y * 10).ToArgb <> Color.White.ToArgb), "page " & pages & " is blank")
+            End Using
+        Loop
+        Assert.Equal(CInt(ProgramRun.Field(en, "Int_AllPageCount")), pages)
+        Assert.True(pages > IntervalTabs.Length + EventTabs.Length)
+    End Sub
+
+End Class
