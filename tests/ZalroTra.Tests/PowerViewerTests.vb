@@ -1,0 +1,80 @@
+Imports System.Drawing.Printing
+Imports ZalroTra
+
+''' <summary>The power data viewer (Mdi_FSVWMAIN / Frm_FSVWMAIN) as the data list's Power button opens it.</summary>
+Public Class PowerViewerTests
+
+    ''' <summary>Records a data set, opens it as Usc_LocalData does (row selected, Power), and waits until the viewer is filled.</summary>
+    Private Shared Function Open(span As TimeSpan, ByRef records As List(Of String())) As Frm_FSVWMAIN
+        Dim folder = ProgramRun.RecordDataSet(span)
+        Dim main = ProgramRun.Main()
+        Dim list = CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData)
+        list.Fnc_Refresh()
+        Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+        list.SetSelection(folder, True)
+        Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+        ProgramRun.Pump(Function() viewer.Enabled, 30)
+        records = IO.File.ReadAllLines(IO.Directory.GetFiles(folder, "INP*")(0)).Skip(2).Select(Function(l) l.Split(","c)).ToList
+        Return viewer.Pub_FSVWMAIN
+    End Function
+
+    ''' <summary>Row r of a data list as the sheet shows it.</summary>
+    Private Shared Function ListRow(frm As Frm_FSVWMAIN, r As Integer) As String()
+        Dim sheet = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet")
+        Return Enumerable.Range(0, CInt(sheet.ColumnCount)).Select(Function(c) CStr(sheet.Cells(r, c).Text)).ToArray
+    End Function
+
+    Private Shared Function ListRows(frm As Frm_FSVWMAIN) As Integer
+        Return CInt(ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet").RowCount)
+    End Function
+
+    ''' <summary>Answers the next save dialog (Mono's file dialog form) with the given path.</summary>
+    Private Shared Sub SaveAs(path As String)
+        ProgramRun.Answer(Function(f)
+                              If f.Text <> "Save file" Then Return False
+                              f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                              Return True
+                          End Function)
+    End Sub
+
+    ''' <summary>Runs the action on the modal form of type T once it is shown, after its opener's call has returned to the message loop.</summary>
+    Private Shared Sub OnShown(Of T As Form)(action As Action(Of T))
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is T Then Return False
+                              f.BeginInvoke(Sub()
+                                                Try
+                                                    action(CType(f, T))
+                                                Finally
+                                                    f.Close()
+                                                End Try
+                                            End Sub)
+                              Return True
+                          End Function)
+    End Sub
+
+    ''' <summary>Draws one page of a print document as the preview would, on a bitmap (Mono has no printers).</summary>
+    Private Shared Function PrintPage(owner As Object, handler As String, document As PrintDocument) As PrintPageEventArgs
+        Dim page As New Bitmap(827, 1169)
+        Dim settings = document.DefaultPageSettings
+        Dim args As New PrintPageEventArgs(Graphics.FromImage(page), New Rectangle(70, 60, 687, 1059), New Rectangle(0, 0, 827, 1169), settings)
+        ProgramRun.Run(owner, handler, document, args)
+        Return args
+    End Function
+
+    <Fact>
+    Public Sub GraphsAndListShowTheFileValues()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Assert.Equal(records.Count, ListRows(frm))
+        Dim row = ListRow(frm, 0)
+        Assert.Equal(records(0)(1), row(1))
+        Assert.Equal(records(0).Skip(3).Take(10), row.Skip(3).Take(10))
+        Dim cell = CType(ProgramRun.Field(frm.Usc_GraphMain, "Usc_GraphCell1"), CyteVik.Usc_GraphCell)
+        Dim chart = CType(ProgramRun.Field(cell, "Cht_Graph"), DataVisualization.Charting.Chart)
+        Dim series = chart.Series.Where(Function(s) s.Enabled AndAlso s.Points.Count > 0).ToArray
+        Assert.NotEmpty(series)
+        Assert.Equal(records.Count, series(0).Points.Count)
+    End Sub
+
+End Class
