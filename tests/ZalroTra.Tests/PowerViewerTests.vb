@@ -8,8 +8,8 @@ Public Class PowerViewerTests
     Private Shared Function Open(span As TimeSpan, ByRef records As List(Of String())) As Frm_FSVWMAIN
         Dim folder = ProgramRun.RecordDataSet(span)
         Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
         Dim list = CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData)
-        list.Fnc_Refresh()
         Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
         list.SetSelection(folder, True)
         Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
@@ -75,6 +75,39 @@ Public Class PowerViewerTests
         Dim series = chart.Series.Where(Function(s) s.Enabled AndAlso s.Points.Count > 0).ToArray
         Assert.NotEmpty(series)
         Assert.Equal(records.Count, series(0).Points.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PagingAndCursorMove()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim start = CType(ProgramRun.Field(frm, "Hsc_FileDataRecSta"), HScrollBar)
+        Dim first = start.Value
+        Assert.Equal(records(0)(1), ListRow(frm, 0)(1))
+        ProgramRun.Click(frm, "Btn_PageForwardLarge")
+        Assert.Equal(first + frm.PageDataRecNum \ 2, start.Value)
+        Assert.Equal(records(frm.PageDataRecNum \ 2)(1), ListRow(frm, 0)(1))
+
+        Dim cursor = frm.CursorPos
+        CType(ProgramRun.Field(frm.Usc_GraphMain, "Btn_CursorForward"), Button).PerformClick()
+        Assert.Equal(cursor + 1, frm.CursorPos)
+        Dim sheet = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet")
+        Assert.Equal(frm.CursorPos - 1, CInt(sheet.ActiveRowIndex))
+        CType(ProgramRun.Field(frm.Usc_GraphMain, "Btn_CursorBack"), Button).PerformClick()
+        Assert.Equal(cursor, frm.CursorPos)
+    End Sub
+
+    <Fact>
+    Public Sub ReportSkipThinsTheRecords()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim skip = CType(ProgramRun.Field(frm, "Tsc_ReportSkip"), ToolStripComboBox)
+        skip.SelectedIndex = skip.Items.Cast(Of Object).ToList.FindIndex(Function(x) x.ToString = "5")
+        CType(ProgramRun.Field(frm, "Tsb_ReportSkip"), ToolStripButton).PerformClick()
+        Assert.Equal(5, frm.ReportSkip)
+        Assert.Equal(records(0)(1), ListRow(frm, 0)(1))
+        Assert.Equal(records(5)(1), ListRow(frm, 1)(1))
+        Assert.Equal(records(10)(3), ListRow(frm, 2)(3))
     End Sub
 
 End Class
