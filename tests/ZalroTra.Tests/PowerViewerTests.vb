@@ -38,6 +38,9 @@ Public Class PowerViewerTests
                           End Function)
     End Sub
 
+    ''' <summary>Failures of the actions run on modal forms.</summary>
+    Private Shared ReadOnly Failures As New List(Of Exception)
+
     ''' <summary>Runs the action on the modal form of type T once it is shown, after its opener's call has returned to the message loop.</summary>
     Private Shared Sub OnShown(Of T As Form)(action As Action(Of T))
         ProgramRun.Answer(Function(f)
@@ -45,6 +48,8 @@ Public Class PowerViewerTests
                               f.BeginInvoke(Sub()
                                                 Try
                                                     action(CType(f, T))
+                                                Catch ex As Exception
+                                                    Failures.Add(ex)
                                                 Finally
                                                     f.Close()
                                                 End Try
@@ -108,6 +113,51 @@ Public Class PowerViewerTests
         Assert.Equal(records(0)(1), ListRow(frm, 0)(1))
         Assert.Equal(records(5)(1), ListRow(frm, 1)(1))
         Assert.Equal(records(10)(3), ListRow(frm, 2)(3))
+    End Sub
+
+    <Fact>
+    Public Sub ReportListAndCsvHoldTheData()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim header = IO.File.ReadAllLines(CType(ProgramRun.Field(frm, "Ary_DataFile"), Cls_CSALDATF())(0).FileName)(1).Split(","c)
+        Dim csv = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".csv")
+        Dim wp As String = Nothing, unit As String = Nothing, more As Boolean
+        Dim failure As Exception = Nothing
+        OnShown(Of Frm_FSPRCONF)(Sub(conf)
+                                     Try
+                                         ' The report: its preview computes the figures on its first page.
+                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         ProgramRun.Click(conf, "Btn_PrtRpt")
+                                         PrintPage(conf, "PrDoc_Report_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_Report"), PrintDocument))
+                                         wp = CStr(ProgramRun.Field(conf, "Prv_WP"))
+                                         unit = CType(ProgramRun.Field(conf, "Cmb_EleUnit"), ComboBox).Text
+                                         ' The list.
+                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         ProgramRun.Click(conf, "Btn_PrtLst")
+                                         more = PrintPage(conf, "PrDoc_List_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_List"), PrintDocument)).HasMorePages
+                                         SaveAs(csv)
+                                         ProgramRun.Click(conf, "Btn_Csv")
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
+                                 End Sub)
+        CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
+        If failure IsNot Nothing Then Throw failure
+        Assert.Empty(Failures)
+        Dim value = Function(text As String) Double.Parse(text, Globalization.CultureInfo.InvariantCulture)
+        ' The report's energy total is the last reading of the WP+ counter, in the chosen unit (k by default).
+        Assert.Equal("k", unit)
+        Assert.Equal((Fix(value(records.Last()(Array.IndexOf(header, "INTEG_WP+[Wh]"))) / 100) / 10).ToString("0.0"), wp)
+        ' 180 records fill more than one list page.
+        Assert.True(more)
+        ' The CSV: the average row over the data, then one numbered row per record.
+        Dim lines = IO.File.ReadAllLines(csv)
+        Dim average = lines.First(Function(l) l.StartsWith(",,Average,")).Split(","c)
+        Assert.Equal(records.Average(Function(r) value(r(3))), value(average(3)), 3)
+        Dim rows = lines.SkipWhile(Function(l) Not l.StartsWith("No,")).Skip(1).Select(Function(l) l.Split(","c)).ToList
+        Assert.Equal(records.Count, rows.Count)
+        Assert.Equal(value(records(0)(3)), value(rows(0)(3)))
+        Assert.Equal(value(records.Last()(50)), value(rows.Last()(50)))
     End Sub
 
 End Class
