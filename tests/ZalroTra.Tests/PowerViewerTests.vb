@@ -160,4 +160,34 @@ Public Class PowerViewerTests
         Assert.Equal(value(records.Last()(50)), value(rows.Last()(50)))
     End Sub
 
+    <Fact>
+    Public Sub SyncShowsAndRecordsTheMeterLive()
+        Using line As New MeterLine
+            Dim main = ProgramRun.Main()
+            ' The meter as the main form's port probe finds it, handed to the sync frame as Tsb_RunSync_Click does for one meter.
+            ProgramRun.Run(main, "GetMeterThread", line.Port)
+            Dim viewer As New Mdi_FSVWMAIN
+            viewer.RunMode = 1
+            viewer.Meter = {main.Meter(line.Serial)}
+            viewer.DataFolderName = String.Empty
+            viewer.DataFileName = String.Empty
+            viewer.Show(main)
+            Dim frm = viewer.Pub_FSVWMAIN
+            Try
+                Assert.True(ProgramRun.Pump(Function() ListRows(frm) >= 3, 60), String.Join("|", ProgramRun.Messages))
+                Dim row = ListRow(frm, 0)
+                Dim volts As Double
+                Assert.True(Double.TryParse(row(3), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, volts), row(3))
+                Assert.InRange(volts, 200, 260)
+                Dim recorded = IO.Path.Combine(ProgramRun.DataRoot, "Sync", line.Serial)
+                Assert.NotEmpty(IO.Directory.GetFiles(recorded, "*", IO.SearchOption.AllDirectories))
+            Finally
+                ' Closing asks whether the meters keep measuring: Yes.
+                ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSDLCSYN, ProgramRun.Click(f, "Btn_Yes"), False))
+                viewer.Close()
+                main.Meter(line.Serial).Close()
+            End Try
+        End Using
+    End Sub
+
 End Class
