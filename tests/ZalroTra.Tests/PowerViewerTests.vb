@@ -3,6 +3,14 @@ Imports ZalroTra
 
 ''' <summary>The power data viewer (Mdi_FSVWMAIN / Frm_FSVWMAIN) as the data list's Power button opens it.</summary>
 Public Class PowerViewerTests
+    Implements IDisposable
+
+    ''' <summary>Closes the viewers a test opened.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each viewer In Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+            viewer.Close()
+        Next
+    End Sub
 
     ''' <summary>Records a data set, opens it as Usc_LocalData does (row selected, Power), and waits until the viewer is filled.</summary>
     Private Shared Function Open(span As TimeSpan, ByRef records As List(Of String())) As Frm_FSVWMAIN
