@@ -198,4 +198,52 @@ Public Class PowerViewerTests
         End Using
     End Sub
 
+    ''' <summary>Files two data sets that two meters recorded as sync partners over the same span, as their downloads leave them; returns their folders.</summary>
+    Private Shared Function RecordPair(span As TimeSpan) As List(Of String)
+        Dim serials = {ProgramRun.Serial, "23010002"}
+        Dim folders As New List(Of String)
+        Dim till = DateTime.Now
+        For n = 0 To 1
+            Dim media = IO.Path.Combine(IO.Path.GetTempPath(), "meter-" & Guid.NewGuid.ToString("N"))
+            Dim meter As New MeterStandIn.Meter("PQ6315", serials(n), media)
+            Call New MeterStandIn.Recording(meter, till - span, serials(1 - n)).Finish(till, IO.Path.Combine(media, "MEM"))
+            Dim target = IO.Path.Combine(ProgramRun.DataRoot, "PcData", serials(n), Guid.NewGuid.ToString("N").Substring(0, 8))
+            IO.Directory.CreateDirectory(target)
+            For Each file In IO.Directory.GetFiles(IO.Directory.GetDirectories(IO.Path.Combine(media, "MEM"))(0))
+                IO.File.Copy(file, IO.Path.Combine(target, IO.Path.GetFileName(file)))
+            Next
+            folders.Add(target)
+        Next
+        Return folders
+    End Function
+
+    <Fact>
+    Public Sub SumTabAddsTheTwoMetersOfASyncPair()
+        Dim folders = RecordPair(TimeSpan.FromMinutes(30))
+        Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
+        ' Partners are matched by start time when a time lag is allowed.
+        Com6315.SettingSyncTimeLag = 1
+        Try
+            Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+            CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData).SetSelection(folders(0), True)
+            Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+            ProgramRun.Pump(Function() viewer.Enabled, 30)
+            Dim frm = viewer.Pub_FSVWMAIN
+            Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(frm, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
+            ' The sum list's first value column is AVG_P[W] of both meters added, record by record.
+            Dim power = Function(folder As String, r As Integer)
+                            Dim lines = IO.File.ReadAllLines(IO.Directory.GetFiles(folder, "INP*")(0))
+                            Return Double.Parse(lines(r + 2).Split(","c)(Array.IndexOf(lines(1).Split(","c), "AVG_P[W]")), Globalization.CultureInfo.InvariantCulture)
+                        End Function
+            Dim sum = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataListSum"), "Spr_DataListSheet")
+            For r = 0 To 1
+                Dim shown = Double.Parse(CStr(sum.Cells(r, 3).Text), Globalization.CultureInfo.InvariantCulture)
+                Assert.Equal(power(folders(0), r) + power(folders(1), r), shown, 0.001 * shown)
+            Next
+        Finally
+            Com6315.SettingSyncTimeLag = 0
+        End Try
+    End Sub
+
 End Class
