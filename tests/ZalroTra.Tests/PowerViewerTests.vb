@@ -111,6 +111,23 @@ Public Class PowerViewerTests
     End Sub
 
     <Fact>
+    Public Sub FullScaleOverviewShowsTheFileAndAClickJumpsThere()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        CType(ProgramRun.Field(frm, "Tsb_DisplayFullScale"), ToolStripButton).PerformClick()
+        Dim overview = frm.MdiParent.MdiChildren.OfType(Of Frm_FSFSMAIN).Single
+        Dim cell = CType(ProgramRun.Field(overview.Usc_GraphMain, "Usc_GraphCell1"), CyteVik.Usc_GraphCell)
+        Dim chart = CType(ProgramRun.Field(cell, "Cht_Graph"), DataVisualization.Charting.Chart)
+        Dim shown = chart.Series.Where(Function(x) x.Enabled AndAlso x.Points.Count > 0).First.Points.Count
+        Assert.InRange(shown, 2, records.Count)
+        ' A click halfway along the overview moves the viewer to about the middle of the file.
+        ProgramRun.Run(overview, "Usc_GraphMain_ExEventChartClick", Point.Empty, shown \ 2)
+        Dim start = CType(ProgramRun.Field(frm, "Hsc_FileDataRecSta"), HScrollBar).Value
+        Assert.InRange(start, records.Count \ 3, records.Count * 2 \ 3)
+        Assert.Equal(records(start)(1), ListRow(frm, 0)(1))
+    End Sub
+
+    <Fact>
     Public Sub ReportSkipThinsTheRecords()
         Dim records As List(Of String()) = Nothing
         Dim frm = Open(TimeSpan.FromHours(3), records)
