@@ -6,7 +6,7 @@ Public Class Frm_FSDLPDFF
     Public Doc_PrintData As System.Drawing.Printing.PrintDocument      'Form caller에서 인수 받아옴
     Private Sub Btn_PdfOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_PdfOut.Click
         Dim PS As System.Drawing.Printing.PrintController = Doc_PrintData.PrintController
-        Dim PC As New Cls_PagePrintController()
+        Dim PC As New System.Drawing.Printing.PreviewPrintController()
         ' 출력 전 초기 출력방식의 원래 속성에서 미리보기 속성으로 교체
         Doc_PrintData.PrintController = PC
         ' With the preview controller, Print renders pages to images instead of the printer, which
@@ -64,14 +64,4 @@ Public Class Frm_FSDLPDFF
     Private Sub Frm_FSDLPDFF_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Rdb_NormalQuality.Checked = True
     End Sub
-    ''' <summary>
-    ''' The preview controller, which on Mono starts only with a valid printer; there the pages are
-    ''' drawn to images without one.
-    ''' </summary>
-    Private Class Cls_PagePrintController
-        Inherits System.Drawing.Printing.PreviewPrintController
-        Public Overrides Sub OnStartPrint(ByVal document As System.Drawing.Printing.PrintDocument, ByVal e As System.Drawing.Printing.PrintEventArgs)
-            If Type.GetType("Mono.Runtime") Is Nothing Then MyBase.OnStartPrint(document, e)
-        End Sub
-    End Class
 End Class
