@@ -1,0 +1,266 @@
+Imports System.Drawing.Printing
+Imports ZalroTra
+
+''' <summary>The power data viewer (Mdi_FSVWMAIN / Frm_FSVWMAIN) as the data list's Power button opens it.</summary>
+Public Class PowerViewerTests
+    Implements IDisposable
+
+    ''' <summary>Closes the viewers a test opened.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each viewer In Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+            viewer.Close()
+        Next
+    End Sub
+
+    ''' <summary>Records a data set, opens it as Usc_LocalData does (row selected, Power), and waits until the viewer is filled.</summary>
+    Private Shared Function Open(span As TimeSpan, ByRef records As List(Of String())) As Frm_FSVWMAIN
+        Dim folder = ProgramRun.RecordDataSet(span)
+        Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
+        Dim list = CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData)
+        Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+        list.SetSelection(folder, True)
+        Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+        ProgramRun.Pump(Function() viewer.Enabled, 30)
+        records = IO.File.ReadAllLines(IO.Directory.GetFiles(folder, "INP*")(0)).Skip(2).Select(Function(l) l.Split(","c)).ToList
+        Return viewer.Pub_FSVWMAIN
+    End Function
+
+    ''' <summary>Row r of a data list as the sheet shows it.</summary>
+    Private Shared Function ListRow(frm As Frm_FSVWMAIN, r As Integer) As String()
+        Dim sheet = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet")
+        Return Enumerable.Range(0, CInt(sheet.ColumnCount)).Select(Function(c) CStr(sheet.Cells(r, c).Text)).ToArray
+    End Function
+
+    Private Shared Function ListRows(frm As Frm_FSVWMAIN) As Integer
+        Return CInt(ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet").RowCount)
+    End Function
+
+    ''' <summary>Answers the next save dialog (Mono's file dialog form) with the given path.</summary>
+    Private Shared Sub SaveAs(path As String)
+        ProgramRun.Answer(Function(f)
+                              If f.Text <> "Save file" Then Return False
+                              f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                              Return True
+                          End Function)
+    End Sub
+
+    ''' <summary>Failures of the actions run on modal forms.</summary>
+    Private Shared ReadOnly Failures As New List(Of Exception)
+
+    ''' <summary>Runs the action on the modal form of type T once it is shown, after its opener's call has returned to the message loop.</summary>
+    Private Shared Sub OnShown(Of T As Form)(action As Action(Of T))
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is T Then Return False
+                              f.BeginInvoke(Sub()
+                                                Try
+                                                    action(CType(f, T))
+                                                Catch ex As Exception
+                                                    Failures.Add(ex)
+                                                Finally
+                                                    f.Close()
+                                                End Try
+                                            End Sub)
+                              Return True
+                          End Function)
+    End Sub
+
+    ''' <summary>Draws one page of a print document as the preview would, on a bitmap (Mono has no printers).</summary>
+    Private Shared Function PrintPage(owner As Object, handler As String, document As PrintDocument) As PrintPageEventArgs
+        Dim page As New Bitmap(827, 1169)
+        Dim settings = document.DefaultPageSettings
+        Dim args As New PrintPageEventArgs(Graphics.FromImage(page), New Rectangle(70, 60, 687, 1059), New Rectangle(0, 0, 827, 1169), settings)
+        ProgramRun.Run(owner, handler, document, args)
+        Return args
+    End Function
+
+    <Fact>
+    Public Sub GraphsAndListShowTheFileValues()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Assert.Equal(records.Count, ListRows(frm))
+        Dim row = ListRow(frm, 0)
+        Assert.Equal(records(0)(1), row(1))
+        Assert.Equal(records(0).Skip(3).Take(10), row.Skip(3).Take(10))
+        Dim cell = CType(ProgramRun.Field(frm.Usc_GraphMain, "Usc_GraphCell1"), CyteVik.Usc_GraphCell)
+        Dim chart = CType(ProgramRun.Field(cell, "Cht_Graph"), DataVisualization.Charting.Chart)
+        Dim series = chart.Series.Where(Function(s) s.Enabled AndAlso s.Points.Count > 0).ToArray
+        Assert.NotEmpty(series)
+        Assert.Equal(records.Count, series(0).Points.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PagingAndCursorMove()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim start = CType(ProgramRun.Field(frm, "Hsc_FileDataRecSta"), HScrollBar)
+        Dim first = start.Value
+        Assert.Equal(records(0)(1), ListRow(frm, 0)(1))
+        ProgramRun.Click(frm, "Btn_PageForwardLarge")
+        Assert.Equal(first + frm.PageDataRecNum \ 2, start.Value)
+        Assert.Equal(records(frm.PageDataRecNum \ 2)(1), ListRow(frm, 0)(1))
+
+        Dim cursor = frm.CursorPos
+        CType(ProgramRun.Field(frm.Usc_GraphMain, "Btn_CursorForward"), Button).PerformClick()
+        Assert.Equal(cursor + 1, frm.CursorPos)
+        Dim sheet = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet")
+        Assert.Equal(frm.CursorPos - 1, CInt(sheet.ActiveRowIndex))
+        CType(ProgramRun.Field(frm.Usc_GraphMain, "Btn_CursorBack"), Button).PerformClick()
+        Assert.Equal(cursor, frm.CursorPos)
+    End Sub
+
+    <Fact>
+    Public Sub FullScaleOverviewShowsTheFileAndAClickJumpsThere()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        CType(ProgramRun.Field(frm, "Tsb_DisplayFullScale"), ToolStripButton).PerformClick()
+        Dim overview = frm.MdiParent.MdiChildren.OfType(Of Frm_FSFSMAIN).Single
+        Dim cell = CType(ProgramRun.Field(overview.Usc_GraphMain, "Usc_GraphCell1"), CyteVik.Usc_GraphCell)
+        Dim chart = CType(ProgramRun.Field(cell, "Cht_Graph"), DataVisualization.Charting.Chart)
+        Dim shown = chart.Series.Where(Function(x) x.Enabled AndAlso x.Points.Count > 0).First.Points.Count
+        Assert.InRange(shown, 2, records.Count)
+        ' A click halfway along the overview moves the viewer to about the middle of the file.
+        ProgramRun.Run(overview, "Usc_GraphMain_ExEventChartClick", Point.Empty, shown \ 2)
+        Dim start = CType(ProgramRun.Field(frm, "Hsc_FileDataRecSta"), HScrollBar).Value
+        Assert.InRange(start, records.Count \ 3, records.Count * 2 \ 3)
+        Assert.Equal(records(start)(1), ListRow(frm, 0)(1))
+    End Sub
+
+    <Fact>
+    Public Sub ReportSkipThinsTheRecords()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim skip = CType(ProgramRun.Field(frm, "Tsc_ReportSkip"), ToolStripComboBox)
+        skip.SelectedIndex = skip.Items.Cast(Of Object).ToList.FindIndex(Function(x) x.ToString = "5")
+        CType(ProgramRun.Field(frm, "Tsb_ReportSkip"), ToolStripButton).PerformClick()
+        Assert.Equal(5, frm.ReportSkip)
+        Assert.Equal(records(0)(1), ListRow(frm, 0)(1))
+        Assert.Equal(records(5)(1), ListRow(frm, 1)(1))
+        Assert.Equal(records(10)(3), ListRow(frm, 2)(3))
+    End Sub
+
+    <Fact>
+    Public Sub ReportListAndCsvHoldTheData()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim header = IO.File.ReadAllLines(CType(ProgramRun.Field(frm, "Ary_DataFile"), Cls_CSALDATF())(0).FileName)(1).Split(","c)
+        Dim csv = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".csv")
+        Dim wp As String = Nothing, unit As String = Nothing, more As Boolean
+        Dim failure As Exception = Nothing
+        OnShown(Of Frm_FSPRCONF)(Sub(conf)
+                                     Try
+                                         ' The report: its preview computes the figures on its first page.
+                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         ProgramRun.Click(conf, "Btn_PrtRpt")
+                                         PrintPage(conf, "PrDoc_Report_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_Report"), PrintDocument))
+                                         wp = CStr(ProgramRun.Field(conf, "Prv_WP"))
+                                         unit = CType(ProgramRun.Field(conf, "Cmb_EleUnit"), ComboBox).Text
+                                         ' The list.
+                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         ProgramRun.Click(conf, "Btn_PrtLst")
+                                         more = PrintPage(conf, "PrDoc_List_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_List"), PrintDocument)).HasMorePages
+                                         SaveAs(csv)
+                                         ProgramRun.Click(conf, "Btn_Csv")
+                                     Catch ex As Exception
+                                         failure = ex
+                                     End Try
+                                 End Sub)
+        CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
+        If failure IsNot Nothing Then Throw failure
+        Assert.Empty(Failures)
+        Dim value = Function(text As String) Double.Parse(text, Globalization.CultureInfo.InvariantCulture)
+        ' The report's energy total is the last reading of the WP+ counter, in the chosen unit (k by default).
+        Assert.Equal("k", unit)
+        Assert.Equal((Fix(value(records.Last()(Array.IndexOf(header, "INTEG_WP+[Wh]"))) / 100) / 10).ToString("0.0"), wp)
+        ' 180 records fill more than one list page.
+        Assert.True(more)
+        ' The CSV: the average row over the data, then one numbered row per record.
+        Dim lines = IO.File.ReadAllLines(csv)
+        Dim average = lines.First(Function(l) l.StartsWith(",,Average,")).Split(","c)
+        Assert.Equal(records.Average(Function(r) value(r(3))), value(average(3)), 3)
+        Dim rows = lines.SkipWhile(Function(l) Not l.StartsWith("No,")).Skip(1).Select(Function(l) l.Split(","c)).ToList
+        Assert.Equal(records.Count, rows.Count)
+        Assert.Equal(value(records(0)(3)), value(rows(0)(3)))
+        Assert.Equal(value(records.Last()(50)), value(rows.Last()(50)))
+    End Sub
+
+    <Fact>
+    Public Sub SyncShowsAndRecordsTheMeterLive()
+        Using line As New MeterLine
+            Dim main = ProgramRun.Main()
+            ' The meter as the main form's port probe finds it, handed to the sync frame as Tsb_RunSync_Click does for one meter.
+            ProgramRun.Run(main, "GetMeterThread", line.Port)
+            Dim viewer As New Mdi_FSVWMAIN
+            viewer.RunMode = 1
+            viewer.Meter = {main.Meter(line.Serial)}
+            viewer.DataFolderName = String.Empty
+            viewer.DataFileName = String.Empty
+            viewer.Show(main)
+            Dim frm = viewer.Pub_FSVWMAIN
+            Try
+                Assert.True(ProgramRun.Pump(Function() ListRows(frm) >= 3, 60), String.Join("|", ProgramRun.Messages))
+                Dim row = ListRow(frm, 0)
+                Dim volts As Double
+                Assert.True(Double.TryParse(row(3), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, volts), row(3))
+                Assert.InRange(volts, 200, 260)
+                Dim recorded = IO.Path.Combine(ProgramRun.DataRoot, "Sync", line.Serial)
+                Assert.NotEmpty(IO.Directory.GetFiles(recorded, "*", IO.SearchOption.AllDirectories))
+            Finally
+                ' Closing asks whether the meters keep measuring: Yes.
+                ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSDLCSYN, ProgramRun.Click(f, "Btn_Yes"), False))
+                viewer.Close()
+                main.Meter(line.Serial).Close()
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>Files two data sets that two meters recorded as sync partners over the same span, as their downloads leave them; returns their folders.</summary>
+    Private Shared Function RecordPair(span As TimeSpan) As List(Of String)
+        Dim serials = {ProgramRun.Serial, "23010002"}
+        Dim folders As New List(Of String)
+        Dim till = DateTime.Now
+        For n = 0 To 1
+            Dim media = IO.Path.Combine(IO.Path.GetTempPath(), "meter-" & Guid.NewGuid.ToString("N"))
+            Dim meter As New MeterStandIn.Meter("PQ6315", serials(n), media)
+            Call New MeterStandIn.Recording(meter, till - span, serials(1 - n)).Finish(till, IO.Path.Combine(media, "MEM"))
+            Dim target = IO.Path.Combine(ProgramRun.DataRoot, "PcData", serials(n), Guid.NewGuid.ToString("N").Substring(0, 8))
+            IO.Directory.CreateDirectory(target)
+            For Each file In IO.Directory.GetFiles(IO.Directory.GetDirectories(IO.Path.Combine(media, "MEM"))(0))
+                IO.File.Copy(file, IO.Path.Combine(target, IO.Path.GetFileName(file)))
+            Next
+            folders.Add(target)
+        Next
+        Return folders
+    End Function
+
+    <Fact>
+    Public Sub SumTabAddsTheTwoMetersOfASyncPair()
+        Dim folders = RecordPair(TimeSpan.FromMinutes(30))
+        Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
+        ' Partners are matched by start time when a time lag is allowed.
+        Com6315.SettingSyncTimeLag = 1
+        Try
+            Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+            CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData).SetSelection(folders(0), True)
+            Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+            ProgramRun.Pump(Function() viewer.Enabled, 30)
+            Dim frm = viewer.Pub_FSVWMAIN
+            Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(frm, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
+            ' The sum list's first value column is AVG_P[W] of both meters added, record by record.
+            Dim power = Function(folder As String, r As Integer)
+                            Dim lines = IO.File.ReadAllLines(IO.Directory.GetFiles(folder, "INP*")(0))
+                            Return Double.Parse(lines(r + 2).Split(","c)(Array.IndexOf(lines(1).Split(","c), "AVG_P[W]")), Globalization.CultureInfo.InvariantCulture)
+                        End Function
+            Dim sum = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataListSum"), "Spr_DataListSheet")
+            For r = 0 To 1
+                Dim shown = Double.Parse(CStr(sum.Cells(r, 3).Text), Globalization.CultureInfo.InvariantCulture)
+                Assert.Equal(power(folders(0), r) + power(folders(1), r), shown, 0.001 * shown)
+            Next
+        Finally
+            Com6315.SettingSyncTimeLag = 0
+        End Try
+    End Sub
+
+End Class
