@@ -670,6 +670,11 @@ Partial Public Class Frm_FSEVMAIN
             'イベント発生状況の枠と全イベントデータを渡す
             NewFrm_FSFSEVMAIN.AddGraphData()
             NewFrm_FSFSEVMAIN.Ary_EventAllData = Me.Ary_EventAllData
+            ' The full-scale form holds only the packed power file, so the event frame's display
+            ' settings are given here from the event file, as RefreshData gives them.
+            For Each Cnt As Usc_EventGraphCell In NewFrm_FSFSEVMAIN.Usc_GraphMain.Flp_Body.Controls
+                Cnt.SetDicGraphDisplay(1, CType(MdiParent, Mdi_FSEVMAIN).ViewWiringIni.GetDictionary(Ary_DataFile(1).MeasureData.HeadInfo.WIRING(0)))
+            Next
             NewFrm_FSFSEVMAIN.Show()
             NewFrm_FSFSEVMAIN.RefreshDisplay()
         End If

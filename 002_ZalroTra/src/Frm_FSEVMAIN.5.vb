@@ -763,7 +763,7 @@ Partial Public Class Frm_FSEVMAIN
     ''' <param name="Arg_Index">レコード番号(0～)</param>
     ''' <returns>チャンネル毎のテーブル。1行目に Str_BinaryHeader の項目と値が並ぶ</returns>
     ''' <remarks>ファイル先頭はファイル名(14byte)+改行、レコードはチャンネル毎に
-    ''' ヘッダ(64byte、カンマ区切り)+データ(DATASIZE byte × VALUE CNT)+改行</remarks>
+    ''' ヘッダ(64byte、カンマ区切り)+データ(2byte × VALUE CNT)+改行</remarks>
     Private Function Fnc_ReadBinaryData(ByVal Arg_DataInfo() As String, ByVal Arg_Index As Integer) As DataSet
         Dim Rt_DataSet As New DataSet
         Dim Fs As IO.FileStream
@@ -778,7 +778,7 @@ Partial Public Class Frm_FSEVMAIN
         Do While Int_Pos + CONST_HEADER_LEN <= Byt_Record.Length
             Dim Str_Head() As String = System.Text.Encoding.ASCII.GetString(Byt_Record, Int_Pos, CONST_HEADER_LEN).Split(","c)
             Dim Dbl_Coefficient As Double = Double.Parse(Str_Head(4), Globalization.CultureInfo.InvariantCulture)
-            Dim Int_Size As Integer = CInt(Str_Head(6))
+            Dim Int_Size As Integer = 2     'Int16 (column 6 is the recorded time span, read by DrawChartWav)
             Dim Int_Count As Integer = CInt(Str_Head(7))
             Dim Dtb_Channel As New DataTable(Str_Head(3).Trim)
             Dim Obj_Item(Str_BinaryHeader.Length + Int_Count - 1) As Object

@@ -385,12 +385,12 @@ Public Class Recording
         Return Math.Sqrt(2) * Rms(channel, t) * Math.Sin(angle)
     End Function
 
-    ''' <summary>Writes one record (a 64-byte headed block of Int16 values per channel); returns its length.</summary>
+    ''' <summary>Writes one record (per channel a 64-byte header: date, time, elapsed, channel, coefficient, period [ns], span [ns], count; then Int16 values); returns its length.</summary>
     Private Shared Function WriteBlocks(stream As Stream, stamp As String, channels As String(), count As Integer, periodNs As Integer, value As Func(Of String, Integer, Double)) As Integer
         Dim start = stream.Position
         Using w As New BinaryWriter(stream, Encoding.ASCII, True)
             For Each channel In channels
-                w.Write(Encoding.ASCII.GetBytes((stamp & "," & channel & ",1.0E-02," & periodNs & ",2," & count & ",").PadRight(64)))
+                w.Write(Encoding.ASCII.GetBytes((stamp & "," & channel & ",1.0E-02," & periodNs & "," & CLng(periodNs) * count & "," & count & ",").PadRight(64)))
                 For j = 0 To count - 1
                     w.Write(CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(value(channel, j) * 100)))))
                 Next
