@@ -80,7 +80,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Return p.YValues
         End Function
 
+        ''' <summary>The data range held while the chart paints (each pixel position would scan every point again).</summary>
+        Private Held As Double()
+        Friend Sub Hold(keep As Boolean)
+            Held = Nothing
+            If keep Then Held = DataRange()
+        End Sub
+
         Private Function DataRange() As Double()
+            If Held IsNot Nothing Then Return Held
             Dim values As New List(Of Double)
             Dim indexedMargin = False
             For Each s In BoundSeries()

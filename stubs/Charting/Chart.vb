@@ -245,6 +245,19 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Private Sub DrawArea(g As Graphics, area As ChartArea)
+            For Each axis In area.Axes
+                axis.Hold(True)
+            Next
+            Try
+                DrawAreaHeld(g, area)
+            Finally
+                For Each axis In area.Axes
+                    axis.Hold(False)
+                Next
+            End Try
+        End Sub
+
+        Private Sub DrawAreaHeld(g As Graphics, area As ChartArea)
             Dim plot = PlotRectangle(area)
             If plot.Width < 2 OrElse plot.Height < 2 Then Return
             If Not area.BackColor.IsEmpty Then

@@ -363,11 +363,11 @@ Public Class Recording
                 Dim record = stamp & "," & (i + 1).ToString("D4") & "," & String.Join(",", fields) & "," & vbCrLf
                 files("EVT") = Tuple.Create(fileOf("EVT"), record.Length)
                 evt.Write(record)
-                ' One block per channel: 180 half-cycle RMS values (VAL) and 9600 samples (WAV) from
-                ' 0.9 s before the event.
+                ' One block per channel: 180 half-cycle RMS values (VAL) from 0.9 s before the event
+                ' and 1920 samples (WAV, 18 cycles) from 0.1 s before it.
                 Dim from = Clock(e.Item1) - 0.9
                 files("VAL") = Tuple.Create(fileOf("VAL"), WriteBlocks(val, stamp, channels, 180, 10000000, Function(c, j) Rms(c, from + j * 0.01)))
-                files("WAV") = Tuple.Create(fileOf("WAV"), WriteBlocks(wav, stamp, channels, 9600, 187500, Function(c, j) Sample(c, from + j * 0.0001875)))
+                files("WAV") = Tuple.Create(fileOf("WAV"), WriteBlocks(wav, stamp, channels, 1920, 187500, Function(c, j) Sample(c, from + 0.8 + j * 0.0001875)))
             Next
         End Using
         Return counts
@@ -390,7 +390,7 @@ Public Class Recording
         Dim start = stream.Position
         Using w As New BinaryWriter(stream, Encoding.ASCII, True)
             For Each channel In channels
-                w.Write(Encoding.ASCII.GetBytes((stamp & "," & channel & ",1.0E-02," & periodNs & "," & CLng(periodNs) * count & "," & count & ",").PadRight(64)))
+                w.Write(Encoding.ASCII.GetBytes((stamp & "," & channel & ",1E-2," & periodNs & "," & (CDbl(periodNs) * count).ToString("G3", Inv) & "," & count & ",").PadRight(64)))
                 For j = 0 To count - 1
                     w.Write(CShort(Math.Max(Short.MinValue, Math.Min(Short.MaxValue, Math.Round(value(channel, j) * 100)))))
                 Next
