@@ -1333,4 +1333,20 @@ Public Module Com6315
 		Prv_GraphDataNameList.Clear()
 	End Sub
 
+	''' <summary>
+	''' The print preview dialog's tool strip, whose first item is its print button. Mono's dialog has a
+	''' ToolBar instead, so there a strip holding its print image (and a separator after it) is added once.
+	''' </summary>
+	Public Function Fnc_PreviewToolStrip(ByVal Dlg As PrintPreviewDialog) As ToolStrip
+		Dim Tls As ToolStrip = Dlg.Controls.OfType(Of ToolStrip)().FirstOrDefault()
+		If Tls Is Nothing Then
+			Dim Tbr As ToolBar = Dlg.Controls.OfType(Of ToolBar)().First()
+			Tls = New ToolStrip
+			Tls.Items.Add(Tbr.ImageList.Images(Tbr.Buttons(0).ImageIndex))
+			Tls.Items.Add(New ToolStripSeparator)
+			Dlg.Controls.Add(Tls)
+		End If
+		Return Tls
+	End Function
+
 End Module

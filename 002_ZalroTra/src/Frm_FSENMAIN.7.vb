@@ -127,22 +127,6 @@ Partial Public Class Frm_FSENMAIN
         Dlg.ShowDialog()
     End Sub
 
-    ''' <summary>
-    ''' The preview dialog's tool strip, whose first item is its print button. Mono's dialog has a
-    ''' ToolBar instead, so there a strip holding its print image (and a separator after it) is added once.
-    ''' </summary>
-    Private Function Fnc_PreviewToolStrip(ByVal Dlg As PrintPreviewDialog) As ToolStrip
-        Dim Tls As ToolStrip = Dlg.Controls.OfType(Of ToolStrip)().FirstOrDefault()
-        If Tls Is Nothing Then
-            Dim Tbr As ToolBar = Dlg.Controls.OfType(Of ToolBar)().First()
-            Tls = New ToolStrip
-            Tls.Items.Add(Tbr.ImageList.Images(Tbr.Buttons(0).ImageIndex))
-            Tls.Items.Add(New ToolStripSeparator)
-            Dlg.Controls.Add(Tls)
-        End If
-        Return Tls
-    End Function
-
     'プリンタ出力処理
     Private Sub Fnc_Print_List_Dlg(ByVal sender As Object, ByVal e As System.EventArgs) Handles PpDia_List.Click
 

@@ -158,7 +158,7 @@ Partial Public Class Frm_FSEVPRCONF
         PrDoc_List.DefaultPageSettings.PaperSize = New System.Drawing.Printing.PaperSize("A4", 827, 1169)
 
         '印刷ボタン付きのダイアログに変更
-        Dim dlg As ToolStrip = CType(PpDia_ReportList.Controls(1), ToolStrip)
+        Dim dlg As ToolStrip = Fnc_PreviewToolStrip(PpDia_ReportList)
         Dim pr As New ToolStripButton()
         pr.Image = dlg.Items.Item(0).Image
         pr.ToolTipText = My.Resources.Print

@@ -166,7 +166,7 @@ Partial Public Class Frm_FSPRCONF
             PrDoc_Report.DefaultPageSettings.PaperSize = New System.Drawing.Printing.PaperSize("A4", 827, 1169)
 
             '印刷ボタン付きのダイアログに変更
-            Dim dlg As ToolStrip = Fnc_PreviewToolStrip()
+            Dim dlg As ToolStrip = Fnc_PreviewToolStrip(PpDia_ReportList)
             Dim img As Image = dlg.Items.Item(0).Image
             Dim pr As New ToolStripButton()
             Dim pdf As New ToolStripButton()
@@ -198,22 +198,6 @@ Partial Public Class Frm_FSPRCONF
         End If
 
     End Sub
-
-    ''' <summary>
-    ''' The preview dialog's tool strip, whose first item is its print button. Mono's dialog has a
-    ''' ToolBar (with the preview control) instead, so there a strip holding its print image (and a separator after it) is added once.
-    ''' </summary>
-    Private Function Fnc_PreviewToolStrip() As ToolStrip
-        Dim Tls As ToolStrip = PpDia_ReportList.Controls.OfType(Of ToolStrip)().FirstOrDefault()
-        If Tls Is Nothing Then
-            Dim Tbr As ToolBar = PpDia_ReportList.Controls.OfType(Of ToolBar)().First()
-            Tls = New ToolStrip
-            Tls.Items.Add(Tbr.ImageList.Images(Tbr.Buttons(0).ImageIndex))
-            Tls.Items.Add(New ToolStripSeparator)
-            PpDia_ReportList.Controls.Add(Tls)
-        End If
-        Return Tls
-    End Function
 
     Private Sub Fnc_Print_Report_Dlg(ByVal sender As Object, ByVal e As System.EventArgs) Handles PpDia_ReportList.Click
 
@@ -272,7 +256,7 @@ Partial Public Class Frm_FSPRCONF
             PrDoc_List.DefaultPageSettings.PaperSize = New System.Drawing.Printing.PaperSize("A4", 827, 1169)
 
             '印刷ボタン付きのダイアログに変更
-            Dim dlg As ToolStrip = Fnc_PreviewToolStrip()
+            Dim dlg As ToolStrip = Fnc_PreviewToolStrip(PpDia_ReportList)
             Dim img As Image = dlg.Items.Item(0).Image
             Dim pr As New ToolStripButton()
             Dim pdf As New ToolStripButton()
