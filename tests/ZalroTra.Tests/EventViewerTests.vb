@@ -116,4 +116,52 @@ Public Class EventViewerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub EventListPrintBuildsAPageForEachBlockOfTheFile()
+        Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
+        Dim failure As Exception = Nothing
+        Dim rows, pages, expected As Integer
+        Try
+            ProgramRun.Answer(Function(f)
+                                  If Not TypeOf f Is Frm_FSEVPRCONF Then Return False
+                                  f.BeginInvoke(Sub()
+                                                    Try
+                                                        ProgramRun.Answer(Function(p)
+                                                                              If Not TypeOf p Is PrintPreviewDialog Then Return False
+                                                                              p.BeginInvoke(Sub() p.Close())
+                                                                              Return True
+                                                                          End Function)
+                                                        ProgramRun.Click(f, "Btn_PrtLst")
+                                                        rows = CType(ProgramRun.Field(f, "Prv_PrintRows"), IList).Count
+                                                        expected = CInt(ProgramRun.Field(f, "Prv_LstPrt_Page_End"))
+                                                        Dim document = CType(ProgramRun.Field(f, "PrDoc_List"), Printing.PrintDocument)
+                                                        Dim more As Boolean
+                                                        Do
+                                                            Using page As New Bitmap(827, 1169), g = Graphics.FromImage(page)
+                                                                Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(70, 55, 687, 1064), New Rectangle(0, 0, 827, 1169), document.DefaultPageSettings)
+                                                                ProgramRun.Run(f, "PrDoc_List_PrintPage", document, args)
+                                                                more = args.HasMorePages
+                                                            End Using
+                                                            pages += 1
+                                                        Loop While more AndAlso pages < 1000
+                                                    Catch ex As Exception
+                                                        failure = ex
+                                                    Finally
+                                                        f.Close()
+                                                    End Try
+                                                End Sub)
+                                  Return True
+                              End Function)
+            CType(ProgramRun.Field(mdi.Pub_FSEVMAIN, "Tsb_PrintList"), ToolStripButton).PerformClick()
+            If failure IsNot Nothing Then Throw failure
+            ' The whole period is printed: every record of the data file, 60 rows by 4 value columns a page.
+            Dim records = IO.File.ReadAllLines(IO.Path.Combine(Folder.Value, "INPS0001.PQD")).Count(Function(l) l.StartsWith("20"))
+            Assert.Equal(records, rows)
+            Assert.True(expected > 1)
+            Assert.Equal(expected, pages)
+        Finally
+            mdi.Close()
+        End Try
+    End Sub
+
 End Class
