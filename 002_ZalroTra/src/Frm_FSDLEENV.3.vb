@@ -12,7 +12,7 @@ Partial Public Class Frm_FSDLEENV
     '------------------------------------------------
     ' 大域変数宣言
     '------------------------------------------------
-    Private Ary_Logo() As String        ' イメージ画像
+    Private Ary_Logo(5) As String        ' イメージ画像
 
     ''' <summary>
     ''' COUNT is always the last member and equals the number of members before it. Add new members

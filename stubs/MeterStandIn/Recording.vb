@@ -178,7 +178,7 @@ Public Class Recording
         Dim dataLine = Function(kind As String) kind & "-DATA,:,'" & If(files.ContainsKey(kind), files(kind).Item1 & ",'" & files(kind).Item2, ",'0") & "," & vbCrLf
         Dim sb As New StringBuilder
         For Each tag In {"FILE ID," & FileId, "VERSION,1.00", "SERIAL NUMBER," & Meter.Serial, "MAC ADDRESS,00:00:5E:00:53:01",
-                         "ID NUMBER,0001", "CONDITION," & If(Partner = "", "NORMAL", "REMOTE,'" & Partner), "WIRING,3P4W", "VOLT RANGE,600V", "VT RATIO,1.00",
+                         "ID NUMBER,00-001", "CONDITION," & If(Partner = "", "NORMAL", "REMOTE,'" & Partner), "WIRING,3P4W", "VOLT RANGE,600V", "VT RATIO,1.00",
                          "SENSOR TYPE,8128,'8128,'8128,'8128", "CURRENT RANGE,50A,'50A,'50A,'50A", "CT RATIO,1.00,'1.00,'1.00,'1.00", "DC RANGE,----",
                          "INTERVAL," & IntervalText, "DEMAND TARGET,10.0kW", "DEMAND INTERVAL,30 min.", "NOMINAL VOLTAGE,230V", "FREQUENCY,50Hz",
                          "VOLT MEASURE,ON", "THD,THD-F", "START," & Start.ToString("yyyy/MM/dd_HH:mm:ss", Inv)}
