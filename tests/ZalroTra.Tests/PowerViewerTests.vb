@@ -213,6 +213,8 @@ Public Class PowerViewerTests
                 main.Meter(line.Serial).Close()
             End Try
         End Using
+        ' The program forgets the meter again, as after the user's next Refresh.
+        CType(ProgramRun.Field(ProgramRun.Main(), "Tsb_Refresh"), ToolStripButton).PerformClick()
     End Sub
 
     ''' <summary>Files two data sets that two meters recorded as sync partners over the same span, as their downloads leave them; returns their folders.</summary>

@@ -2,37 +2,14 @@ Imports System.Reflection
 Imports System.Text
 Imports ZalroTra
 
-''' <summary>
-''' The meter on a serial line where the program looks for meters: a /dev/ttyUSB link to the line's
-''' port, which ports.com.exe lists and the main form's Refresh probes.
-''' </summary>
-Public Class PresetMeterLine
-    Implements IDisposable
-
-    Public ReadOnly Line As New MeterLine()
-    Private ReadOnly Link As String = "/dev/ttyUSB63"
-
-    Public Sub New()
-        Diagnostics.Process.Start("ln", "-sfn " & Line.Port & " " & Link).WaitForExit()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        IO.File.Delete(Link)
-        Line.Dispose()
-        ' The program forgets the meter again, as after the user's next Refresh.
-        If ProgramRun.Main().Meter(Line.Serial) IsNot Nothing Then CType(ProgramRun.Field(ProgramRun.Main(), "Tsb_Refresh"), ToolStripButton).PerformClick()
-    End Sub
-
-End Class
-
 ''' <summary>The preset editor (Usc_Preset) on the main form's setup page, with a meter on a serial line.</summary>
 Public Class PresetTests
-    Implements IClassFixture(Of PresetMeterLine), IDisposable
+    Implements IClassFixture(Of MeterOnPort), IDisposable
 
     Private ReadOnly Serial As String
     Private ReadOnly Written As New List(Of String)
 
-    Public Sub New(line As PresetMeterLine)
+    Public Sub New(line As MeterOnPort)
         Serial = line.Line.Serial
     End Sub
 

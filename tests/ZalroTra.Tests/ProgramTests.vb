@@ -227,6 +227,8 @@ Public Class MeterOnPort
     Public Sub Dispose() Implements IDisposable.Dispose
         IO.File.Delete(Link)
         Line.Dispose()
+        ' The program forgets the meter again, as after the user's next Refresh.
+        ProgramTests.Press(Main, "Tsb_Refresh")
     End Sub
 
 End Class
