@@ -75,10 +75,6 @@ Public Class ProgramTests
         Dim main = ProgramRun.Main()
         Dim cache = Path.Combine(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)), "full.cas")
         File.WriteAllText(cache, "cache")
-        ' Clearing is refused while another window is open: earlier tests' dialogs are done with.
-        For Each other In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot main).ToArray
-            other.Dispose()
-        Next
         Confirm(Sub() Press(main, "Mni_ClearCache"))
         Assert.False(File.Exists(cache))
     End Sub
