@@ -11,7 +11,7 @@ Partial Public Class Frm_FSHMMAIN
     Inherits System.Windows.Forms.Form
 
     Protected Ary_DataFile() As Cls_CSALDATF
-    Protected Ary_GraphData() As DataSet
+    Protected Ary_GraphData() As DataSet = {}
     Private Const CONST_FILENAME_LEN As Integer = 14
     Friend Const CONST_HM_TEMP As String = "INH_"
     Friend Const CONST_TEMP_FOLDER As String = "TEMP"
