@@ -115,7 +115,8 @@ Public Class PresetTests
         Assert.Equal(120D, Ctl(Of NumericUpDown)(page, "Num_Swell").Value)
         Assert.Equal("swell120", Ctl(Of Label)(page, "Lbl_FileName").Text)
         Assert.False(Ctl(Of ToolStripButton)(page, "Tsb_PresetSave").Enabled)
-        Ctl(Of NumericUpDown)(page, "Num_Dip").Value = 80
+        Dim dip = Ctl(Of NumericUpDown)(page, "Num_Dip")
+        dip.Value = If(dip.Value = dip.Minimum, dip.Value + 1, dip.Value - 1)
         Assert.True(Ctl(Of ToolStripButton)(page, "Tsb_PresetSave").Enabled)
     End Sub
 

@@ -29,7 +29,7 @@ Public NotInheritable Class ProgramRun
         app.GetType.GetMethod("MyApplication_Startup", Flags).Invoke(app, {Nothing, Nothing})
     End Sub
 
-    ''' <summary>The main form, shown once (Load reads the settings and looks for meters; the welcome menu is cancelled), with no hidden dialog left open.</summary>
+    ''' <summary>The main form, shown once (Load reads the settings and looks for meters; the welcome menu is cancelled), with no hidden dialog of a closed viewer left open.</summary>
     Public Shared Function Main() As Frm_FSDMMAIN
         Dim form = Global.ZalroTra.My.MyProject.Forms.Frm_FSDMMAIN
         If Not form.Visible Then
@@ -38,8 +38,8 @@ Public NotInheritable Class ProgramRun
             form.Show()
             Pump(Function() Not Frm_FSALWLCMOpen(), 30)
         End If
-        ' Dialogs earlier tests left hidden are done with: the main window refuses some jobs while another window is open.
-        For Each other In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form AndAlso Not f.Visible).ToArray
+        ' Hidden dialogs of viewers that earlier tests closed are done with: the main window refuses some jobs while another window is open.
+        For Each other In Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.Visible AndAlso f.Owner IsNot Nothing AndAlso f.Owner.IsDisposed).ToArray
             other.Dispose()
         Next
         Return form
