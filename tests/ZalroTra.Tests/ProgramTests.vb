@@ -75,6 +75,11 @@ Public Class ProgramTests
         Dim main = ProgramRun.Main()
         Dim cache = Path.Combine(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)), "full.cas")
         File.WriteAllText(cache, "cache")
+        ' Clearing is refused while another window is open: earlier tests' windows are done with (the main form's own dialogs stay).
+        Dim own = {ProgramRun.Field(main, "Prv_FSWIRIMG"), ProgramRun.Field(main, "Prv_FSHAMRNG")}
+        For Each other In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot main AndAlso Not own.Contains(f)).ToArray
+            other.Dispose()
+        Next
         Confirm(Sub() Press(main, "Mni_ClearCache"))
         Assert.False(File.Exists(cache))
     End Sub
