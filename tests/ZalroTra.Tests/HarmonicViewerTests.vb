@@ -96,4 +96,22 @@ Public Class HarmonicViewerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ReportSkipReadsAPackedCopyWithAFifthOfTheRecords()
+        Dim frm = Open()
+        Try
+            ' Report skip 5 reads a packed copy with a fifth of the records.
+            Dim v1 = Cell(frm, "Usc_GraphCell_V1_V")
+            Dim all = CInt(New IO.FileInfo(IO.Directory.GetFiles(Folder.Value, "INH*.PQD")(0)).Length \ (21 * 366))
+            Dim combo = CType(ProgramRun.Field(frm, "Tsc_ReportSkip"), ToolStripComboBox)
+            combo.SelectedIndex = combo.Items.IndexOf("5")
+            CType(ProgramRun.Field(frm, "Tsb_ReportSkip"), ToolStripButton).PerformClick()
+            Assert.Equal(5, frm.ReportSkip)
+            Assert.EndsWith(".int", CType(ProgramRun.Field(frm, "Ary_DataFile"), Cls_CSALDATF())(0).FileName)
+            Assert.Equal(all \ 5, v1.Series("S0_AVG_01V1[V]").Points.Count)
+        Finally
+            frm.MdiParent.Close()
+        End Try
+    End Sub
+
 End Class
