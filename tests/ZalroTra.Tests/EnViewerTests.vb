@@ -102,38 +102,59 @@ Public Class EnViewerTests
         Assert.NotEqual(verdict, Cell(en, "Usc_Interval_Volt_Test1", "Lbl_Result_Col2"))
     End Sub
 
-    ''' <summary>
-    ''' Print from the tool bar: the header dialog, the preview with its print and PDF buttons, then
-    ''' the pages as the preview, printer and PDF draw them (Mono has no printer, so on a bitmap).
-    ''' </summary>
-    <Fact>
-    Public Sub PrintBuildsTheReportPages()
-        Dim en = Open(RecordTenSeconds(TimeSpan.FromMinutes(20)))
-        Dim buttons As String() = Nothing
-        ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSENPRCONF, ProgramRun.Click(f, "Btn_OK"), False))
+    ''' <summary>Answers the next form of type T, once it is shown, with the action, run from its own message loop.</summary>
+    Private Shared Sub OnShown(Of T As Form)(action As Action(Of T))
         ProgramRun.Answer(Function(f)
-                              If Not TypeOf f Is PrintPreviewDialog Then Return False
-                              buttons = f.Controls.OfType(Of ToolStrip).Single.Items.Cast(Of ToolStripItem).Select(Function(i) i.ToolTipText).ToArray
-                              f.Close()
+                              If Not TypeOf f Is T Then Return False
+                              f.BeginInvoke(Sub() action(CType(f, T)))
                               Return True
                           End Function)
+    End Sub
+
+    ''' <summary>
+    ''' Print from the tool bar: the header dialog, then the preview with its print and PDF buttons.
+    ''' Print sends every page of the report to the printer, and the PDF holds the same pages.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintAndPdfHoldTheReportPages()
+        Dim en = Open(RecordTenSeconds(TimeSpan.FromMinutes(20)))
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+        Dim buttons As String() = Nothing
+        Dim printed = 0
+        ' Pages the printer gets: not drawn by a preview controller, alone or inside Mono's status-dialog wrapper.
+        AddHandler CType(ProgramRun.Field(en, "PrDoc_List"), PrintDocument).PrintPage, Sub(s, e)
+                                                                                        Dim c = CType(s, PrintDocument).PrintController
+                                                                                        If TypeOf c Is PrintControllerWithStatusDialog Then c = CType(ProgramRun.Field(c, "underlyingController"), PrintController)
+                                                                                        If Not TypeOf c Is PreviewPrintController Then printed += 1
+                                                                                    End Sub
+        ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSENPRCONF, ProgramRun.Click(f, "Btn_OK"), False))
+        OnShown(Of PrintPreviewDialog)(Sub(p)
+                                           Dim tools = p.Controls.OfType(Of ToolStrip).Single
+                                           buttons = tools.Items.Cast(Of ToolStripItem).Select(Function(i) i.ToolTipText).ToArray
+                                           ProgramRun.Answer(Function(f)
+                                                                 If f.GetType.Name <> "DialogForm" OrElse Not TypeOf ProgramRun.Field(f, "owner") Is PrintDialog Then Return False
+                                                                 CType(ProgramRun.Field(ProgramRun.Field(f, "owner"), "accept_button"), Button).PerformClick()
+                                                                 Return True
+                                                             End Function)
+                                           tools.Items(0).PerformClick()
+                                           OnShown(Of Frm_FSDLPDFF)(Sub(d)
+                                                                        ProgramRun.Answer(Function(f)
+                                                                                              If f.GetType.Name <> "DialogForm" OrElse Not TypeOf ProgramRun.Field(f, "owner") Is SaveFileDialog Then Return False
+                                                                                              f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = pdf
+                                                                                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                                                                                              Return True
+                                                                                          End Function)
+                                                                        ProgramRun.Click(d, "Btn_PdfOut")
+                                                                    End Sub)
+                                           tools.Items(1).PerformClick()
+                                           p.Close()
+                                       End Sub)
         CType(ProgramRun.Field(en, "Tsb_PrintList"), ToolStripButton).PerformClick()
         Assert.Equal({"Print", "PDF output"}, buttons.Take(2))
-
-        Dim pages = 0
-        Dim more = True
-        Do While more AndAlso pages < 50
-            Using page As New Bitmap(827, 1169), g = Graphics.FromImage(page)
-                g.Clear(Color.White)
-                Dim e As New PrintPageEventArgs(g, New Rectangle(50, 20, 727, 1129), New Rectangle(0, 0, 827, 1169), New PageSettings)
-                ProgramRun.Run(en, "PrDoc_List_PrintPage", en, e)
-                more = e.HasMorePages
-                pages += 1
-                Assert.True(page.GetPixel(413, 584).ToArgb <> Color.White.ToArgb OrElse Enumerable.Range(0, 100).Any(Function(y) page.GetPixel(200, 100 + y * 10).ToArgb <> Color.White.ToArgb), "page " & pages & " is blank")
-            End Using
-        Loop
-        Assert.Equal(CInt(ProgramRun.Field(en, "Int_AllPageCount")), pages)
+        Dim pages = CInt(ProgramRun.Field(en, "Int_AllPageCount"))
         Assert.True(pages > IntervalTabs.Length + EventTabs.Length)
+        Assert.Equal(pages, printed)
+        Assert.Equal(pages, PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).PageCount)
     End Sub
 
 End Class
