@@ -88,17 +88,30 @@ Public Class EnViewerTests
                                                        End Sub))
                               Return True
                           End Function)
+        ' The dip times: the last deleted, the first edited (a value out of range keeps the editor open).
+        Dim refused = False
         ProgramRun.Answer(Function(f)
-                              If Not TypeOf f Is Frm_FSDLLIST Then Return False
-                              Dim list = CType(ProgramRun.Field(f, "Lst_Data"), ListBox)
-                              list.SelectedIndex = list.Items.Count - 1
-                              ProgramRun.Click(f, "Btn_Delete")
+                              If Not TypeOf f Is Frm_FSDLEDIT Then Return False
+                              Dim text = CType(ProgramRun.Field(f, "Txt_Data"), TextBox)
+                              text.Text = "99999"
+                              ProgramRun.Click(f, "Btn_OK")
+                              refused = f.Visible AndAlso text.Text = "0.01"
+                              text.Text = "0.02"
                               Return ProgramRun.Click(f, "Btn_OK")
                           End Function)
+        OnShown(Of Frm_FSDLLIST)(Sub(f)
+                                     Dim list = CType(ProgramRun.Field(f, "Lst_Data"), ListBox)
+                                     list.SelectedIndex = list.Items.Count - 1
+                                     ProgramRun.Click(f, "Btn_Delete")
+                                     list.SelectedIndex = 0
+                                     ProgramRun.Click(f, "Btn_Edit")
+                                     ProgramRun.Click(f, "Btn_OK")
+                                 End Sub)
         CType(ProgramRun.Field(en, "Tsb_DisplayEdit"), ToolStripButton).PerformClick()
         Dim saved = IO.File.ReadAllLines(IO.Path.Combine(folder, STR_RPT_PRM_FNAM))
         Assert.Contains(INTERVAL_VOLTAGE_TEST1_RANGE & "=-1,1", saved)
-        Assert.Contains(EVENT_DIP_TEST1_TIME & "=0.01,0.20,0.50,1.00,5.00", saved)
+        Assert.True(refused)
+        Assert.Contains(EVENT_DIP_TEST1_TIME & "=0.02,0.20,0.50,1.00,5.00", saved)
         Assert.NotEqual(verdict, Cell(en, "Usc_Interval_Volt_Test1", "Lbl_Result_Col2"))
     End Sub
 
