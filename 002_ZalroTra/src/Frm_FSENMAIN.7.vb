@@ -142,6 +142,8 @@ Partial Public Class Frm_FSENMAIN
         If PrDia_List.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             ' Print runs PrDoc_List_PrintPage again from Idx_PageCnt, which the last page of the
             ' preview pass set back to 0.
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            PrDoc_List.PrintController = New System.Drawing.Printing.StandardPrintController
             PrDoc_List.Print()          '印刷開始(印刷処理はPrDoc_List_PrintPage()へ)
         End If
 

@@ -137,7 +137,9 @@ Public Class EnViewerTests
         ' Pages the printer gets: not drawn by a preview controller, alone or inside Mono's status-dialog wrapper.
         AddHandler CType(ProgramRun.Field(en, "PrDoc_List"), PrintDocument).PrintPage, Sub(s, e)
                                                                                         Dim c = CType(s, PrintDocument).PrintController
-                                                                                        If TypeOf c Is PrintControllerWithStatusDialog Then c = CType(ProgramRun.Field(c, "underlyingController"), PrintController)
+                                                                                        Do While TypeOf c Is PrintControllerWithStatusDialog
+                                                                                            c = CType(ProgramRun.Field(c, "underlyingController"), PrintController)
+                                                                                        Loop
                                                                                         If Not TypeOf c Is PreviewPrintController Then printed += 1
                                                                                     End Sub
         ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSENPRCONF, ProgramRun.Click(f, "Btn_OK"), False))
