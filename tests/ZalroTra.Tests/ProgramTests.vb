@@ -71,6 +71,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ImportByMenuFilesTheChosenDataSetUnderItsSerial()
+        Dim main = ProgramRun.Main()
+        Dim name = "F" & Guid.NewGuid.ToString("N").Substring(0, 7)
+        Dim source = Path.Combine(Path.GetTempPath(), name)
+        Directory.Move(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)), source)
+        File.Move(Path.Combine(source, "INIS0001.PQD"), Path.Combine(source, "INI" & name & ".PQD"))
+        ProgramRun.Answer(Pick(Path.Combine(source, "INI" & name & ".PQD")))
+        Press(main, "Mni_Import")
+        Assert.True(File.Exists(Path.Combine(ProgramRun.DataRoot, "PcData", ProgramRun.Serial, name, "INPS0001.PQD")))
+        Assert.Equal(source, Com6315.Env.ImportExportPath)
+        Directory.Delete(source, True)
+    End Sub
+
+    ''' <summary>Answers the next file dialog as the user does: types the path as the file name and clicks Open / Save.</summary>
+    Public Shared Function Pick(file As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.GetType.Name <> "DialogForm" Then Return False
+                   Dim dialog = ProgramRun.Field(f, "owner")
+                   CType(ProgramRun.Field(dialog, "fileNameComboBox"), ComboBox).Text = file
+                   CType(ProgramRun.Field(dialog, "openSaveButton"), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
     Public Sub ClearCacheDeletesTheCacheFilesOfPcData()
         Dim main = ProgramRun.Main()
         Dim cache = Path.Combine(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)), "full.cas")
