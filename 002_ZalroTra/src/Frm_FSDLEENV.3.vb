@@ -7,7 +7,7 @@ Partial Public Class Frm_FSDLEENV
     ' 定数宣言
     '------------------------------------------------
 
-    Private CONST_EXT() As String       '// ファイル拡張子(大文字)
+    Private CONST_EXT() As String = {".BMP", ".GIF", ".JPG", ".JPEG", ".PNG"}       '// ファイル拡張子(大文字)
 
     '------------------------------------------------
     ' 大域変数宣言
