@@ -620,8 +620,8 @@ Partial Public Class Frm_FSDLEENV
 
             End Select
 
-            ' DicLogoImage keys are one-based, so slot 0 is stored under "1" and slot 5 under "6".
-            Env.DicLogoImage(CStr(intCnt + 1)) = Split(Ary_Logo(intCnt), ",")
+            ' DicLogoImage keys are the slot numbers "0" to "5", as Refresh and the print settings read them.
+            Env.DicLogoImage(CStr(intCnt)) = Split(Ary_Logo(intCnt), ",")
 
         Next intCnt
 
