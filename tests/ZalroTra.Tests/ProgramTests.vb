@@ -129,6 +129,80 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub SettingsAreExportedResetAndImportedAgain()
+        Dim main = ProgramRun.Main()
+        Dim file = Path.Combine(Path.GetTempPath(), "env-" & Guid.NewGuid.ToString("N") & ".ini")
+        ' Reset reads env.def beside the program; under the test host that is the host's folder.
+        Dim shipped = Path.Combine(Application.StartupPath, "env.def")
+        Dim placed = Not System.IO.File.Exists(shipped)
+        If placed Then System.IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "env.def"), shipped)
+        Dim culling As Integer() = Nothing
+        Try
+            InSettings(main, Sub(f)
+                                 Dim track = CType(ProgramRun.Field(f, "Trb_Culling"), TrackBar)
+                                 track.Value = 37
+                                 ProgramRun.Answer(Pick(file))
+                                 ProgramRun.Run(f, "Btn_ExpEnv_Click", Nothing, EventArgs.Empty)
+                                 ProgramRun.Run(f, "Btn_InitEnv_Click", Nothing, EventArgs.Empty)
+                                 Dim reset = track.Value
+                                 ProgramRun.Answer(Pick(file))
+                                 ProgramRun.Run(f, "Btn_ImpEnv_Click", Nothing, EventArgs.Empty)
+                                 culling = {reset, track.Value}
+                                 ProgramRun.Click(f, "Btn_Ok")
+                             End Sub)
+        Finally
+            If placed Then System.IO.File.Delete(shipped)
+        End Try
+        Dim exported As New Cls_CSALENVI
+        exported.Load(file)
+        Assert.Equal("37", exported.GetValue("Setting", "Culling", ""))
+        Assert.Equal({0, 37}, culling)
+        Assert.Equal("37", Com6315.Env.GetValue("Setting", "Culling", ""))
+        System.IO.File.Delete(file)
+    End Sub
+
+    <Fact>
+    Public Sub LogoChosenInSettingsIsKeptForTheReports()
+        Dim main = ProgramRun.Main()
+        Dim logo = Path.Combine(Path.GetTempPath(), "logo-" & Guid.NewGuid.ToString("N") & ".png")
+        Using image As New Drawing.Bitmap(40, 20)
+            image.Save(logo, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim shown As Drawing.Image = Nothing
+        InSettings(main, Sub(f)
+                             ProgramRun.Answer(Pick(logo))
+                             ProgramRun.Run(f, "Txt_Image_DoubleClick", ProgramRun.Field(f, "Txt_HeadImg_L"), EventArgs.Empty)
+                             shown = CType(ProgramRun.Field(f, "Pic_HeadImg_L"), PictureBox).Image
+                             ProgramRun.Click(f, "Btn_Ok")
+                         End Sub)
+        Assert.Equal({Path.GetFileName(logo), logo}, Com6315.Env.DicLogoImage("0"))
+        Assert.Equal(New Drawing.Size(40, 20), shown.Size)
+        ' The user removes the logo again: a click on the picture, confirmed.
+        InSettings(main, Sub(f)
+                             ProgramRun.Run(f, "Pic_Img_Click", ProgramRun.Field(f, "Pic_HeadImg_L"), EventArgs.Empty)
+                             ProgramRun.Click(f, "Btn_Ok")
+                         End Sub)
+        Assert.Equal({"", ""}, Com6315.Env.DicLogoImage("0"))
+        File.Delete(logo)
+    End Sub
+
+    ''' <summary>Opens the settings dialog from the menu and takes the user's steps in it (message boxes answered Yes / OK); the dialog is closed after them in any case.</summary>
+    Private Shared Sub InSettings(main As Frm_FSDMMAIN, steps As Action(Of Form))
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is Frm_FSDLEENV Then Return False
+                              f.BeginInvoke(New Action(Sub()
+                                                           Try
+                                                               steps(f)
+                                                           Finally
+                                                               If f.Visible Then f.Close()
+                                                           End Try
+                                                       End Sub))
+                              Return True
+                          End Function)
+        Confirm(Sub() Press(main, "Mnu_Option"))
+    End Sub
+
+    <Fact>
     Public Sub LocationNameAddedInSettingsNamesTheIdNode()
         Dim main = ProgramRun.Main()
         ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30))
