@@ -380,57 +380,51 @@ Public Class ProgramMeterTests
                           End Function)
         ProgramTests.Confirm(Sub() ProgramTests.Press(main, "Tsb_RunSyncStart"))
         Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Single(Function(v) v.Visible AndAlso v.RunMode = 1)
-        Close(viewer, "Btn_No", Function() Live(viewer))
+        Assert.False(main.Visible)
+        LiveThenStop(viewer)
         Assert.True(main.Visible)
         Assert.False(Measuring())
     End Sub
 
     <Fact>
     Public Sub MonitorShowsTheMeasuringMeterLive()
-        Dim main = Meter.Main
-        Dim m = main.Meter(ProgramRun.Serial)
-        m.SetDefault()
-        m.IF_CMD_CommunicateStart()
-        m.IF_CMD_MeasureStart("")
-        m.IF_CMD_CommunicateEnd()
+        StartMeasuring()
         ProgramRun.Answer(Function(f) TypeOf f Is Frm_FSDLSMON AndAlso ProgramRun.Click(f, "Btn_Ok"))
-        ProgramTests.Confirm(Sub() ProgramTests.Press(main, "Tsb_RunMonitor"))
-        Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Single(Function(v) v.Visible AndAlso v.RunMode = 2)
-        Close(viewer, "Btn_No", Function() Live(viewer))
+        ProgramTests.Confirm(Sub() ProgramTests.Press(Meter.Main, "Tsb_RunMonitor"))
+        LiveThenStop(Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Single(Function(v) v.Visible AndAlso v.RunMode = 2))
         Assert.False(Measuring())
     End Sub
 
     <Fact>
     Public Sub StopEndsTheChosenMetersMeasurement()
-        Dim main = Meter.Main
-        Dim m = main.Meter(ProgramRun.Serial)
-        m.SetDefault()
-        m.IF_CMD_CommunicateStart()
-        m.IF_CMD_MeasureStart("")
-        m.IF_CMD_CommunicateEnd()
+        StartMeasuring()
         Assert.True(Measuring())
         ProgramRun.Answer(Function(f)
                               If Not TypeOf f Is Frm_FSDLSSST Then Return False
                               CType(ProgramRun.Field(f, "Dgr_MonitorSerial"), DataGridView).Rows(0).Cells(0).Value = True
                               Return ProgramRun.Click(f, "Btn_Ok")
                           End Function)
-        ProgramTests.Press(main, "Tsb_RunSyncStop")
+        ProgramTests.Press(Meter.Main, "Tsb_RunSyncStop")
         Assert.False(Measuring())
     End Sub
 
-    ''' <summary>Whether the live view lists the meter's records.</summary>
-    Private Shared Function Live(viewer As Mdi_FSVWMAIN) As Boolean
-        Return ProgramRun.Pump(Function() CInt(ProgramRun.Field(ProgramRun.Field(viewer.Pub_FSVWMAIN, "Usc_DataList1"), "Spr_DataListSheet").RowCount) >= 1, 60)
-    End Function
-
-    ''' <summary>Checks the live view, then closes it answering the question whether the meters keep measuring.</summary>
-    Private Shared Sub Close(viewer As Mdi_FSVWMAIN, answer As String, check As Func(Of Boolean))
+    ''' <summary>Checks that the live view lists the meter's records, then closes it answering No to whether the meters keep measuring.</summary>
+    Private Shared Sub LiveThenStop(viewer As Mdi_FSVWMAIN)
         Try
-            Assert.True(check(), String.Join("|", ProgramRun.Messages))
+            Assert.True(ProgramRun.Pump(Function() CInt(ProgramRun.Field(ProgramRun.Field(viewer.Pub_FSVWMAIN, "Usc_DataList1"), "Spr_DataListSheet").RowCount) >= 1, 60), String.Join("|", ProgramRun.Messages))
         Finally
-            ProgramRun.Answer(Function(f) TypeOf f Is Frm_FSDLCSYN AndAlso ProgramRun.Click(f, answer))
+            ProgramRun.Answer(Function(f) TypeOf f Is Frm_FSDLCSYN AndAlso ProgramRun.Click(f, "Btn_No"))
             viewer.Close()
         End Try
+    End Sub
+
+    ''' <summary>Starts a measurement on the meter with the program's own command.</summary>
+    Private Sub StartMeasuring()
+        Dim m = Meter.Main.Meter(ProgramRun.Serial)
+        m.SetDefault()
+        m.IF_CMD_CommunicateStart()
+        m.IF_CMD_MeasureStart("")
+        m.IF_CMD_CommunicateEnd()
     End Sub
 
     ''' <summary>The meter's own answer whether it measures, asked as the main window's dialogs ask it.</summary>
