@@ -365,6 +365,10 @@ Public Class ProgramMeterTests
         If Directory.Exists(target) Then Directory.Delete(target, True)
         Dim machine = ProgramRun.Field(main, "Usc_MachineData")
         ProgramTests.Navi(main).SelectedNode = ProgramTests.Navi(main).Nodes("DOWNLOAD").Nodes(0)
+        ' The user clicks the data set's row (measurements of other tests add data sets to the meter).
+        Dim grid = CType(ProgramRun.Field(machine, "Dgr_MachineDataList"), DataGridView)
+        grid.ClearSelection()
+        grid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = "S0001").Selected = True
         ProgramTests.Press(machine, "Tsb_DownLoad")
         Assert.Equal(File.ReadAllBytes(Path.Combine(Meter.Line.Media, "SD", "S0001", "INPS0001.PQD")), File.ReadAllBytes(Path.Combine(target, "INPS0001.PQD")))
         Assert.Contains(main.MeasureDataFolder, Function(d) d.FolderName = target)
