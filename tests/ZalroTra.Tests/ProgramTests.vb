@@ -71,6 +71,31 @@ Public Class ProgramTests
     End Sub
 
     <Fact>
+    Public Sub ImportByMenuFilesTheChosenDataSetUnderItsSerial()
+        Dim main = ProgramRun.Main()
+        Dim name = "F" & Guid.NewGuid.ToString("N").Substring(0, 7)
+        Dim source = Path.Combine(Path.GetTempPath(), name)
+        Directory.Move(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)), source)
+        File.Move(Path.Combine(source, "INIS0001.PQD"), Path.Combine(source, "INI" & name & ".PQD"))
+        ProgramRun.Answer(Pick(Path.Combine(source, "INI" & name & ".PQD")))
+        Press(main, "Mni_Import")
+        Assert.True(File.Exists(Path.Combine(ProgramRun.DataRoot, "PcData", ProgramRun.Serial, name, "INPS0001.PQD")))
+        Assert.Equal(source, Com6315.Env.ImportExportPath)
+        Directory.Delete(source, True)
+    End Sub
+
+    ''' <summary>Answers the next file dialog as the user does: types the path as the file name and clicks Open / Save.</summary>
+    Public Shared Function Pick(file As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.GetType.Name <> "DialogForm" Then Return False
+                   Dim dialog = ProgramRun.Field(f, "owner")
+                   CType(ProgramRun.Field(dialog, "fileNameComboBox"), ComboBox).Text = file
+                   CType(ProgramRun.Field(dialog, "openSaveButton"), Button).PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
     Public Sub ClearCacheDeletesTheCacheFilesOfPcData()
         Dim main = ProgramRun.Main()
         Dim cache = Path.Combine(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)), "full.cas")
@@ -101,6 +126,82 @@ Public Class ProgramTests
         Dim saved As New Cls_CSALENVI
         saved.Load()
         Assert.Equal(digits, saved.GetValue("Setting", "NumberOfDigits", ""))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreExportedResetAndImportedAgain()
+        Dim main = ProgramRun.Main()
+        Dim file = Path.Combine(Path.GetTempPath(), "env-" & Guid.NewGuid.ToString("N") & ".ini")
+        ' Reset reads env.def beside the program; under the test host that is the host's folder.
+        Dim shipped = Path.Combine(Application.StartupPath, "env.def")
+        Dim placed = Not System.IO.File.Exists(shipped)
+        If placed Then System.IO.File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "env.def"), shipped)
+        Dim culling As Integer() = Nothing
+        Dim before = Com6315.Env.GetValue("Setting", "Culling", "")
+        Try
+            InSettings(main, Sub(f)
+                                 Dim track = CType(ProgramRun.Field(f, "Trb_Culling"), TrackBar)
+                                 track.Value = 37
+                                 ProgramRun.Answer(Pick(file))
+                                 ProgramRun.Run(f, "Btn_ExpEnv_Click", Nothing, EventArgs.Empty)
+                                 ProgramRun.Run(f, "Btn_InitEnv_Click", Nothing, EventArgs.Empty)
+                                 Dim reset = track.Value
+                                 ProgramRun.Answer(Pick(file))
+                                 ProgramRun.Run(f, "Btn_ImpEnv_Click", Nothing, EventArgs.Empty)
+                                 culling = {reset, track.Value}
+                                 ' Cancelled: the import only fills the dialog, and the thinning it carries stays out of the settings the event viewer reads.
+                                 ProgramRun.Click(f, "Btn_Cancel")
+                             End Sub)
+        Finally
+            If placed Then System.IO.File.Delete(shipped)
+        End Try
+        Dim exported As New Cls_CSALENVI
+        exported.Load(file)
+        Assert.Equal("37", exported.GetValue("Setting", "Culling", ""))
+        Assert.Equal({0, 37}, culling)
+        Assert.Equal(before, Com6315.Env.GetValue("Setting", "Culling", ""))
+        System.IO.File.Delete(file)
+    End Sub
+
+    <Fact>
+    Public Sub LogoChosenInSettingsIsKeptForTheReports()
+        Dim main = ProgramRun.Main()
+        Dim logo = Path.Combine(Path.GetTempPath(), "logo-" & Guid.NewGuid.ToString("N") & ".png")
+        Using image As New Drawing.Bitmap(40, 20)
+            image.Save(logo, Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Dim shown As Drawing.Image = Nothing
+        InSettings(main, Sub(f)
+                             ProgramRun.Answer(Pick(logo))
+                             ProgramRun.Run(f, "Txt_Image_DoubleClick", ProgramRun.Field(f, "Txt_HeadImg_L"), EventArgs.Empty)
+                             shown = CType(ProgramRun.Field(f, "Pic_HeadImg_L"), PictureBox).Image
+                             ProgramRun.Click(f, "Btn_Ok")
+                         End Sub)
+        Assert.Equal({Path.GetFileName(logo), logo}, Com6315.Env.DicLogoImage("0"))
+        Assert.Equal(New Drawing.Size(40, 20), shown.Size)
+        ' The user removes the logo again: a click on the picture, confirmed.
+        InSettings(main, Sub(f)
+                             ProgramRun.Run(f, "Pic_Img_Click", ProgramRun.Field(f, "Pic_HeadImg_L"), EventArgs.Empty)
+                             ProgramRun.Click(f, "Btn_Ok")
+                         End Sub)
+        Assert.Equal({"", ""}, Com6315.Env.DicLogoImage("0"))
+        File.Delete(logo)
+    End Sub
+
+    ''' <summary>Opens the settings dialog from the menu and takes the user's steps in it (message boxes answered Yes / OK); the dialog is closed after them in any case.</summary>
+    Private Shared Sub InSettings(main As Frm_FSDMMAIN, steps As Action(Of Form))
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is Frm_FSDLEENV Then Return False
+                              f.BeginInvoke(New Action(Sub()
+                                                           Try
+                                                               steps(f)
+                                                           Finally
+                                                               If f.Visible Then f.Close()
+                                                           End Try
+                                                       End Sub))
+                              Return True
+                          End Function)
+        Confirm(Sub() Press(main, "Mnu_Option"))
     End Sub
 
     <Fact>
@@ -264,9 +365,81 @@ Public Class ProgramMeterTests
         If Directory.Exists(target) Then Directory.Delete(target, True)
         Dim machine = ProgramRun.Field(main, "Usc_MachineData")
         ProgramTests.Navi(main).SelectedNode = ProgramTests.Navi(main).Nodes("DOWNLOAD").Nodes(0)
+        ' The user clicks the data set's row (measurements of other tests add data sets to the meter).
+        Dim grid = CType(ProgramRun.Field(machine, "Dgr_MachineDataList"), DataGridView)
+        grid.ClearSelection()
+        grid.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(1).Value) = "S0001").Selected = True
         ProgramTests.Press(machine, "Tsb_DownLoad")
         Assert.Equal(File.ReadAllBytes(Path.Combine(Meter.Line.Media, "SD", "S0001", "INPS0001.PQD")), File.ReadAllBytes(Path.Combine(target, "INPS0001.PQD")))
         Assert.Contains(main.MeasureDataFolder, Function(d) d.FolderName = target)
     End Sub
+
+    <Fact>
+    Public Sub SyncStartShowsTheChosenMeterLiveAndNoOnClosingStopsIt()
+        Dim main = Meter.Main
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is Frm_FSDLSMAC Then Return False
+                              CType(ProgramRun.Field(f, "Dgr_MachineSerial"), DataGridView).Rows(0).Cells(0).Value = True
+                              Return ProgramRun.Click(f, "Btn_Ok")
+                          End Function)
+        ProgramTests.Confirm(Sub() ProgramTests.Press(main, "Tsb_RunSyncStart"))
+        Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Single(Function(v) v.Visible AndAlso v.RunMode = 1)
+        Assert.False(main.Visible)
+        LiveThenStop(viewer)
+        Assert.True(main.Visible)
+        Assert.False(Measuring())
+    End Sub
+
+    <Fact>
+    Public Sub MonitorShowsTheMeasuringMeterLive()
+        StartMeasuring()
+        ProgramRun.Answer(Function(f) TypeOf f Is Frm_FSDLSMON AndAlso ProgramRun.Click(f, "Btn_Ok"))
+        ProgramTests.Confirm(Sub() ProgramTests.Press(Meter.Main, "Tsb_RunMonitor"))
+        LiveThenStop(Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Single(Function(v) v.Visible AndAlso v.RunMode = 2))
+        Assert.False(Measuring())
+    End Sub
+
+    <Fact>
+    Public Sub StopEndsTheChosenMetersMeasurement()
+        StartMeasuring()
+        Assert.True(Measuring())
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is Frm_FSDLSSST Then Return False
+                              CType(ProgramRun.Field(f, "Dgr_MonitorSerial"), DataGridView).Rows(0).Cells(0).Value = True
+                              Return ProgramRun.Click(f, "Btn_Ok")
+                          End Function)
+        ProgramTests.Press(Meter.Main, "Tsb_RunSyncStop")
+        Assert.False(Measuring())
+    End Sub
+
+    ''' <summary>Checks that the live view lists the meter's records, then closes it answering No to whether the meters keep measuring.</summary>
+    Private Shared Sub LiveThenStop(viewer As Mdi_FSVWMAIN)
+        Try
+            Assert.True(ProgramRun.Pump(Function() CInt(ProgramRun.Field(ProgramRun.Field(viewer.Pub_FSVWMAIN, "Usc_DataList1"), "Spr_DataListSheet").RowCount) >= 1, 60), String.Join("|", ProgramRun.Messages))
+        Finally
+            ProgramRun.Answer(Function(f) TypeOf f Is Frm_FSDLCSYN AndAlso ProgramRun.Click(f, "Btn_No"))
+            viewer.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Starts a measurement on the meter with the program's own command.</summary>
+    Private Sub StartMeasuring()
+        Dim m = Meter.Main.Meter(ProgramRun.Serial)
+        m.SetDefault()
+        m.IF_CMD_CommunicateStart()
+        m.IF_CMD_MeasureStart("")
+        m.IF_CMD_CommunicateEnd()
+    End Sub
+
+    ''' <summary>The meter's own answer whether it measures, asked as the main window's dialogs ask it.</summary>
+    Private Function Measuring() As Boolean
+        Dim m = Meter.Main.Meter(ProgramRun.Serial)
+        Dim measure, wait, startBan, endBan As Boolean
+        m.SetDefault()
+        m.IF_CMD_CommunicateStart()
+        m.IF_CMD_GetMeasureState(measure, wait, startBan, endBan, "")
+        m.IF_CMD_CommunicateEnd()
+        Return measure
+    End Function
 
 End Class
