@@ -77,7 +77,7 @@ Partial Public Class Frm_FSHMMAIN
                 'テンポラリファイル
                 TempHmFile = IO.Path.GetFileNameWithoutExtension(DirFullTempFiles(i)) + ".cas"
                 ' The converted file is written into OriginalDir as the temp name with a .cas
-                ' extension, and that name also labels it in the full-scale form.
+                ' extension; the full-scale form labels it with its table name (CasFileName).
                 Sb_TempFile = New Text.StringBuilder(OriginalDir + IO.Path.DirectorySeparatorChar + TempHmFile)
 
                 ' Item throws KeyNotFoundException when a temp file has no entry under its bare
@@ -97,7 +97,7 @@ Partial Public Class Frm_FSHMMAIN
                 ' on error. Either of the last two stops the loop, so files converted before the
                 ' stop are already added to Frm_Full, but the form is not shown.
                 If Int_Result = 0 Then
-                    Frm_Full.AddDataFile(Sb_TempFile.ToString, TempHmFile)
+                    Frm_Full.AddDataFile(Sb_TempFile.ToString, CasFileName)
 
                 ElseIf Int_Result = 1 Then
                     '再生中のキャンセル時
@@ -129,10 +129,8 @@ Partial Public Class Frm_FSHMMAIN
             'フルスケールデータ描画
             For i As Integer = 0 To DirTempFiles.Length - 1
 
-                ' Indexing the string with (0) keeps only its first character, so the label is one
-                ' character of the file name after CONST_HM_TEMP is removed. An empty remainder
-                ' throws IndexOutOfRangeException.
-                TempHmFile = IO.Path.GetFileNameWithoutExtension(DirTempFiles(i)).Replace(CONST_HM_TEMP, "")(0)
+                ' The label is the table name: the file name without CONST_HM_TEMP.
+                TempHmFile = IO.Path.GetFileNameWithoutExtension(DirTempFiles(i)).Replace(CONST_HM_TEMP, "")
                 Frm_Full.AddDataFile(DirTempFiles(i), TempHmFile)
             Next
 

@@ -477,14 +477,14 @@ Partial Public Class Frm_FSHMMAIN
                 ' The name is padded with spaces and cut to CONST_FILENAME_LEN, giving the first
                 ' line a fixed width; a longer name is truncated.
                 sw.Write((fname + "              ").Substring(0, CONST_FILENAME_LEN))
-                sw.Write(Environment.NewLine)
+                sw.Write(vbCrLf)
                 For Each column_name In colnames
                     ' Every column name is followed by a comma, the last one included, and hlen
                     ' ends as the number of names.
                     sw.Write(column_name + ",")
                     hlen += 1
                 Next
-                sw.Write(Environment.NewLine)
+                sw.Write(vbCrLf)
             Catch ex As Exception
                 ' do nothing
             End Try
@@ -511,7 +511,7 @@ Partial Public Class Frm_FSHMMAIN
                 sb.Append(str)
                 sb.Append(","c)
             Next
-            sb.Append(Environment.NewLine)
+            sb.Append(vbCrLf)
             If cols < 0 Then
                 cols = header.Length + data.Length
             End If

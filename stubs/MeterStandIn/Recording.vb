@@ -297,8 +297,9 @@ Public Class Recording
             For Each till In times
                 Dim start = s.Position
                 For Each table In HarmonicTables
+                    ' K in exponent form: the text records the harmonic viewer writes from these blocks then have a 64-character head.
                     Dim k = If(table.StartsWith("P"), 1.0, 0.01)
-                    Dim head = till.ToString("yyyy/MM/dd,HH:mm:ss", Inv) & "," & Elapsed(CInt((till - Me.Start).TotalSeconds)) & "," & table & "," & k.ToString("0.0##", Inv) & ",2,"
+                    Dim head = till.ToString("yyyy/MM/dd,HH:mm:ss", Inv) & "," & Elapsed(CInt((till - Me.Start).TotalSeconds)) & "," & table & "," & k.ToString("+0.000000E+00", Inv) & ",2,"
                     w.Write(Encoding.ASCII.GetBytes(head.PadRight(64)))
                     Dim seconds = Enumerable.Range(0, Math.Min(IntervalSeconds, 10)).Select(Function(x) Clock(till.AddSeconds(-x * IntervalSeconds / Math.Min(IntervalSeconds, 10)))).ToList
                     For Each stat In If(m = 150, {"AVG", "MAX", "MIN"}, {"AVG"})
