@@ -44,7 +44,7 @@ Partial Public Class Frm_FSEVMAIN
                 PrDoc_PrintGraph.DefaultPageSettings = PageSetting
 
                 '印刷アイコン変更処理
-                Tlb_Toolbar = CType(PpDia_Dialog.Controls.Item(1), ToolStrip)
+                Tlb_Toolbar = Fnc_PreviewToolStrip(PpDia_Dialog)
                 '印刷アイコン取得
                 Img_CustomImage = CType(Tlb_Toolbar.Items.Item(0).Image, Image)
 

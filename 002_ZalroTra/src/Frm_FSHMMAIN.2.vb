@@ -34,7 +34,7 @@ Partial Public Class Frm_FSHMMAIN
                 Me.PrDoc_PrintGraph.DefaultPageSettings = PgSet
                 'Usc_Graphと同じく、PrintPreviewDialogコントロールで表示するため、
                 'ToolStripの先頭アイテムの画像だけ変える（24*24じゃないとスレッド例外になる）
-                Dim ToolStrip As ToolStrip = CType(Me.PpDia_Dialog.Controls(1), ToolStrip)
+                Dim ToolStrip As ToolStrip = Fnc_PreviewToolStrip(Me.PpDia_Dialog)
                 Dim Img_TopItem As Image = ToolStrip.Items(0).Image
                 Dim TlsButton As New ToolStripButton()
                 With TlsButton
@@ -46,8 +46,7 @@ Partial Public Class Frm_FSHMMAIN
                     .Text = My.Resources.Print
                     ' Swaps the preview's own first button, which prints at once, for one that
                     ' runs Fnc_PrintGraphStart so a printer dialog comes first. It relies on the
-                    ' preview's ToolStrip being Controls(1) and on the print button being its
-                    ' first item.
+                    ' print button being the first item of the preview's ToolStrip.
                     ToolStrip.Items.RemoveAt(0)
                     ToolStrip.Items.Insert(0, TlsButton)
                     ' Each time this runs, the new button is created and inserted fresh, so it
