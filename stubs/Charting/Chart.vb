@@ -162,7 +162,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                         RaiseEvent AxisViewChanged(Me, New ViewEventArgs(axis, axis.ScaleView.Position, axis.ScaleView.Size))
                     End If
                 End If
-                Return
+                Exit For
             Next
             MyBase.OnMouseDown(e)
         End Sub

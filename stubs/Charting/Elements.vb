@@ -318,7 +318,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             AxisX = New Axis(Me, AxisName.X)
             AxisY = New Axis(Me, AxisName.Y)
             AxisX2 = New Axis(Me, AxisName.X2) With {.Enabled = AxisEnabled.False}
-            AxisY2 = New Axis(Me, AxisName.Y2) With {.Enabled = AxisEnabled.False}
+            AxisY2 = New Axis(Me, AxisName.Y2)
         End Sub
 
         Public Sub New(name As String)
