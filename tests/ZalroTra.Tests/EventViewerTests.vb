@@ -38,6 +38,54 @@ Public Class EventViewerTests
         Return BitConverter.ToInt16(bytes, 16 + record * recordLength + 64) * 0.01
     End Function
 
+    ''' <summary>Presses, drags and releases the left button on a chart, as the mouse would.</summary>
+    Private Shared Sub Drag(chart As Chart, x1 As Double, y1 As Double, x2 As Double, y2 As Double)
+        ProgramRun.Run(chart, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(x1), CInt(y1), 0))
+        ProgramRun.Run(chart, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, CInt(x2), CInt(y2), 0))
+        ProgramRun.Run(chart, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, CInt(x2), CInt(y2), 0))
+    End Sub
+
+    ''' <summary>
+    ''' Clicks a viewer's graph print button: the page setup is answered OK and, while the preview is
+    ''' open, its page is drawn on a bitmap. Returns the page; more tells whether another would follow.
+    ''' </summary>
+    Friend Shared Function PrintGraph(viewer As Form, ByRef more As Boolean) As Bitmap
+        Dim page As New Bitmap(827, 1169)
+        Dim hasMore As Boolean = True
+        ProgramRun.Answer(Function(f)
+                              If f.Text <> "Page Setup" Then Return False
+                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                              Return True
+                          End Function)
+        ProgramRun.Answer(Function(f)
+                              If Not TypeOf f Is PrintPreviewDialog Then Return False
+                              Dim document = CType(ProgramRun.Field(viewer, "PrDoc_PrintGraph"), Printing.PrintDocument)
+                              Using g = Graphics.FromImage(page)
+                                  g.Clear(Color.White)
+                                  Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(50, 50, 727, 1069), New Rectangle(0, 0, 827, 1169), document.DefaultPageSettings)
+                                  ProgramRun.Run(viewer, "PrDoc_PrintGraph_PrintPage", document, args)
+                                  hasMore = args.HasMorePages
+                              End Using
+                              f.BeginInvoke(Sub() f.Close())
+                              Return True
+                          End Function)
+        CType(ProgramRun.Field(viewer, "Tsb_PrintGraph"), ToolStripButton).PerformClick()
+        more = hasMore
+        Return page
+    End Function
+
+    ''' <summary>Whether a page has ink inside its margins (50 pixels all round) and none outside them.</summary>
+    Friend Shared Function InkOnlyWithinMargins(page As Bitmap) As Boolean
+        Dim inside = 0, outside = 0
+        For y = 0 To page.Height - 1 Step 3
+            For x = 0 To page.Width - 1 Step 3
+                If page.GetPixel(x, y).ToArgb = Color.White.ToArgb Then Continue For
+                If x >= 50 AndAlso x < 777 AndAlso y >= 50 AndAlso y < 1119 Then inside += 1 Else outside += 1
+            Next
+        Next
+        Return inside > 0 AndAlso outside = 0
+    End Function
+
     <Fact>
     Public Sub EventViewerCountsTheEventsAndDrawsTheSelectedOnesValuesAndWaveform()
         Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
@@ -159,6 +207,93 @@ Public Class EventViewerTests
             Assert.Equal(records, rows)
             Assert.True(expected > 1)
             Assert.Equal(expected, pages)
+        Finally
+            mdi.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DraggingOverTheWaveformZoomsItsTimeAxisAndTheResetButtonShowsAllAgain()
+        Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
+        Try
+            Dim frm = mdi.Pub_FSEVMAIN
+            SelectFirstEvent(frm)
+            Dim wave = CType(ProgramRun.Field(ProgramRun.Field(frm, "Usc_EventGraphCell_Wave"), "Cht_Graph"), Chart)
+            Dim axisX = wave.ChartAreas(0).AxisX, axisY = wave.ChartAreas(0).AxisY
+            Dim samples = wave.Series(0).Points.Count
+            Dim middle = (axisY.ValueToPixelPosition(axisY.ScaleView.ViewMinimum) + axisY.ValueToPixelPosition(axisY.ScaleView.ViewMaximum)) / 2
+            ' The drag's ends are known to a pixel: two pixels' worth of samples either way.
+            Dim slack = 2 * (axisX.ScaleView.ViewMaximum - axisX.ScaleView.ViewMinimum) / (axisX.ValueToPixelPosition(axisX.ScaleView.ViewMaximum) - axisX.ValueToPixelPosition(axisX.ScaleView.ViewMinimum))
+            Drag(wave, axisX.ValueToPixelPosition(500), middle, axisX.ValueToPixelPosition(1000), middle)
+            Assert.True(axisX.ScaleView.IsZoomed)
+            Assert.InRange(axisX.ScaleView.ViewMinimum, 500 - slack, 500 + slack)
+            Assert.InRange(axisX.ScaleView.ViewMaximum, 1000 - slack, 1000 + slack)
+            ' Only the selected samples are drawn, each at its own sample number.
+            Dim points = wave.Series(0).Points
+            Assert.Equal(axisX.ScaleView.ViewMinimum, points(0).XValue)
+            Assert.Equal(axisX.ScaleView.ViewMaximum, points.Last.XValue)
+            Assert.Equal(CInt(points.Last.XValue - points(0).XValue) + 1, points.Count)
+
+            ' The reset button at the start of the scroll bar below the plot draws every sample again.
+            Dim size = axisX.ScrollBar.Size
+            Dim x = axisX.ValueToPixelPosition(axisX.ScaleView.ViewMinimum) + size / 2, y = axisY.ValueToPixelPosition(axisY.ScaleView.ViewMinimum) + size / 2
+            ProgramRun.Run(wave, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(x), CInt(y), 0))
+            Assert.False(axisX.ScaleView.IsZoomed)
+            Assert.Equal(samples, wave.Series(0).Points.Count)
+
+            ' The values chart takes no time zoom.
+            Dim values = CType(ProgramRun.Field(ProgramRun.Field(frm, "Usc_EventGraphCell_Value"), "Cht_Graph"), Chart)
+            Dim valuesX = values.ChartAreas(0).AxisX, valuesY = values.ChartAreas(0).AxisY
+            Dim valuesMiddle = (valuesY.ValueToPixelPosition(valuesY.ScaleView.ViewMinimum) + valuesY.ValueToPixelPosition(valuesY.ScaleView.ViewMaximum)) / 2
+            Drag(values, valuesX.ValueToPixelPosition(20), valuesMiddle, valuesX.ValueToPixelPosition(120), valuesMiddle)
+            Assert.False(valuesX.ScaleView.IsZoomed)
+        Finally
+            mdi.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DraggingOnTheScalesZoomsVoltsAndAmpsAndTheirResetButtonsRestoreTheScale()
+        Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
+        Try
+            Dim frm = mdi.Pub_FSEVMAIN
+            SelectFirstEvent(frm)
+            Dim wave = CType(ProgramRun.Field(ProgramRun.Field(frm, "Usc_EventGraphCell_Wave"), "Cht_Graph"), Chart)
+            Dim area = wave.ChartAreas(0)
+            Dim left = area.AxisX.ValueToPixelPosition(area.AxisX.ScaleView.ViewMinimum), right = area.AxisX.ValueToPixelPosition(area.AxisX.ScaleView.ViewMaximum)
+            For Each axis In {area.AxisY, area.AxisY2}
+                Dim volts = axis Is area.AxisY
+                Dim scale = {axis.Minimum, axis.Maximum}
+                ' The waveform's scales are symmetric about zero.
+                Assert.Equal(-scale(1), scale(0))
+                ' A drag over the middle half of the scale beside the plot: volts on the left, amps on the right.
+                Dim beside = If(volts, left - 4, right + 4)
+                Drag(wave, beside, area.AxisY.ValueToPixelPosition(area.AxisY.ScaleView.ViewMaximum / 2), beside, area.AxisY.ValueToPixelPosition(area.AxisY.ScaleView.ViewMinimum / 2))
+                Assert.True(axis.ScaleView.IsZoomed)
+                Assert.InRange(axis.ScaleView.ViewMaximum, scale(1) * 0.4, scale(1) * 0.6)
+                Assert.InRange(axis.ScaleView.ViewMinimum, scale(0) * 0.6, scale(0) * 0.4)
+                Assert.All(axis.CustomLabels, Sub(l) Assert.EndsWith(If(volts, " V", " A"), l.Text))
+                ' The reset button at the bottom of the scale's scroll bar gives the scale back.
+                Dim size = axis.ScrollBar.Size
+                Dim x = If(volts, left - size / 2, right + size / 2), y = area.AxisY.ValueToPixelPosition(area.AxisY.ScaleView.ViewMinimum) - size / 2
+                ProgramRun.Run(wave, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, CInt(x), CInt(y), 0))
+                ProgramRun.Run(wave, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, CInt(x), CInt(y), 0))
+                Assert.False(axis.ScaleView.IsZoomed)
+                Assert.Equal(scale, {axis.Minimum, axis.Maximum})
+            Next
+        Finally
+            mdi.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GraphPrintDrawsTheEventGraphsOnOnePage()
+        Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
+        Try
+            Dim more As Boolean
+            Dim page = PrintGraph(mdi.Pub_FSEVMAIN, more)
+            Assert.False(more)
+            Assert.True(InkOnlyWithinMargins(page))
         Finally
             mdi.Close()
         End Try

@@ -114,4 +114,180 @@ Public Class HarmonicViewerTests
         End Try
     End Sub
 
+    ''' <summary>Records of the INH file: 21 table blocks of 366 bytes each.</summary>
+    Private Shared Function Records() As Integer
+        Return CInt(New IO.FileInfo(IO.Directory.GetFiles(Folder.Value, "INH*.PQD")(0)).Length \ (21 * 366))
+    End Function
+
+    <Fact>
+    Public Sub FullScaleShowsAllRecordsAndAClickJumpsThere()
+        Dim frm = Open()
+        Try
+            CType(ProgramRun.Field(frm, "Tsb_DisplayFullScale"), ToolStripButton).PerformClick()
+            Dim full = frm.MdiParent.MdiChildren.OfType(Of Frm_FSFSHMMAIN).Single
+            Dim v1 = CType(ProgramRun.Field(ProgramRun.Field(full.Usc_HarmonicGraphMain, "Usc_GraphCell_V1_V"), "Cht_Graph"), Chart)
+            Dim points = v1.Series("S0_AVG_01V1[V]").Points
+            Assert.Equal(Records(), points.Count)
+            Assert.Equal(FileValue(0, 0, 1), points(0).YValues(0), 6)
+            Assert.Equal(FileValue(Records() - 1, 0, 1), points.Last.YValues(0), 6)
+            ' A click halfway along the overview starts the viewer's page at the middle record.
+            ProgramRun.Run(full, "Usc_HarmonicGraphMain_ExEventChartClick", Point.Empty, Records() \ 2)
+            Dim start = CType(ProgramRun.Field(frm, "Hsc_FileDataRecSta"), HScrollBar)
+            Assert.Equal(Records() \ 2, start.Value)
+            Assert.Equal(FileValue(start.Value, 0, 1), ListValue(frm, "Usc_DataList1"), 2)
+        Finally
+            frm.MdiParent.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GraphPrintDrawsTheGraphsOnOnePage()
+        Dim frm = Open()
+        Try
+            Dim more As Boolean
+            Dim page = EventViewerTests.PrintGraph(frm, more)
+            Assert.False(more)
+            Assert.True(EventViewerTests.InkOnlyWithinMargins(page))
+        Finally
+            frm.MdiParent.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ListPrintPrintsEveryRecordOfTheShownTable()
+        Dim frm = Open()
+        Dim failure As Exception = Nothing
+        Dim rows As List(Of String()) = Nothing
+        Dim pages, expected As Integer
+        Try
+            ProgramRun.Answer(Function(f)
+                                  If Not TypeOf f Is Frm_FSHMPRCONF Then Return False
+                                  f.BeginInvoke(Sub()
+                                                    Try
+                                                        ProgramRun.Answer(Function(p)
+                                                                              If Not TypeOf p Is PrintPreviewDialog Then Return False
+                                                                              p.BeginInvoke(Sub() p.Close())
+                                                                              Return True
+                                                                          End Function)
+                                                        ProgramRun.Click(f, "Btn_PrtLst")
+                                                        rows = CType(ProgramRun.Field(f, "Prv_PrintRows"), List(Of String()))
+                                                        expected = CInt(ProgramRun.Field(f, "Prv_LstPrt_Page_End"))
+                                                        ' The pages as the preview draws them.
+                                                        Dim document = CType(ProgramRun.Field(f, "PrDoc_List"), Printing.PrintDocument)
+                                                        Dim preview As New Printing.PreviewPrintController
+                                                        document.PrintController = preview
+                                                        document.Print()
+                                                        pages = preview.GetPreviewPageInfo().Length
+                                                    Catch ex As Exception
+                                                        failure = ex
+                                                    Finally
+                                                        f.Close()
+                                                    End Try
+                                                End Sub)
+                                  Return True
+                              End Function)
+            CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
+            If failure IsNot Nothing Then Throw failure
+            ' The shown table (V1[V]) over the whole period: its orders, record by record.
+            Assert.Equal(Records(), rows.Count)
+            Assert.Equal("V1[V]", rows(0)(3).Trim)
+            Assert.Equal(FileValue(0, 0, 1), Double.Parse(rows(0)(6), Globalization.CultureInfo.InvariantCulture), 6)
+            Assert.Equal(FileValue(Records() - 1, 0, 50), Double.Parse(rows.Last()(55), Globalization.CultureInfo.InvariantCulture), 6)
+            Assert.True(expected > 1)
+            Assert.Equal(expected, pages)
+        Finally
+            frm.MdiParent.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AutoPlayStepsTheCursorUntilStopped()
+        Dim frm = Open()
+        Try
+            Dim play = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStart"), ToolStripButton)
+            Dim halt = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStop"), ToolStripButton)
+            Assert.False(halt.Enabled)
+            Dim cursor = frm.CursorPos
+            play.PerformClick()
+            Assert.True(halt.Enabled)
+            Assert.False(play.Enabled)
+            ' One record a second (the speed list's "1").
+            Assert.True(ProgramRun.Pump(Function() frm.CursorPos >= cursor + 2, 10))
+            halt.PerformClick()
+            Assert.True(play.Enabled)
+            Assert.False(halt.Enabled)
+            cursor = frm.CursorPos
+            ProgramRun.Pump(Function() False, 2)
+            Assert.Equal(cursor, frm.CursorPos)
+            Assert.Equal(FileValue(cursor - 1, 0, 1), Cell(frm, "Usc_GraphCell_V1_V").Series("S0_AVG_01V1[V]").Points(cursor - 1).YValues(0), 6)
+        Finally
+            frm.MdiParent.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GraphDisplayEditingHidesAnUncheckedOrder()
+        Dim frm = Open()
+        Dim ini = IO.Path.Combine(ProgramRun.DataRoot, "Conf", "wiring_harmonic_3P4W.ini")
+        Dim saved = IO.File.ReadAllBytes(ini)
+        Try
+            ProgramRun.Answer(Function(f)
+                                  If Not TypeOf f Is Frm_FSDLEGRA Then Return False
+                                  Dim edit = CType(ProgramRun.Field(f, "Tab_Main"), TabControl).TabPages(0).Controls.OfType(Of Usc_FSDLEGRA).Single
+                                  Dim grid = CType(ProgramRun.Field(edit, "Dgr_EditGraph"), DataGridView)
+                                  grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "AVG_49V1[V]").Cells(0).Value = False
+                                  Return ProgramRun.Click(f, "Btn_Ok")
+                              End Function)
+            CType(ProgramRun.Field(frm, "Tsb_DisplayEdit"), ToolStripButton).PerformClick()
+            Dim v1 = Cell(frm, "Usc_GraphCell_V1_V")
+            Assert.Equal(-1, v1.Series.IndexOf("S0_AVG_49V1[V]"))
+            Assert.NotEqual(-1, v1.Series.IndexOf("S0_AVG_48V1[V]"))
+            ' The choice is kept for the wiring.
+            Assert.Contains("AVG_49V1[V]=False", IO.File.ReadAllLines(ini))
+        Finally
+            frm.MdiParent.Close()
+            IO.File.WriteAllBytes(ini, saved)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SubWindowShowsTheOrdersAtTheCursor()
+        Dim frm = Open()
+        Try
+            Dim graph = ProgramRun.Field(frm, "Usc_HarmonicGraphMain")
+            CType(ProgramRun.Field(ProgramRun.Field(graph, "Usc_GraphCell_V1_V"), "Btn_DispSub"), Button).PerformClick()
+            Dim bars = frm.MdiParent.MdiChildren.OfType(Of CyteVik.Frm_FCSGCOLM).Single
+            Assert.True(bars.Visible)
+            Assert.EndsWith(": V1[V]", bars.Text)
+            ' The bars follow the cursor: one per order, the first the record's order 1.
+            CType(ProgramRun.Field(graph, "Btn_CursorForward"), Button).PerformClick()
+            Assert.Equal(2, frm.CursorPos)
+            Assert.Equal(FileValue(1, 0, 1), Double.Parse(bars.DisplayData(0), Globalization.CultureInfo.InvariantCulture), 6)
+            Assert.Equal(FileValue(1, 0, 50), Double.Parse(bars.DisplayData(49), Globalization.CultureInfo.InvariantCulture), 6)
+            Assert.Equal(50, CType(ProgramRun.Field(bars, "Cht_Colm"), Chart).Series.Last.Points.Count)
+        Finally
+            frm.MdiParent.Close()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CopyTakesTheListAsTextAndEveryShownGraph()
+        Dim frm = Open()
+        Try
+            CType(ProgramRun.Field(frm, "Tsb_CopyList"), ToolStripButton).PerformClick()
+            ' The list's selection (the cursor's row) under the column names.
+            Dim lines = Clipboard.GetText().Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Assert.Equal(2, lines.Length)
+            Assert.Equal("AVG_01V1", lines(0).Split(vbTab(0))(3))
+            Assert.Equal(FileValue(frm.CursorPos - 1, 0, 1), Double.Parse(lines(1).Split(vbTab(0))(3), Globalization.CultureInfo.InvariantCulture), 6)
+            ' The graph image (Mono's clipboard keeps no images): the header and every shown graph, stacked.
+            CType(ProgramRun.Field(frm, "Tsb_CopyGraph"), ToolStripButton).PerformClick()
+            Dim graph = CType(ProgramRun.Field(frm, "Usc_HarmonicGraphMain"), Usc_HarmonicGraph)
+            Dim shown = graph.Flp_Body.Controls.Cast(Of Control).Where(Function(c) c.Visible).Sum(Function(c) c.Height)
+            Assert.Equal(graph.Pnl_Head.Height + shown, CType(ProgramRun.Field(frm, "Prv_Bmp_Graph"), Bitmap).Height)
+        Finally
+            frm.MdiParent.Close()
+        End Try
+    End Sub
+
 End Class
