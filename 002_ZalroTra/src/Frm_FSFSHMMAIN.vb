@@ -105,7 +105,7 @@ Public Class Frm_FSFSHMMAIN
         'テーブル生成
         Ary_GraphData(0).Tables.Add(New DataTable(Arg_TableName))
 
-        For Each WK_F_Name In Com6315.GraphDataName
+        For Each WK_F_Name In Com6315.GetGraphDataNames(Ary_DataFile(Ary_DataFile.Length - 1).FileName)
             'レコード名
             If Not String.IsNullOrEmpty(WK_F_Name) Then
                 'カラム生成
