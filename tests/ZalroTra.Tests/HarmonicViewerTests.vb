@@ -121,6 +121,13 @@ Public Class HarmonicViewerTests
 
     <Fact>
     Public Sub FullScaleShowsAllRecordsAndAClickJumpsThere()
+        ' The power viewer of the data set was opened first: the overview still takes the harmonic columns.
+        Dim data = Folder.Value
+        Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
+        main.Usc_LocalData.SetSelection(data, True)
+        Dim power = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Last
+        ProgramRun.Pump(Function() power.Enabled, 30)
         Dim frm = Open()
         Try
             CType(ProgramRun.Field(frm, "Tsb_DisplayFullScale"), ToolStripButton).PerformClick()
@@ -137,6 +144,7 @@ Public Class HarmonicViewerTests
             Assert.Equal(FileValue(start.Value, 0, 1), ListValue(frm, "Usc_DataList1"), 2)
         Finally
             frm.MdiParent.Close()
+            power.Close()
         End Try
     End Sub
 
