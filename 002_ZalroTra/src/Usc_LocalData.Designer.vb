@@ -71,7 +71,7 @@ Partial Class Usc_LocalData
     Me.Dgr_LocalDataList.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Col_Folder, Me.Col_Serial, Me.Col_ID, Me.Col_Wiring, Me.Col_Start, Me.Col_Stop, Me.Col_Interval, Me.Col_Size, Me.Col_Update, Me.Col_Index})
     Me.Dgr_LocalDataList.Dock = System.Windows.Forms.DockStyle.Fill
     Me.Dgr_LocalDataList.Location = New System.Drawing.Point(0, 0)
-    Me.Dgr_LocalDataList.MultiSelect = False
+    Me.Dgr_LocalDataList.MultiSelect = True
     Me.Dgr_LocalDataList.Name = "Dgr_LocalDataList"
     Me.Dgr_LocalDataList.ReadOnly = True
     Me.Dgr_LocalDataList.RowHeadersVisible = False

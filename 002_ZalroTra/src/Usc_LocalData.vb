@@ -276,6 +276,14 @@ Public Class Usc_LocalData
         Frm_Power.DataFolderName = D_Data.FolderName
         Frm_Power.DataFileName = Str_File
         Frm_Power.IniFileName = D_Data.FileName
+        '2件選択時は、もう一方を連携(アグリ)データとして開く
+        If Dgr_LocalDataList.SelectedRows.Count = 2 Then
+          Dim D_Part As Frm_FSDMMAIN.Struct_MeasureData = Ary_Data(Me.Fnc_DataIndex(Dgr_LocalDataList.SelectedRows(If(Dgr_LocalDataList.SelectedRows(0) Is Dgr_LocalDataList.CurrentRow, 1, 0)).Index))
+          If Not Prv_Main.Set_Partner(D_Data.FolderName, D_Part.FolderName) Then Exit Sub
+          Frm_Power.DataFolderNamePart = D_Part.FolderName
+          Frm_Power.DataFileNamePart = Me.Fnc_DataPath(D_Part, D_Part.HeadInfo.INP_DATA)
+          Frm_Power.IniFileNamePart = D_Part.FileName
+        End If
         Frm_Power.Show()
     End Select
   End Sub

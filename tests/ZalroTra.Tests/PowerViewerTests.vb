@@ -217,15 +217,15 @@ Public Class PowerViewerTests
         CType(ProgramRun.Field(ProgramRun.Main(), "Tsb_Refresh"), ToolStripButton).PerformClick()
     End Sub
 
-    ''' <summary>Files two data sets that two meters recorded as sync partners over the same span, as their downloads leave them; returns their folders.</summary>
-    Private Shared Function RecordPair(span As TimeSpan) As List(Of String)
+    ''' <summary>Files two data sets that two meters recorded (as sync partners, or each on its own) over the same span, as their downloads leave them; returns their folders.</summary>
+    Private Shared Function RecordPair(span As TimeSpan, Optional partners As Boolean = True) As List(Of String)
         Dim serials = {ProgramRun.Serial, "23010002"}
         Dim folders As New List(Of String)
         Dim till = DateTime.Now
         For n = 0 To 1
             Dim media = IO.Path.Combine(IO.Path.GetTempPath(), "meter-" & Guid.NewGuid.ToString("N"))
             Dim meter As New MeterStandIn.Meter("PQ6315", serials(n), media)
-            Call New MeterStandIn.Recording(meter, till - span, serials(1 - n)).Finish(till, IO.Path.Combine(media, "MEM"))
+            Call New MeterStandIn.Recording(meter, till - span, If(partners, serials(1 - n), "")).Finish(till, IO.Path.Combine(media, "MEM"))
             Dim target = IO.Path.Combine(ProgramRun.DataRoot, "PcData", serials(n), Guid.NewGuid.ToString("N").Substring(0, 8))
             IO.Directory.CreateDirectory(target)
             For Each file In IO.Directory.GetFiles(IO.Directory.GetDirectories(IO.Path.Combine(media, "MEM"))(0))
@@ -259,6 +259,43 @@ Public Class PowerViewerTests
             For r = 0 To 1
                 Dim shown = Double.Parse(CStr(sum.Cells(r, 3).Text), Globalization.CultureInfo.InvariantCulture)
                 Assert.Equal(power(folders(0), r) + power(folders(1), r), shown, 0.001 * shown)
+            Next
+        Finally
+            Com6315.SettingSyncTimeLag = 0
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TwoSelectedDataSetsOpenAsAPairAndCloseIntoLinkedCopies()
+        Dim folders = RecordPair(TimeSpan.FromMinutes(30), False)
+        Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
+        Com6315.SettingSyncTimeLag = 1
+        Try
+            ' Both rows selected (as with Ctrl+click), then Power.
+            Dim list = CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData)
+            list.SetSelection(folders(0), False)
+            CType(ProgramRun.Field(list, "Dgr_LocalDataList"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = IO.Path.GetFileName(folders(1))).Selected = True
+            Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+            CType(ProgramRun.Field(list, "Tsb_OpenPower"), ToolStripButton).PerformClick()
+            Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+            ProgramRun.Pump(Function() viewer.Enabled, 30)
+            Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(viewer.Pub_FSVWMAIN, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
+            ' Closing asks whether to merge: Yes; the tag dialog gets a tag and OK.
+            Dim tag = "T" & Guid.NewGuid.ToString("N").Substring(0, 6) & "-"
+            OnShown(Of Frm_FSDLITAG)(Sub(f)
+                                         CType(ProgramRun.Field(f, "Txt_FileTag"), TextBox).Text = tag
+                                         ProgramRun.Click(f, "Btn_Ok")
+                                     End Sub)
+            ProgramTests.Confirm(Sub() viewer.Close())
+            Assert.Empty(Failures)
+            Assert.True(viewer.IsDisposed)
+            ' Each set is copied to PcData\<serial>\<tag><folder>\, its header naming the other meter.
+            For n = 0 To 1
+                Dim copy = IO.Path.Combine(IO.Path.GetDirectoryName(folders(n)), tag & IO.Path.GetFileName(folders(n)))
+                Dim data = IO.Path.GetFileName(IO.Directory.GetFiles(folders(n), "INP*")(0))
+                Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(folders(n), data)), IO.File.ReadAllBytes(IO.Path.Combine(copy, data)))
+                Assert.Contains("REMOTE,'" & {"23010002", "23010001"}(n), IO.File.ReadAllText(IO.Directory.GetFiles(copy, "INI*")(0)))
             Next
         Finally
             Com6315.SettingSyncTimeLag = 0
