@@ -206,6 +206,8 @@ Partial Public Class Frm_FSPRCONF
         If PrDia_ReportList.ShowDialog() = DialogResult.OK Then
 
             '帳票印刷開始
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            PrDoc_Report.PrintController = New System.Drawing.Printing.StandardPrintController
             PrDoc_Report.Print()
 
             'メッセージクリア
@@ -367,6 +369,8 @@ Partial Public Class Frm_FSPRCONF
             Prv_LstPrt_Pac_End = Wk_Idx
 
             '一覧印刷開始
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            PrDoc_List.PrintController = New System.Drawing.Printing.StandardPrintController
             PrDoc_List.Print()
 
             'メッセージクリア

@@ -486,6 +486,8 @@ Partial Public Class Frm_FSVWMAIN
 
         '印刷実行ボタンが押されたら印刷実行
         If (PrDia_Print.ShowDialog() = DialogResult.OK) Then
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            PrDoc_PrintGraph.PrintController = New System.Drawing.Printing.StandardPrintController
             PrDoc_PrintGraph.Print()
 
         End If

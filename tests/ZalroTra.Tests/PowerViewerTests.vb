@@ -39,7 +39,7 @@ Public Class PowerViewerTests
     ''' <summary>Answers the next save dialog (Mono's file dialog form) with the given path.</summary>
     Private Shared Sub SaveAs(path As String)
         ProgramRun.Answer(Function(f)
-                              If f.Text <> "Save file" Then Return False
+                              If Not f.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then Return False
                               f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                               f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
                               Return True
@@ -66,7 +66,18 @@ Public Class PowerViewerTests
                           End Function)
     End Sub
 
-    ''' <summary>Draws one page of a print document as the preview would, on a bitmap (Mono has no printers).</summary>
+    ''' <summary>Closes the print preview once shown, before its first paint renders every page (the list's run to a hundred and more).</summary>
+    Private Shared Sub Unrendered(preview As PrintPreviewDialog)
+        Dim handler As EventHandler = Nothing
+        handler = Sub()
+                      If Not preview.Visible Then Return
+                      RemoveHandler preview.VisibleChanged, handler
+                      preview.BeginInvoke(New Action(AddressOf preview.Close))
+                  End Sub
+        AddHandler preview.VisibleChanged, handler
+    End Sub
+
+    ''' <summary>Draws one page of a print document as the preview would, on a bitmap.</summary>
     Private Shared Function PrintPage(owner As Object, handler As String, document As PrintDocument) As PrintPageEventArgs
         Dim page As New Bitmap(827, 1169)
         Dim settings = document.DefaultPageSettings
@@ -151,13 +162,13 @@ Public Class PowerViewerTests
         OnShown(Of Frm_FSPRCONF)(Sub(conf)
                                      Try
                                          ' The report: its preview computes the figures on its first page.
-                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         Unrendered(CType(ProgramRun.Field(conf, "PpDia_ReportList"), PrintPreviewDialog))
                                          ProgramRun.Click(conf, "Btn_PrtRpt")
                                          PrintPage(conf, "PrDoc_Report_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_Report"), PrintDocument))
                                          wp = CStr(ProgramRun.Field(conf, "Prv_WP"))
                                          unit = CType(ProgramRun.Field(conf, "Cmb_EleUnit"), ComboBox).Text
                                          ' The list.
-                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         Unrendered(CType(ProgramRun.Field(conf, "PpDia_ReportList"), PrintPreviewDialog))
                                          ProgramRun.Click(conf, "Btn_PrtLst")
                                          more = PrintPage(conf, "PrDoc_List_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_List"), PrintDocument)).HasMorePages
                                          SaveAs(csv)
@@ -300,6 +311,69 @@ Public Class PowerViewerTests
         Finally
             Com6315.SettingSyncTimeLag = 0
         End Try
+    End Sub
+
+    ''' <summary>Jobs the CUPS queue has taken.</summary>
+    Private Shared Function PrinterJobs() As Integer
+        Using lpstat = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return lpstat.StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ReportPreviewWritesItsPagesToPdfAndPrintsThem()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+        Dim pages = 0, previewed = 0, printed = 0, drawn = False
+        Dim jobs = PrinterJobs()
+        Dim report As PrintDocument = Nothing
+        Dim buttons = Sub(preview As PrintPreviewDialog)
+                          previewed = pages
+                          Dim strip = preview.Controls.OfType(Of ToolStrip).First
+                          ' PDF output: the dialog's button, then the file name.
+                          OnShown(Of Frm_FSDLPDFF)(Sub(f)
+                                                       SaveAs(pdf)
+                                                       ProgramRun.Click(f, "Btn_PdfOut")
+                                                   End Sub)
+                          strip.Items(1).PerformClick()
+                          ' Print: the print dialog's OK.
+                          ProgramRun.Answer(Function(f)
+                                                If f.Text <> "Print" Then Return False
+                                                f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
+                                                Return True
+                                            End Function)
+                          pages = 0
+                          strip.Items(0).PerformClick()
+                          printed = pages
+                      End Sub
+        OnShown(Of Frm_FSPRCONF)(Sub(conf)
+                                     report = CType(ProgramRun.Field(conf, "PrDoc_Report"), PrintDocument)
+                                     AddHandler report.PrintPage, Sub() pages += 1
+                                     AddHandler report.EndPrint, Sub() drawn = True
+                                     ' The preview's buttons are pressed once it has drawn its pages, not from the message pumping of a page being drawn.
+                                     ProgramRun.Answer(Function(f)
+                                                           If Not TypeOf f Is PrintPreviewDialog Then Return False
+                                                           Dim ready As New Timer With {.Interval = 100}
+                                                           AddHandler ready.Tick, Sub()
+                                                                                      If Not drawn Then Return
+                                                                                      ready.Dispose()
+                                                                                      OnShown(Of PrintPreviewDialog)(buttons)
+                                                                                  End Sub
+                                                           ready.Start()
+                                                           Return True
+                                                       End Function)
+                                     ProgramRun.Click(conf, "Btn_PrtRpt")
+                                 End Sub)
+        CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
+        Assert.Empty(Failures)
+        Assert.InRange(previewed, 1, 5)
+        Using document = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            Assert.Equal(previewed, document.PageCount)
+            Assert.Equal(842, CInt(document.Pages(0).Height.Point))
+        End Using
+        Assert.Equal(previewed, printed)
+        Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
     End Sub
 
 End Class
