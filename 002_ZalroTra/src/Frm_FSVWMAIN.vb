@@ -431,7 +431,7 @@ Partial Public Class Frm_FSVWMAIN
 
                 '印刷ダイアログの設定
                 'ToolStripItemの取得はインデックスを指定
-                Dim Tsr_Work As ToolStrip = CType(PpDia_Dialog.Controls.Item(1), ToolStrip)
+                Dim Tsr_Work As ToolStrip = Fnc_PreviewToolStrip(PpDia_Dialog)
 
                 '印刷用ボタンの作成
                 Dim ImageOrg As Image = Tsr_Work.Items(0).Image

@@ -376,4 +376,42 @@ Public Class PowerViewerTests
         Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
     End Sub
 
+    <Fact>
+    Public Sub GraphIsCopiedAndPrinted()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        ' Copy: the graphs as one picture, as wide as the graph area (Mono's clipboard keeps no pictures, so it is read where it is made);
+        ' the list's selected row as text, under the column names.
+        CType(ProgramRun.Field(frm, "Tsb_CopyGraph"), ToolStripButton).PerformClick()
+        Dim copied = CType(ProgramRun.Field(frm, "Prv_Bmp_Graph"), Bitmap)
+        Assert.Equal(frm.Usc_GraphMain.Width, copied.Width)
+        Assert.True(copied.Height > frm.Usc_GraphMain.Pnl_Head.Height)
+        CType(ProgramRun.Field(frm, "Tsb_CopyList"), ToolStripButton).PerformClick()
+        Dim lines = Clipboard.GetText().Split({vbCr(0), vbLf(0)}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.StartsWith(vbTab & vbTab & vbTab & "AVG_V1", lines(0))
+        Assert.Equal(ListRow(frm, 0).Take(4), lines(1).Split(vbTab(0)).Take(4))
+        ' Print: page setup OK, then the preview's print button and the print dialog's OK send one page.
+        Dim pages = 0, drawn = False
+        Dim document = CType(ProgramRun.Field(frm, "PrDoc_PrintGraph"), PrintDocument)
+        AddHandler document.PrintPage, Sub() pages += 1
+        AddHandler document.EndPrint, Sub() drawn = True
+        Dim jobs = PrinterJobs()
+        Dim accept = Function(title As String) Function(f As Form)
+                                                    If f.Text <> title Then Return False
+                                                    f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
+                                                    Return True
+                                                End Function
+        ProgramRun.Answer(accept("Page Setup"))
+        OnShown(Of PrintPreviewDialog)(Sub(preview)
+                                           ProgramRun.Pump(Function() drawn, 10)
+                                           Assert.Equal(1, pages)
+                                           ProgramRun.Answer(accept("Print"))
+                                           preview.Controls.OfType(Of ToolStrip).First.Items(0).PerformClick()
+                                       End Sub)
+        CType(ProgramRun.Field(frm, "Tsb_PrintGraph"), ToolStripButton).PerformClick()
+        Assert.Empty(Failures)
+        Assert.Equal(2, pages)
+        Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
+    End Sub
+
 End Class
