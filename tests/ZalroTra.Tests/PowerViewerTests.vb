@@ -154,7 +154,7 @@ Public Class PowerViewerTests
     <Fact>
     Public Sub ReportListAndCsvHoldTheData()
         Dim records As List(Of String()) = Nothing
-        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
         Dim header = IO.File.ReadAllLines(CType(ProgramRun.Field(frm, "Ary_DataFile"), Cls_CSALDATF())(0).FileName)(1).Split(","c)
         Dim csv = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".csv")
         Dim wp As String = Nothing, unit As String = Nothing, more As Boolean
@@ -184,7 +184,7 @@ Public Class PowerViewerTests
         ' The report's energy total is the last reading of the WP+ counter, in the chosen unit (k by default).
         Assert.Equal("k", unit)
         Assert.Equal((Fix(value(records.Last()(Array.IndexOf(header, "INTEG_WP+[Wh]"))) / 100) / 10).ToString("0.0"), wp)
-        ' 180 records fill more than one list page.
+        ' The list runs on past its first page (four values a page across).
         Assert.True(more)
         ' The CSV: the average row over the data, then one numbered row per record.
         Dim lines = IO.File.ReadAllLines(csv)
@@ -412,6 +412,90 @@ Public Class PowerViewerTests
         Assert.Empty(Failures)
         Assert.Equal(2, pages)
         Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
+    End Sub
+
+    ''' <summary>The graph cells the viewer shows.</summary>
+    Private Shared Function Cells(frm As Frm_FSVWMAIN) As List(Of CyteVik.Usc_GraphCell)
+        Return frm.Usc_GraphMain.Flp_Body.Controls.OfType(Of CyteVik.Usc_GraphCell).Where(Function(c) c.Visible).ToList
+    End Function
+
+    <Fact>
+    Public Sub AutoPlayWalksTheCursorToTheEndAndStops()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim start = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStart"), ToolStripButton)
+        Dim cursor = frm.CursorPos
+        start.PerformClick()
+        Assert.False(start.Enabled)
+        Dim timer = CType(ProgramRun.Field(frm, "Tim_AutoPlay"), Timer)
+        Assert.Equal(1000, timer.Interval)
+        ' A step a second as chosen; the test steps faster.
+        timer.Interval = 20
+        Assert.True(ProgramRun.Pump(Function() start.Enabled, 30))
+        Assert.False(timer.Enabled)
+        Assert.Equal(frm.PageDataRecNum, frm.CursorPos)
+        Assert.True(frm.CursorPos > cursor)
+    End Sub
+
+    <Fact>
+    Public Sub CheckAllMakesAGraphButtonActOnEveryGraph()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim shown = Cells(frm)
+        Assert.True(shown.Count > 1)
+        CType(ProgramRun.Field(frm, "Tsb_CheckAll"), ToolStripButton).PerformClick()
+        Assert.All(shown, Sub(c) Assert.True(c.Chk_Select.Checked))
+        CType(ProgramRun.Field(shown(0), "Btn_Min"), Button).PerformClick()
+        Assert.All(shown, Sub(c) Assert.True(c.Minimize))
+        CType(ProgramRun.Field(frm, "Tsb_UncheckAll"), ToolStripButton).PerformClick()
+        Assert.All(shown, Sub(c) Assert.False(c.Chk_Select.Checked))
+    End Sub
+
+    <Fact>
+    Public Sub GraphDisplayEditHidesAnItemAndKeepsTheChoice()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim ini = IO.Path.Combine(ProgramRun.DataRoot, "Conf", "wiring.ini")
+        Dim saved = IO.File.ReadAllBytes(ini)
+        Try
+            ' AVG_V1 unchecked in the dialog's list, then OK.
+            OnShown(Of Frm_FSDLEGRA)(Sub(f)
+                                         Dim edit = CType(ProgramRun.Field(f, "Tab_Main"), TabControl).TabPages(0).Controls.OfType(Of Usc_FSDLEGRA).Single
+                                         Dim grid = CType(ProgramRun.Field(edit, "Dgr_EditGraph"), DataGridView)
+                                         grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "AVG_V1[V]").Cells(0).Value = False
+                                         ProgramRun.Click(f, "Btn_Ok")
+                                     End Sub)
+            CType(ProgramRun.Field(frm, "Tsb_DisplayEdit"), ToolStripButton).PerformClick()
+            Assert.Empty(Failures)
+            Dim sheet = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet")
+            Dim visible = Function(label As String) CBool(sheet.Columns(Enumerable.Range(0, CInt(sheet.ColumnCount)).First(Function(c) CStr(sheet.ColumnHeader.Columns(c).Label) = label)).Visible)
+            Assert.False(visible("AVG_V1"))
+            Assert.True(visible("MAX_V1"))
+            Dim section = IO.File.ReadAllLines(ini, Text.Encoding.Unicode).SkipWhile(Function(l) l <> "[3P4W]").Skip(1).TakeWhile(Function(l) Not l.StartsWith("["))
+            Assert.Contains("AVG_V1[V]=False", section)
+            Assert.Contains("MAX_V1[V]=True", section)
+        Finally
+            IO.File.WriteAllBytes(ini, saved)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SubWindowShowsTheValuesAtTheCursorUntilClosed()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim cell = Cells(frm)(0)
+        CType(ProgramRun.Field(cell, "Btn_DispSub"), Button).PerformClick()
+        Dim data = frm.MdiParent.MdiChildren.OfType(Of CyteVik.Frm_FCSGDATA).Single
+        Assert.True(data.Visible)
+        ' The voltage graph's values at the cursor, as the list's cursor row has them.
+        Dim tiles = data.Flp_Main.Controls.Cast(Of CyteVik.Usc_FCSGDATA).ToArray
+        Dim row = ListRow(frm, frm.CursorPos - 1)
+        Dim number = Function(text As String) Double.Parse(text.Trim.Split(" "c)(0), Globalization.CultureInfo.InvariantCulture)
+        Assert.Equal("[1]AVG_V1", tiles(0).Lbl_DataName.Text)
+        Assert.Equal(number(row(3)), number(tiles(0).Lbl_DataValue.Text), 2)
+        Assert.Equal(number(row(5)), number(tiles(2).Lbl_DataValue.Text), 2)
+        CType(ProgramRun.Field(frm, "Tsb_SubGraphClose"), ToolStripButton).PerformClick()
+        Assert.False(data.Visible)
     End Sub
 
 End Class
