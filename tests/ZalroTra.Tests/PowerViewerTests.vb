@@ -320,24 +320,21 @@ Public Class PowerViewerTests
         End Using
     End Function
 
-    <Fact>
-    Public Sub ReportPreviewWritesItsPagesToPdfAndPrintsThem()
-        Dim records As List(Of String()) = Nothing
-        Dim frm = Open(TimeSpan.FromMinutes(30), records)
-        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+    ''' <summary>
+    ''' Opens the print setup, presses its report or list button, and once the preview has drawn its pages presses the preview's
+    ''' PDF button (the PDF dialog's button, then the file name) and its print button (the print dialog's OK).
+    ''' Returns the pages previewed and the pages printed.
+    ''' </summary>
+    Private Shared Function PreviewToPdfAndPrinter(frm As Frm_FSVWMAIN, button As String, document As String, pdf As String) As Integer()
         Dim pages = 0, previewed = 0, printed = 0, drawn = False
-        Dim jobs = PrinterJobs()
-        Dim report As PrintDocument = Nothing
         Dim buttons = Sub(preview As PrintPreviewDialog)
                           previewed = pages
                           Dim strip = preview.Controls.OfType(Of ToolStrip).First
-                          ' PDF output: the dialog's button, then the file name.
                           OnShown(Of Frm_FSDLPDFF)(Sub(f)
                                                        SaveAs(pdf)
                                                        ProgramRun.Click(f, "Btn_PdfOut")
                                                    End Sub)
                           strip.Items(1).PerformClick()
-                          ' Print: the print dialog's OK.
                           ProgramRun.Answer(Function(f)
                                                 If f.Text <> "Print" Then Return False
                                                 f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
@@ -348,10 +345,10 @@ Public Class PowerViewerTests
                           printed = pages
                       End Sub
         OnShown(Of Frm_FSPRCONF)(Sub(conf)
-                                     report = CType(ProgramRun.Field(conf, "PrDoc_Report"), PrintDocument)
-                                     AddHandler report.PrintPage, Sub() pages += 1
-                                     AddHandler report.EndPrint, Sub() drawn = True
-                                     ' The preview's buttons are pressed once it has drawn its pages, not from the message pumping of a page being drawn.
+                                     Dim doc = CType(ProgramRun.Field(conf, document), PrintDocument)
+                                     AddHandler doc.PrintPage, Sub() pages += 1
+                                     AddHandler doc.EndPrint, Sub() drawn = True
+                                     ' The buttons are pressed once the preview has drawn its pages, not from the message pumping of a page being drawn.
                                      ProgramRun.Answer(Function(f)
                                                            If Not TypeOf f Is PrintPreviewDialog Then Return False
                                                            Dim ready As New Timer With {.Interval = 100}
@@ -363,16 +360,49 @@ Public Class PowerViewerTests
                                                            ready.Start()
                                                            Return True
                                                        End Function)
-                                     ProgramRun.Click(conf, "Btn_PrtRpt")
+                                     ProgramRun.Click(conf, button)
                                  End Sub)
         CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
         Assert.Empty(Failures)
-        Assert.InRange(previewed, 1, 5)
+        Return {previewed, printed}
+    End Function
+
+    ''' <summary>Pages of a PDF file and the height of its first, in points.</summary>
+    Private Shared Function PdfPages(pdf As String) As Integer()
         Using document = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
-            Assert.Equal(previewed, document.PageCount)
-            Assert.Equal(842, CInt(document.Pages(0).Height.Point))
+            Return {document.PageCount, CInt(document.Pages(0).Height.Point)}
         End Using
-        Assert.Equal(previewed, printed)
+    End Function
+
+    <Fact>
+    Public Sub ReportPreviewWritesItsPagesToPdfAndPrintsThem()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+        Dim jobs = PrinterJobs()
+        Dim pages = PreviewToPdfAndPrinter(frm, "Btn_PrtRpt", "PrDoc_Report", pdf)
+        Assert.InRange(pages(0), 1, 5)
+        Assert.Equal({pages(0), 842}, PdfPages(pdf))
+        Assert.Equal(pages(0), pages(1))
+        Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
+    End Sub
+
+    <Fact>
+    Public Sub ListOfTheChosenItemsIsWrittenToPdfAndPrinted()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        ' Four items chosen for display (as the graph display editor leaves them): the list fits one page.
+        Dim shown = {"AVG_V1[V]", "MAX_V1[V]", "MIN_V1[V]", "AVG_V2[V]", "SCATE_V", "CATE_MOMENT"}
+        Dim wiring = CType(frm.MdiParent, Mdi_FSVWMAIN).ViewWiringIni
+        For Each key In wiring.GetDictionary("3P4W").Keys.ToArray
+            wiring.SetValue("3P4W", key, shown.Contains(key).ToString)
+        Next
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+        Dim jobs = PrinterJobs()
+        Dim pages = PreviewToPdfAndPrinter(frm, "Btn_PrtLst", "PrDoc_List", pdf)
+        Assert.Equal(1, pages(0))
+        Assert.Equal({1, 842}, PdfPages(pdf))
+        Assert.Equal(1, pages(1))
         Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
     End Sub
 
