@@ -464,13 +464,13 @@ Partial Public Class Frm_FSPRCONF
     Private Sub Frm_FSPRCONF_FormClosing(ByVal sender As System.Object, _
                                          ByVal e As System.Windows.Forms.FormClosingEventArgs _
                                          ) Handles Me.FormClosing
-        ' A user close is cancelled and the form only hidden, so its settings survive for the next
-        ' showing. The owner is brought forward, which requires Owner to be set. All other reasons
-        ' leave Cancel false and let the form really close with the application or its owner.
+        ' A user close only hides the form (a dialog is not disposed when it closes), so its settings
+        ' survive for the next showing; a cancelled close would leave Mono's other windows disabled.
+        ' The owner is brought forward, which requires Owner to be set. All other reasons let the
+        ' form really close with the application or its owner.
         Select Case e.CloseReason
             Case CloseReason.UserClosing
                 Call Me.Hide()
-                e.Cancel = True
                 Me.Owner.BringToFront()
             Case CloseReason.ApplicationExitCall   'アプリケーションシャットダウン
             Case CloseReason.FormOwnerClosing      '親Mdi終了

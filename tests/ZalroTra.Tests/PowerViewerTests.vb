@@ -5,10 +5,13 @@ Imports ZalroTra
 Public Class PowerViewerTests
     Implements IDisposable
 
-    ''' <summary>Closes the viewers a test opened.</summary>
+    ''' <summary>Closes the viewers a test opened, and the print status windows Mono leaves hidden after a preview or printout.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each viewer In Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
             viewer.Close()
+        Next
+        For Each status In Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.Visible AndAlso f.GetType.Name = "PrintingDialog").ToArray
+            status.Dispose()
         Next
     End Sub
 
@@ -180,6 +183,8 @@ Public Class PowerViewerTests
         CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
         If failure IsNot Nothing Then Throw failure
         Assert.Empty(Failures)
+        ' Closing the print setup hands the viewer back.
+        Assert.True(frm.MdiParent.Enabled)
         Dim value = Function(text As String) Double.Parse(text, Globalization.CultureInfo.InvariantCulture)
         ' The report's energy total is the last reading of the WP+ counter, in the chosen unit (k by default).
         Assert.Equal("k", unit)
