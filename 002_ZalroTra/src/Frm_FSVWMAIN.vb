@@ -431,7 +431,7 @@ Partial Public Class Frm_FSVWMAIN
 
                 '印刷ダイアログの設定
                 'ToolStripItemの取得はインデックスを指定
-                Dim Tsr_Work As ToolStrip = CType(PpDia_Dialog.Controls.Item(1), ToolStrip)
+                Dim Tsr_Work As ToolStrip = Fnc_PreviewToolStrip(PpDia_Dialog)
 
                 '印刷用ボタンの作成
                 Dim ImageOrg As Image = Tsr_Work.Items(0).Image
@@ -486,6 +486,8 @@ Partial Public Class Frm_FSVWMAIN
 
         '印刷実行ボタンが押されたら印刷実行
         If (PrDia_Print.ShowDialog() = DialogResult.OK) Then
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            PrDoc_PrintGraph.PrintController = New System.Drawing.Printing.StandardPrintController
             PrDoc_PrintGraph.Print()
 
         End If

@@ -5,10 +5,13 @@ Imports ZalroTra
 Public Class PowerViewerTests
     Implements IDisposable
 
-    ''' <summary>Closes the viewers a test opened.</summary>
+    ''' <summary>Closes the viewers a test opened, and the print status windows Mono leaves hidden after a preview or printout.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each viewer In Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
             viewer.Close()
+        Next
+        For Each status In Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.Visible AndAlso f.GetType.Name = "PrintingDialog").ToArray
+            status.Dispose()
         Next
     End Sub
 
@@ -39,7 +42,7 @@ Public Class PowerViewerTests
     ''' <summary>Answers the next save dialog (Mono's file dialog form) with the given path.</summary>
     Private Shared Sub SaveAs(path As String)
         ProgramRun.Answer(Function(f)
-                              If f.Text <> "Save file" Then Return False
+                              If Not f.Controls.OfType(Of Button).Any(Function(b) b.Text = "Save") Then Return False
                               f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                               f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
                               Return True
@@ -66,7 +69,18 @@ Public Class PowerViewerTests
                           End Function)
     End Sub
 
-    ''' <summary>Draws one page of a print document as the preview would, on a bitmap (Mono has no printers).</summary>
+    ''' <summary>Closes the print preview once shown, before its first paint renders every page (the list's run to a hundred and more).</summary>
+    Private Shared Sub Unrendered(preview As PrintPreviewDialog)
+        Dim handler As EventHandler = Nothing
+        handler = Sub()
+                      If Not preview.Visible Then Return
+                      RemoveHandler preview.VisibleChanged, handler
+                      preview.BeginInvoke(New Action(AddressOf preview.Close))
+                  End Sub
+        AddHandler preview.VisibleChanged, handler
+    End Sub
+
+    ''' <summary>Draws one page of a print document as the preview would, on a bitmap.</summary>
     Private Shared Function PrintPage(owner As Object, handler As String, document As PrintDocument) As PrintPageEventArgs
         Dim page As New Bitmap(827, 1169)
         Dim settings = document.DefaultPageSettings
@@ -143,7 +157,7 @@ Public Class PowerViewerTests
     <Fact>
     Public Sub ReportListAndCsvHoldTheData()
         Dim records As List(Of String()) = Nothing
-        Dim frm = Open(TimeSpan.FromHours(3), records)
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
         Dim header = IO.File.ReadAllLines(CType(ProgramRun.Field(frm, "Ary_DataFile"), Cls_CSALDATF())(0).FileName)(1).Split(","c)
         Dim csv = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".csv")
         Dim wp As String = Nothing, unit As String = Nothing, more As Boolean
@@ -151,13 +165,13 @@ Public Class PowerViewerTests
         OnShown(Of Frm_FSPRCONF)(Sub(conf)
                                      Try
                                          ' The report: its preview computes the figures on its first page.
-                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         Unrendered(CType(ProgramRun.Field(conf, "PpDia_ReportList"), PrintPreviewDialog))
                                          ProgramRun.Click(conf, "Btn_PrtRpt")
                                          PrintPage(conf, "PrDoc_Report_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_Report"), PrintDocument))
                                          wp = CStr(ProgramRun.Field(conf, "Prv_WP"))
                                          unit = CType(ProgramRun.Field(conf, "Cmb_EleUnit"), ComboBox).Text
                                          ' The list.
-                                         OnShown(Of PrintPreviewDialog)(Sub(p) Exit Sub)
+                                         Unrendered(CType(ProgramRun.Field(conf, "PpDia_ReportList"), PrintPreviewDialog))
                                          ProgramRun.Click(conf, "Btn_PrtLst")
                                          more = PrintPage(conf, "PrDoc_List_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_List"), PrintDocument)).HasMorePages
                                          SaveAs(csv)
@@ -169,11 +183,13 @@ Public Class PowerViewerTests
         CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
         If failure IsNot Nothing Then Throw failure
         Assert.Empty(Failures)
+        ' Closing the print setup hands the viewer back.
+        Assert.True(frm.MdiParent.Enabled)
         Dim value = Function(text As String) Double.Parse(text, Globalization.CultureInfo.InvariantCulture)
         ' The report's energy total is the last reading of the WP+ counter, in the chosen unit (k by default).
         Assert.Equal("k", unit)
         Assert.Equal((Fix(value(records.Last()(Array.IndexOf(header, "INTEG_WP+[Wh]"))) / 100) / 10).ToString("0.0"), wp)
-        ' 180 records fill more than one list page.
+        ' The list runs on past its first page (four values a page across).
         Assert.True(more)
         ' The CSV: the average row over the data, then one numbered row per record.
         Dim lines = IO.File.ReadAllLines(csv)
@@ -217,15 +233,15 @@ Public Class PowerViewerTests
         CType(ProgramRun.Field(ProgramRun.Main(), "Tsb_Refresh"), ToolStripButton).PerformClick()
     End Sub
 
-    ''' <summary>Files two data sets that two meters recorded as sync partners over the same span, as their downloads leave them; returns their folders.</summary>
-    Private Shared Function RecordPair(span As TimeSpan) As List(Of String)
+    ''' <summary>Files two data sets that two meters recorded (as sync partners, or each on its own) over the same span, as their downloads leave them; returns their folders.</summary>
+    Private Shared Function RecordPair(span As TimeSpan, Optional partners As Boolean = True) As List(Of String)
         Dim serials = {ProgramRun.Serial, "23010002"}
         Dim folders As New List(Of String)
         Dim till = DateTime.Now
         For n = 0 To 1
             Dim media = IO.Path.Combine(IO.Path.GetTempPath(), "meter-" & Guid.NewGuid.ToString("N"))
             Dim meter As New MeterStandIn.Meter("PQ6315", serials(n), media)
-            Call New MeterStandIn.Recording(meter, till - span, serials(1 - n)).Finish(till, IO.Path.Combine(media, "MEM"))
+            Call New MeterStandIn.Recording(meter, till - span, If(partners, serials(1 - n), "")).Finish(till, IO.Path.Combine(media, "MEM"))
             Dim target = IO.Path.Combine(ProgramRun.DataRoot, "PcData", serials(n), Guid.NewGuid.ToString("N").Substring(0, 8))
             IO.Directory.CreateDirectory(target)
             For Each file In IO.Directory.GetFiles(IO.Directory.GetDirectories(IO.Path.Combine(media, "MEM"))(0))
@@ -263,6 +279,258 @@ Public Class PowerViewerTests
         Finally
             Com6315.SettingSyncTimeLag = 0
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TwoSelectedDataSetsOpenAsAPairAndCloseIntoLinkedCopies()
+        Dim folders = RecordPair(TimeSpan.FromMinutes(30), False)
+        Dim main = ProgramRun.Main()
+        main.RefreshPcMeasureData()
+        Com6315.SettingSyncTimeLag = 1
+        Try
+            ' Both rows selected (as with Ctrl+click), then Power.
+            Dim list = CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData)
+            list.SetSelection(folders(0), False)
+            CType(ProgramRun.Field(list, "Dgr_LocalDataList"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = IO.Path.GetFileName(folders(1))).Selected = True
+            Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+            CType(ProgramRun.Field(list, "Tsb_OpenPower"), ToolStripButton).PerformClick()
+            Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+            ProgramRun.Pump(Function() viewer.Enabled, 30)
+            Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(viewer.Pub_FSVWMAIN, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
+            ' Closing asks whether to merge: Yes; the tag dialog gets a tag and OK.
+            Dim tag = "T" & Guid.NewGuid.ToString("N").Substring(0, 6) & "-"
+            OnShown(Of Frm_FSDLITAG)(Sub(f)
+                                         CType(ProgramRun.Field(f, "Txt_FileTag"), TextBox).Text = tag
+                                         ProgramRun.Click(f, "Btn_Ok")
+                                     End Sub)
+            ProgramTests.Confirm(Sub() viewer.Close())
+            Assert.Empty(Failures)
+            Assert.True(viewer.IsDisposed)
+            ' Each set is copied to PcData\<serial>\<tag><folder>\, its header naming the other meter.
+            For n = 0 To 1
+                Dim copy = IO.Path.Combine(IO.Path.GetDirectoryName(folders(n)), tag & IO.Path.GetFileName(folders(n)))
+                Dim data = IO.Path.GetFileName(IO.Directory.GetFiles(folders(n), "INP*")(0))
+                Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(folders(n), data)), IO.File.ReadAllBytes(IO.Path.Combine(copy, data)))
+                Assert.Contains("REMOTE,'" & {"23010002", "23010001"}(n), IO.File.ReadAllText(IO.Directory.GetFiles(copy, "INI*")(0)))
+            Next
+        Finally
+            Com6315.SettingSyncTimeLag = 0
+        End Try
+    End Sub
+
+    ''' <summary>Jobs the CUPS queue has taken.</summary>
+    Private Shared Function PrinterJobs() As Integer
+        Using lpstat = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return lpstat.StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Opens the print setup, presses its report or list button, and once the preview has drawn its pages presses the preview's
+    ''' PDF button (the PDF dialog's button, then the file name) and its print button (the print dialog's OK).
+    ''' Returns the pages previewed and the pages printed.
+    ''' </summary>
+    Private Shared Function PreviewToPdfAndPrinter(frm As Frm_FSVWMAIN, button As String, document As String, pdf As String) As Integer()
+        Dim pages = 0, previewed = 0, printed = 0, drawn = False
+        Dim buttons = Sub(preview As PrintPreviewDialog)
+                          previewed = pages
+                          Dim strip = preview.Controls.OfType(Of ToolStrip).First
+                          OnShown(Of Frm_FSDLPDFF)(Sub(f)
+                                                       SaveAs(pdf)
+                                                       ProgramRun.Click(f, "Btn_PdfOut")
+                                                   End Sub)
+                          strip.Items(1).PerformClick()
+                          ProgramRun.Answer(Function(f)
+                                                If f.Text <> "Print" Then Return False
+                                                f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
+                                                Return True
+                                            End Function)
+                          pages = 0
+                          strip.Items(0).PerformClick()
+                          printed = pages
+                      End Sub
+        OnShown(Of Frm_FSPRCONF)(Sub(conf)
+                                     Dim doc = CType(ProgramRun.Field(conf, document), PrintDocument)
+                                     AddHandler doc.PrintPage, Sub() pages += 1
+                                     AddHandler doc.EndPrint, Sub() drawn = True
+                                     ' The buttons are pressed once the preview has drawn its pages, not from the message pumping of a page being drawn.
+                                     ProgramRun.Answer(Function(f)
+                                                           If Not TypeOf f Is PrintPreviewDialog Then Return False
+                                                           Dim ready As New Timer With {.Interval = 100}
+                                                           AddHandler ready.Tick, Sub()
+                                                                                      If Not drawn Then Return
+                                                                                      ready.Dispose()
+                                                                                      OnShown(Of PrintPreviewDialog)(buttons)
+                                                                                  End Sub
+                                                           ready.Start()
+                                                           Return True
+                                                       End Function)
+                                     ProgramRun.Click(conf, button)
+                                 End Sub)
+        CType(ProgramRun.Field(frm, "Tsb_PrintList"), ToolStripButton).PerformClick()
+        Assert.Empty(Failures)
+        Return {previewed, printed}
+    End Function
+
+    ''' <summary>Pages of a PDF file and the height of its first, in points.</summary>
+    Private Shared Function PdfPages(pdf As String) As Integer()
+        Using document = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            Return {document.PageCount, CInt(document.Pages(0).Height.Point)}
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ReportPreviewWritesItsPagesToPdfAndPrintsThem()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+        Dim jobs = PrinterJobs()
+        Dim pages = PreviewToPdfAndPrinter(frm, "Btn_PrtRpt", "PrDoc_Report", pdf)
+        Assert.InRange(pages(0), 1, 5)
+        Assert.Equal({pages(0), 842}, PdfPages(pdf))
+        Assert.Equal(pages(0), pages(1))
+        Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
+    End Sub
+
+    <Fact>
+    Public Sub ListOfTheChosenItemsIsWrittenToPdfAndPrinted()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        ' Four items chosen for display (as the graph display editor leaves them): the list fits one page.
+        Dim shown = {"AVG_V1[V]", "MAX_V1[V]", "MIN_V1[V]", "AVG_V2[V]", "SCATE_V", "CATE_MOMENT"}
+        Dim wiring = CType(frm.MdiParent, Mdi_FSVWMAIN).ViewWiringIni
+        For Each key In wiring.GetDictionary("3P4W").Keys.ToArray
+            wiring.SetValue("3P4W", key, shown.Contains(key).ToString)
+        Next
+        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+        Dim jobs = PrinterJobs()
+        Dim pages = PreviewToPdfAndPrinter(frm, "Btn_PrtLst", "PrDoc_List", pdf)
+        Assert.Equal(1, pages(0))
+        Assert.Equal({1, 842}, PdfPages(pdf))
+        Assert.Equal(1, pages(1))
+        Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
+    End Sub
+
+    <Fact>
+    Public Sub GraphIsCopiedAndPrinted()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        ' Copy: the graphs as one picture, as wide as the graph area (Mono's clipboard keeps no pictures, so it is read where it is made);
+        ' the list's selected row as text, under the column names.
+        CType(ProgramRun.Field(frm, "Tsb_CopyGraph"), ToolStripButton).PerformClick()
+        Dim copied = CType(ProgramRun.Field(frm, "Prv_Bmp_Graph"), Bitmap)
+        Assert.Equal(frm.Usc_GraphMain.Width, copied.Width)
+        Assert.True(copied.Height > frm.Usc_GraphMain.Pnl_Head.Height)
+        CType(ProgramRun.Field(frm, "Tsb_CopyList"), ToolStripButton).PerformClick()
+        Dim lines = Clipboard.GetText().Split({vbCr(0), vbLf(0)}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.StartsWith(vbTab & vbTab & vbTab & "AVG_V1", lines(0))
+        Assert.Equal(ListRow(frm, 0).Take(4), lines(1).Split(vbTab(0)).Take(4))
+        ' Print: page setup OK, then the preview's print button and the print dialog's OK send one page.
+        Dim pages = 0, drawn = False
+        Dim document = CType(ProgramRun.Field(frm, "PrDoc_PrintGraph"), PrintDocument)
+        AddHandler document.PrintPage, Sub() pages += 1
+        AddHandler document.EndPrint, Sub() drawn = True
+        Dim jobs = PrinterJobs()
+        Dim accept = Function(title As String) Function(f As Form)
+                                                    If f.Text <> title Then Return False
+                                                    f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick))
+                                                    Return True
+                                                End Function
+        ProgramRun.Answer(accept("Page Setup"))
+        OnShown(Of PrintPreviewDialog)(Sub(preview)
+                                           ProgramRun.Pump(Function() drawn, 10)
+                                           Assert.Equal(1, pages)
+                                           ProgramRun.Answer(accept("Print"))
+                                           preview.Controls.OfType(Of ToolStrip).First.Items(0).PerformClick()
+                                       End Sub)
+        CType(ProgramRun.Field(frm, "Tsb_PrintGraph"), ToolStripButton).PerformClick()
+        Assert.Empty(Failures)
+        Assert.Equal(2, pages)
+        Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
+    End Sub
+
+    ''' <summary>The graph cells the viewer shows.</summary>
+    Private Shared Function Cells(frm As Frm_FSVWMAIN) As List(Of CyteVik.Usc_GraphCell)
+        Return frm.Usc_GraphMain.Flp_Body.Controls.OfType(Of CyteVik.Usc_GraphCell).Where(Function(c) c.Visible).ToList
+    End Function
+
+    <Fact>
+    Public Sub AutoPlayWalksTheCursorToTheEndAndStops()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim start = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStart"), ToolStripButton)
+        Dim cursor = frm.CursorPos
+        start.PerformClick()
+        Assert.False(start.Enabled)
+        Dim timer = CType(ProgramRun.Field(frm, "Tim_AutoPlay"), Timer)
+        Assert.Equal(1000, timer.Interval)
+        ' A step a second as chosen; the test steps faster.
+        timer.Interval = 20
+        Assert.True(ProgramRun.Pump(Function() start.Enabled, 30))
+        Assert.False(timer.Enabled)
+        Assert.Equal(frm.PageDataRecNum, frm.CursorPos)
+        Assert.True(frm.CursorPos > cursor)
+    End Sub
+
+    <Fact>
+    Public Sub CheckAllMakesAGraphButtonActOnEveryGraph()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim shown = Cells(frm)
+        Assert.True(shown.Count > 1)
+        CType(ProgramRun.Field(frm, "Tsb_CheckAll"), ToolStripButton).PerformClick()
+        Assert.All(shown, Sub(c) Assert.True(c.Chk_Select.Checked))
+        CType(ProgramRun.Field(shown(0), "Btn_Min"), Button).PerformClick()
+        Assert.All(shown, Sub(c) Assert.True(c.Minimize))
+        CType(ProgramRun.Field(frm, "Tsb_UncheckAll"), ToolStripButton).PerformClick()
+        Assert.All(shown, Sub(c) Assert.False(c.Chk_Select.Checked))
+    End Sub
+
+    <Fact>
+    Public Sub GraphDisplayEditHidesAnItemAndKeepsTheChoice()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim ini = IO.Path.Combine(ProgramRun.DataRoot, "Conf", "wiring.ini")
+        Dim saved = IO.File.ReadAllBytes(ini)
+        Try
+            ' AVG_V1 unchecked in the dialog's list, then OK.
+            OnShown(Of Frm_FSDLEGRA)(Sub(f)
+                                         Dim edit = CType(ProgramRun.Field(f, "Tab_Main"), TabControl).TabPages(0).Controls.OfType(Of Usc_FSDLEGRA).Single
+                                         Dim grid = CType(ProgramRun.Field(edit, "Dgr_EditGraph"), DataGridView)
+                                         grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "AVG_V1[V]").Cells(0).Value = False
+                                         ProgramRun.Click(f, "Btn_Ok")
+                                     End Sub)
+            CType(ProgramRun.Field(frm, "Tsb_DisplayEdit"), ToolStripButton).PerformClick()
+            Assert.Empty(Failures)
+            Dim sheet = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataList1"), "Spr_DataListSheet")
+            Dim visible = Function(label As String) CBool(sheet.Columns(Enumerable.Range(0, CInt(sheet.ColumnCount)).First(Function(c) CStr(sheet.ColumnHeader.Columns(c).Label) = label)).Visible)
+            Assert.False(visible("AVG_V1"))
+            Assert.True(visible("MAX_V1"))
+            Dim section = IO.File.ReadAllLines(ini, Text.Encoding.Unicode).SkipWhile(Function(l) l <> "[3P4W]").Skip(1).TakeWhile(Function(l) Not l.StartsWith("["))
+            Assert.Contains("AVG_V1[V]=False", section)
+            Assert.Contains("MAX_V1[V]=True", section)
+        Finally
+            IO.File.WriteAllBytes(ini, saved)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SubWindowShowsTheValuesAtTheCursorUntilClosed()
+        Dim records As List(Of String()) = Nothing
+        Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim cell = Cells(frm)(0)
+        CType(ProgramRun.Field(cell, "Btn_DispSub"), Button).PerformClick()
+        Dim data = frm.MdiParent.MdiChildren.OfType(Of CyteVik.Frm_FCSGDATA).Single
+        Assert.True(data.Visible)
+        ' The voltage graph's values at the cursor, as the list's cursor row has them.
+        Dim tiles = data.Flp_Main.Controls.Cast(Of CyteVik.Usc_FCSGDATA).ToArray
+        Dim row = ListRow(frm, frm.CursorPos - 1)
+        Dim number = Function(text As String) Double.Parse(text.Trim.Split(" "c)(0), Globalization.CultureInfo.InvariantCulture)
+        Assert.Equal("[1]AVG_V1", tiles(0).Lbl_DataName.Text)
+        Assert.Equal(number(row(3)), number(tiles(0).Lbl_DataValue.Text), 2)
+        Assert.Equal(number(row(5)), number(tiles(2).Lbl_DataValue.Text), 2)
+        CType(ProgramRun.Field(frm, "Tsb_SubGraphClose"), ToolStripButton).PerformClick()
+        Assert.False(data.Visible)
     End Sub
 
 End Class
