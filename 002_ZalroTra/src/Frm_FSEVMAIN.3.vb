@@ -93,6 +93,8 @@ Partial Public Class Frm_FSEVMAIN
         PrDia_Print.Document = PrDoc_PrintGraph
 
         If PrDia_Print.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            PrDoc_PrintGraph.PrintController = New System.Drawing.Printing.StandardPrintController
             PrDoc_PrintGraph.Print()
         End If
 

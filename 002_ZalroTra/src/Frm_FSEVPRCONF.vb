@@ -178,6 +178,8 @@ Partial Public Class Frm_FSEVPRCONF
         PrDia_ReportList.Document = PrDoc_List
         If PrDia_ReportList.ShowDialog() = DialogResult.OK Then
             Prv_LstPrt_Current_Page = 1
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            PrDoc_List.PrintController = New System.Drawing.Printing.StandardPrintController
             PrDoc_List.Print()
         End If
     End Sub

@@ -75,6 +75,8 @@ Partial Public Class Frm_FSHMMAIN
         Me.PrDoc_PrintGraph.DefaultPageSettings = Me.PaDia_PageSetup.PageSettings
         Me.PrDia_Print.Document = Me.PrDoc_PrintGraph
         If Me.PrDia_Print.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' Mono's preview leaves its own controller on the document, so the printer's is set again.
+            Me.PrDoc_PrintGraph.PrintController = New System.Drawing.Printing.StandardPrintController
             Me.PrDoc_PrintGraph.Print()
         End If
     End Sub
