@@ -38,6 +38,8 @@ Partial Public Class Usc_DataList_Harmonic
 #Region ""
     Public Sub InitializeDataList(ByVal Arg_DataTable As DataTable)
         Dim L_Int_LoopC As Integer
+        ' The columns are those of the shown table: GraphDataName is the first file the program read, maybe another viewer's.
+        Dim GraphDataName() As String = Arg_DataTable.Columns.Cast(Of DataColumn).Select(Function(Clm) Clm.ColumnName).ToArray
 
         'SpreadをSuspend
         Spr_DataList.SuspendLayout()
