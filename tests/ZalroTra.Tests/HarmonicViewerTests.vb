@@ -180,12 +180,18 @@ Public Class HarmonicViewerTests
                                                         ProgramRun.Click(f, "Btn_PrtLst")
                                                         rows = CType(ProgramRun.Field(f, "Prv_PrintRows"), List(Of String()))
                                                         expected = CInt(ProgramRun.Field(f, "Prv_LstPrt_Page_End"))
-                                                        ' The pages as the preview draws them.
+                                                        ' The form's page handler (that of Frm_FSEVPRCONF) draws page after page.
                                                         Dim document = CType(ProgramRun.Field(f, "PrDoc_List"), Printing.PrintDocument)
-                                                        Dim preview As New Printing.PreviewPrintController
-                                                        document.PrintController = preview
-                                                        document.Print()
-                                                        pages = preview.GetPreviewPageInfo().Length
+                                                        Dim handler = GetType(Frm_FSEVPRCONF).GetMethod("PrDoc_List_PrintPage", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                                        Dim more As Boolean
+                                                        Do
+                                                            Using page As New Bitmap(827, 1169), g = Graphics.FromImage(page)
+                                                                Dim args As New Printing.PrintPageEventArgs(g, New Rectangle(70, 55, 687, 1064), New Rectangle(0, 0, 827, 1169), document.DefaultPageSettings)
+                                                                handler.Invoke(f, {document, args})
+                                                                more = args.HasMorePages
+                                                            End Using
+                                                            pages += 1
+                                                        Loop While more AndAlso pages < 1000
                                                     Catch ex As Exception
                                                         failure = ex
                                                     Finally
