@@ -153,12 +153,7 @@ Public Class EnViewerTests
                                                              End Function)
                                            tools.Items(0).PerformClick()
                                            OnShown(Of Frm_FSDLPDFF)(Sub(d)
-                                                                        ProgramRun.Answer(Function(f)
-                                                                                              If f.GetType.Name <> "DialogForm" OrElse Not TypeOf ProgramRun.Field(f, "owner") Is SaveFileDialog Then Return False
-                                                                                              f.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = pdf
-                                                                                              f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
-                                                                                              Return True
-                                                                                          End Function)
+                                                                        ProgramRun.Answer(ProgramTests.Pick(pdf))
                                                                         ProgramRun.Click(d, "Btn_PdfOut")
                                                                     End Sub)
                                            tools.Items(1).PerformClick()
