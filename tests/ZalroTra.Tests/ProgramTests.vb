@@ -259,7 +259,16 @@ Public Class ProgramTests
                               grid.Rows(4).Cells(2).Value = "12"
                               Return ProgramRun.Click(f, "Btn_Ok")
                           End Function)
-        ProgramRun.Run(preset, "Btn_Harmonic_PermissibleRange_Edit_Click", Nothing, EventArgs.Empty)
+        Dim navi = CType(ProgramRun.Field(main, "Trv_MainNavi"), TreeView)
+        navi.SelectedNode = navi.Nodes("PQ6315")
+        Dim pages = CType(ProgramRun.Field(preset, "Trv_PresetNavi"), TreeView)
+        pages.SelectedNode = pages.Nodes("Measurement")
+        ' At the main window's own size the Measurement page scrolls its lowest button into view.
+        Dim edit = CType(ProgramRun.Field(preset, "Btn_Harmonic_PermissibleRange_Edit"), Button)
+        CType(edit.Parent, Panel).ScrollControlIntoView(edit)
+        Dim page = CType(ProgramRun.Field(preset, "Pnl_PresetEdit2"), Panel)
+        Assert.True(page.RectangleToScreen(page.ClientRectangle).Contains(edit.RectangleToScreen(edit.ClientRectangle)))
+        edit.PerformClick()
         Assert.Equal("7.5", CType(ProgramRun.Field(preset, "Prv_DisplayData_V"), String())(2))
         Assert.Equal("12.0", CType(ProgramRun.Field(preset, "Prv_DisplayData_A"), String())(4))
     End Sub
