@@ -404,6 +404,9 @@ Partial Public Class Frm_FSDLREPR
             ' data is reloaded.
             If Bol_RecIntervalFalseChk = False Then
                 '記録間隔データがない場合　記録間隔はデフォルトのままなので削除
+                ' Removing the selected Interval tab leaves the Event tab hidden on Mono, so the
+                ' Event tab is selected first.
+                Tab_Control.SelectedTab = Obj_Tab_Even
                 Tab_Control.TabPages.Remove(Obj_Tab_Inte)
                 Bol_RecIntervalFalseChk = True
             End If

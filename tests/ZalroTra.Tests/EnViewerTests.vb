@@ -58,14 +58,16 @@ Public Class EnViewerTests
     ''' <summary>Data recorded less often than every 10 sec. has no interval parameters, so only the event tests are evaluated.</summary>
     <Fact>
     Public Sub SlowRecordsGetOnlyTheEventTests()
-        Dim intervalPage As Boolean = True
+        Dim intervalPage As Boolean = True, dipEditShown As Boolean
         Dim en = Open(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)),
                       Function(f)
                           If Not TypeOf f Is Frm_FSDLREPR Then Return False
                           intervalPage = CType(ProgramRun.Field(f, "Tab_Control"), TabControl).TabPages.ContainsKey(CONST_TAB_INTE_NAM)
+                          dipEditShown = CType(ProgramRun.Field(f, "Btn_Dip_Value_Edit"), Button).Visible
                           Return ProgramRun.Click(f, "Btn_OK")
                       End Function)
         Assert.False(intervalPage)
+        Assert.True(dipEditShown)
         Assert.All(IntervalTabs, Sub(t) Assert.False(TabShown(en, t), t))
         Assert.All(EventTabs, Sub(t) Assert.True(TabShown(en, t), t))
     End Sub
