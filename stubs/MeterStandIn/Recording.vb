@@ -99,9 +99,15 @@ Public Class Recording
 #End Region
 
 #Region "Columns and records"
-    Private Shared ReadOnly Quantities As String() = {"V1[V]", "V2[V]", "V3[V]", "VL1[V]", "VL2[V]", "VL3[V]", "A1[A]", "A2[A]", "A3[A]", "A4[A]",
+    ' The record's columns (0 DATE, 1 TIME, 2 ELAPSED TIME) where the report (Frm_FSPRCONF) reads a 3P4W
+    ' file, whose WIRING has no clamp part: the iNrm_* tables at WiringCode index 9, SetIntegratedVal
+    ' and WiringHeadCount. AVG, MAX, MIN of V1 3, V2 6, V3 9, A1 12, A2 15, A3 18, P1 21, P2 24, P3 27,
+    ' P 30, Q1 33, Q2 36, Q3 39, Q 42, S1 45, S2 48, S3 51, S 54, PF1 57, PF2 60, PF3 63, PF 66; the
+    ' other quantities 69-158; the energies, each total then phases 1-3, WP+ 159, WP- 163, WQi+ 167,
+    ' WQc+ 171, WQi- 175, WQc- 179, WS+ 183, WS- 187; demand, target and flicker 191-200: 201 columns.
+    Private Shared ReadOnly Quantities As String() = {"V1[V]", "V2[V]", "V3[V]", "A1[A]", "A2[A]", "A3[A]",
         "P1[W]", "P2[W]", "P3[W]", "P[W]", "Q1[var]", "Q2[var]", "Q3[var]", "Q[var]", "S1[VA]", "S2[VA]", "S3[VA]", "S[VA]",
-        "PF1[]", "PF2[]", "PF3[]", "PF[]", "f[Hz]", "An[A]", "V1[deg]", "V2[deg]", "V3[deg]", "A1[deg]", "A2[deg]", "A3[deg]",
+        "PF1[]", "PF2[]", "PF3[]", "PF[]", "VL1[V]", "VL2[V]", "VL3[V]", "A4[A]", "f[Hz]", "An[A]", "V1[deg]", "V2[deg]", "V3[deg]", "A1[deg]", "A2[deg]", "A3[deg]",
         "THDV1[%]", "THDV2[%]", "THDV3[%]", "THDA1[%]", "THDA2[%]", "THDA3[%]", "UV[%]", "UA[%]",
         "CFV1[]", "CFV2[]", "CFV3[]", "CFA1[]", "CFA2[]", "CFA3[]", "DC1[V]", "DC2[V]", "DC3[V]", "DC4[V]"}
     Private Shared ReadOnly Energies As String() = {"WP+[Wh]", "WP-[Wh]", "WQi+[varh]", "WQc+[varh]", "WQi-[varh]", "WQc-[varh]", "WS+[VAh]", "WS-[VAh]"}

@@ -161,6 +161,10 @@ Public Class PowerViewerTests
         Dim header = IO.File.ReadAllLines(CType(ProgramRun.Field(frm, "Ary_DataFile"), Cls_CSALDATF())(0).FileName)(1).Split(","c)
         Dim csv = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".csv")
         Dim wp As String = Nothing, unit As String = Nothing, more As Boolean
+        ' Report figures and the file columns they come from (powers in k).
+        Dim figures = {("Prv_A1_max", "MAX_A1[A]", 1.0), ("Prv_A3_max", "MAX_A3[A]", 1.0), ("Prv_P_max", "MAX_P[W]", 1000.0), ("Prv_Q_max", "MAX_Q[var]", 1000.0),
+                       ("Prv_S_max", "MAX_S[VA]", 1000.0), ("Prv_PF_max", "MAX_PF[]", 1.0), ("Prv_PF1_min", "MIN_PF1[]", 1.0)}
+        Dim shown As New List(Of String)
         Dim failure As Exception = Nothing
         OnShown(Of Frm_FSPRCONF)(Sub(conf)
                                      Try
@@ -169,6 +173,7 @@ Public Class PowerViewerTests
                                          ProgramRun.Click(conf, "Btn_PrtRpt")
                                          PrintPage(conf, "PrDoc_Report_PrintPage", CType(ProgramRun.Field(conf, "PrDoc_Report"), PrintDocument))
                                          wp = CStr(ProgramRun.Field(conf, "Prv_WP"))
+                                         shown.AddRange(figures.Select(Function(f) CStr(ProgramRun.Field(conf, f.Item1))))
                                          unit = CType(ProgramRun.Field(conf, "Cmb_EleUnit"), ComboBox).Text
                                          ' The list.
                                          Unrendered(CType(ProgramRun.Field(conf, "PpDia_ReportList"), PrintPreviewDialog))
@@ -189,6 +194,12 @@ Public Class PowerViewerTests
         ' The report's energy total is the last reading of the WP+ counter, in the chosen unit (k by default).
         Assert.Equal("k", unit)
         Assert.Equal((Fix(value(records.Last()(Array.IndexOf(header, "INTEG_WP+[Wh]"))) / 100) / 10).ToString("0.0"), wp)
+        ' Its maxima and minima are those of the file's columns of the same names, read where its tables place them for 3P4W.
+        Dim extreme = Function(column As String, scale As Double) As String
+                          Dim values = records.Select(Function(r) value(r(Array.IndexOf(header, column))) / scale)
+                          Return Math.Round(If(column.StartsWith("MIN_"), values.Min(), values.Max()), 4).ToString("0.0000")
+                      End Function
+        Assert.Equal(figures.Select(Function(f) extreme(f.Item2, f.Item3)), shown)
         ' The list runs on past its first page (four values a page across).
         Assert.True(more)
         ' The CSV: the average row over the data, then one numbered row per record.
