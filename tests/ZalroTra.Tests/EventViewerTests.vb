@@ -91,6 +91,8 @@ Public Class EventViewerTests
         Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
         Try
             Dim frm = mdi.Pub_FSEVMAIN
+            Dim first = CType(ProgramRun.Field(ProgramRun.Field(frm.Usc_GraphMain, "Usc_EventGraphCell1"), "Cht_Graph"), Chart)
+            Assert.Equal(first.ClientSize.Height, ProgramRun.VisibleHeight(first))
             Dim evt = IO.File.ReadAllLines(IO.Path.Combine(Folder.Value, "EVTS0001.PQD")).Count(Function(l) l.StartsWith("20"))
             Dim counts = CType(ProgramRun.Field(frm, "Dgv_EventCount"), DataGridView)
             Assert.Equal(evt, counts.Rows.Cast(Of DataGridViewRow).Sum(Function(r) CInt(Val(r.Cells(1).Value))))

@@ -46,6 +46,7 @@ Public Class HarmonicViewerTests
         Dim frm = Open()
         Try
             Dim v1 = Cell(frm, "Usc_GraphCell_V1_V")
+            Assert.Equal(v1.ClientSize.Height, ProgramRun.VisibleHeight(v1))
             Assert.Equal(FileValue(0, 0, 1), v1.Series("S0_AVG_01V1[V]").Points(0).YValues(0), 6)
             Assert.Equal(FileValue(1, 0, 3), v1.Series("S0_AVG_03V1[V]").Points(1).YValues(0), 6)
             Assert.Equal(FileValue(0, 0, 50), v1.Series("S0_AVG_50V1[V]").Points(0).YValues(0), 6)

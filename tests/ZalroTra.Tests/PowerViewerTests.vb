@@ -102,6 +102,8 @@ Public Class PowerViewerTests
         Dim series = chart.Series.Where(Function(s) s.Enabled AndAlso s.Points.Count > 0).ToArray
         Assert.NotEmpty(series)
         Assert.Equal(records.Count, series(0).Points.Count)
+        ' The first cell's graph stands whole below the head, with the list below it.
+        Assert.Equal(chart.ClientSize.Height, ProgramRun.VisibleHeight(chart))
     End Sub
 
     <Fact>

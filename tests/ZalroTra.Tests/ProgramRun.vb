@@ -93,6 +93,17 @@ Public NotInheritable Class ProgramRun
         Return owner.GetType.GetMethods(Flags).First(Function(m) m.Name = name AndAlso m.GetParameters.Length = args.Length).Invoke(owner, args)
     End Function
 
+    ''' <summary>Pixel rows of a control's client area that its parents leave on the screen.</summary>
+    Public Shared Function VisibleHeight(control As Control) As Integer
+        Dim shown = control.RectangleToScreen(control.ClientRectangle)
+        Dim parent = control.Parent
+        Do While parent IsNot Nothing
+            shown.Intersect(parent.RectangleToScreen(parent.ClientRectangle))
+            parent = parent.Parent
+        Loop
+        Return shown.Height
+    End Function
+
     ''' <summary>Handles window messages until the condition holds or the time is up.</summary>
     Public Shared Function Pump(condition As Func(Of Boolean), seconds As Integer) As Boolean
         Dim deadline = DateTime.Now.AddSeconds(seconds)
