@@ -1349,4 +1349,17 @@ Public Module Com6315
 		Return Tls
 	End Function
 
+	''' <summary>
+	''' Shows the print preview. Mono's preview leaves its status controller on the document, and that controller's
+	''' hidden printing status form among the open forms, where the main window's check counts it as an open window:
+	''' both are let go once the preview is closed.
+	''' </summary>
+	Public Sub Fnc_ShowPreview(ByVal Dlg As PrintPreviewDialog)
+		Dlg.ShowDialog()
+		For Each Frm As Form In My.Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.Visible AndAlso f.GetType.Name = "PrintingDialog").ToArray()
+			Frm.Dispose()
+		Next
+		Dlg.Document.PrintController = New System.Drawing.Printing.StandardPrintController
+	End Sub
+
 End Module

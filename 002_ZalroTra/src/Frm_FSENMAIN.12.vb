@@ -488,7 +488,7 @@ Partial Public Class Frm_FSENMAIN
         'Call PrintDocumentした場合、PrDoc_Listと言うPrintDocumentオブジェクトに置き換わり
         PrintfPrvDlg.Document = PrDoc_List
         PrintfPrvDlg.Size = New Size(750, 550)
-        PrintfPrvDlg.ShowDialog()
+        Fnc_ShowPreview(PrintfPrvDlg)
 
     End Sub
 

@@ -124,7 +124,7 @@ Partial Public Class Frm_FSENMAIN
         Dlg.Size() = New System.Drawing.Size(750, 550)
         ' Showing the preview renders every page through PrDoc_List_PrintPage, which advances and
         ' finally resets the page counters.
-        Dlg.ShowDialog()
+        Fnc_ShowPreview(Dlg)
     End Sub
 
     'プリンタ出力処理

@@ -69,7 +69,7 @@ Partial Public Class Frm_FSEVMAIN
                 With PpDia_Dialog
                     .Document = PrDoc_PrintGraph
                     .Size = New Size(550, 700)
-                    .ShowDialog()
+                    Fnc_ShowPreview(PpDia_Dialog)
                 End With
             End If
         End If

@@ -171,7 +171,7 @@ Partial Public Class Frm_FSEVPRCONF
 
         PpDia_ReportList.PrintPreviewControl.StartPage = 0
         PpDia_ReportList.Document = PrDoc_List
-        PpDia_ReportList.ShowDialog()
+        Fnc_ShowPreview(PpDia_ReportList)
     End Sub
 
     Private Sub Fnc_Print_List_Dlg(ByVal sender As Object, e As System.EventArgs)

@@ -56,7 +56,7 @@ Partial Public Class Frm_FSHMMAIN
                 With Me.PpDia_Dialog
                     .Document = Me.PrDoc_PrintGraph
                     .Size = New System.Drawing.Size(550, 700)
-                    .ShowDialog()
+                    Fnc_ShowPreview(Me.PpDia_Dialog)
                 End With
             End If
         End If

@@ -193,7 +193,7 @@ Partial Public Class Frm_FSPRCONF
 
             '印刷ダイアログ表示
             PpDia_ReportList.Document = PrDoc_Report
-            PpDia_ReportList.ShowDialog()
+            Fnc_ShowPreview(PpDia_ReportList)
 
         End If
 
@@ -292,7 +292,7 @@ Partial Public Class Frm_FSPRCONF
 
                 '印刷ダイアログ表示
                 PpDia_ReportList.Document = PrDoc_List
-                PpDia_ReportList.ShowDialog()
+                Fnc_ShowPreview(PpDia_ReportList)
 
                 'メッセージクリア
                 Sts_Msg.Text = ""

@@ -458,7 +458,7 @@ Partial Public Class Frm_FSVWMAIN
 
                     .Document = Me.PrDoc_PrintGraph
                     .Size = New System.Drawing.Size(550, 700)
-                    .ShowDialog()
+                    Fnc_ShowPreview(Me.PpDia_Dialog)
 
                 End With
 

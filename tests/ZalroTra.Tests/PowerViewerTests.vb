@@ -5,13 +5,10 @@ Imports ZalroTra
 Public Class PowerViewerTests
     Implements IDisposable
 
-    ''' <summary>Closes the viewers a test opened, and the print status windows Mono leaves hidden after a preview or printout.</summary>
+    ''' <summary>Closes the viewers a test opened.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each viewer In Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
             viewer.Close()
-        Next
-        For Each status In Application.OpenForms.Cast(Of Form).Where(Function(f) Not f.Visible AndAlso f.GetType.Name = "PrintingDialog").ToArray
-            status.Dispose()
         Next
     End Sub
 
@@ -383,6 +380,7 @@ Public Class PowerViewerTests
     Public Sub ReportPreviewWritesItsPagesToPdfAndPrintsThem()
         Dim records As List(Of String()) = Nothing
         Dim frm = Open(TimeSpan.FromMinutes(30), records)
+        Dim before = Application.OpenForms.Cast(Of Form).ToArray
         Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
         Dim jobs = PrinterJobs()
         Dim pages = PreviewToPdfAndPrinter(frm, "Btn_PrtRpt", "PrDoc_Report", pdf)
@@ -390,6 +388,9 @@ Public Class PowerViewerTests
         Assert.Equal({pages(0), 842}, PdfPages(pdf))
         Assert.Equal(pages(0), pages(1))
         Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
+        ' Once the viewer is closed, no window of the preview is left for the main window to count as open.
+        frm.MdiParent.Close()
+        Assert.Empty(Application.OpenForms.Cast(Of Form).Except(before))
     End Sub
 
     <Fact>
