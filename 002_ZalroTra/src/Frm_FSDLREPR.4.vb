@@ -1042,8 +1042,9 @@ Partial Public Class Frm_FSDLREPR
 
             '開始日時と終了日時が逆転していた場合
             If WorkDateTimeFrom >= WorkDateTimeTo Then
-                ' Tab 0 holds the interval settings and tab 1 the event settings. The first failed
-                ' check selects its tab and focuses its control.
+                ' Tab 0 holds the interval settings; the event settings are Obj_Tab_Even, which is
+                ' the only tab when the interval tab is removed. The first failed check selects its
+                ' tab and focuses its control.
                 Tab_Control.SelectedTab = Me.Tab_Control.TabPages(0)
                 Dtp_Interval_From_YMD.Focus()
                 WorkResult = False
@@ -1060,7 +1061,7 @@ Partial Public Class Frm_FSDLREPR
 
             '開始日時と終了日時が逆転していた場合
             If WorkDateTimeFrom >= WorkDateTimeTo Then
-                Tab_Control.SelectedTab = Me.Tab_Control.TabPages(1)
+                Tab_Control.SelectedTab = Obj_Tab_Even
                 Dtp_Event_From_YMD.Focus()
                 WorkResult = False
             End If

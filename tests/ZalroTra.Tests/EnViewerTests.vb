@@ -55,19 +55,25 @@ Public Class EnViewerTests
         Assert.Equal(freq.Length.ToString, Cell(en, "Usc_Interval_Freq_Test1", "Lbl_Row5_Col2"))
     End Sub
 
-    ''' <summary>Data recorded less often than every 10 sec. has no interval parameters, so only the event tests are evaluated.</summary>
+    ''' <summary>Data recorded less often than every 10 sec. has no interval parameters, so only the event tests are evaluated;
+    ''' the data check refuses an event period that ends where it starts.</summary>
     <Fact>
     Public Sub SlowRecordsGetOnlyTheEventTests()
-        Dim intervalPage As Boolean = True, dipEditShown As Boolean
+        Dim intervalPage As Boolean = True, dipEditShown As Boolean, emptyPeriodTaken As Boolean = True
         Dim en = Open(ProgramRun.RecordDataSet(TimeSpan.FromMinutes(30)),
                       Function(f)
                           If Not TypeOf f Is Frm_FSDLREPR Then Return False
                           intervalPage = CType(ProgramRun.Field(f, "Tab_Control"), TabControl).TabPages.ContainsKey(CONST_TAB_INTE_NAM)
                           dipEditShown = CType(ProgramRun.Field(f, "Btn_Dip_Value_Edit"), Button).Visible
+                          Dim from = CType(ProgramRun.Field(f, "Dtp_Event_From_HMS"), DateTimePicker), start = from.Value
+                          from.Value = CType(ProgramRun.Field(f, "Dtp_Event_To_HMS"), DateTimePicker).Value
+                          emptyPeriodTaken = CBool(ProgramRun.Run(f, "FrmDataCheck"))
+                          from.Value = start
                           Return ProgramRun.Click(f, "Btn_OK")
                       End Function)
         Assert.False(intervalPage)
         Assert.True(dipEditShown)
+        Assert.False(emptyPeriodTaken)
         Assert.All(IntervalTabs, Sub(t) Assert.False(TabShown(en, t), t))
         Assert.All(EventTabs, Sub(t) Assert.True(TabShown(en, t), t))
     End Sub
