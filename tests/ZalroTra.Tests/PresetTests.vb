@@ -27,6 +27,9 @@ Public Class PresetTests
         navi.SelectedNode = navi.Nodes("PQ6315")
         Dim preset = CType(ProgramRun.Field(main, "Usc_Preset"), Usc_Preset)
         Assert.True(preset.Visible)
+        ' On the Basic page, where the editor opens (another test may have left another page shown).
+        Dim pages = CType(ProgramRun.Field(preset, "Trv_PresetNavi"), TreeView)
+        pages.SelectedNode = pages.Nodes("Basic")
         Return preset
     End Function
 
