@@ -115,6 +115,9 @@ Partial Public Class Frm_FSDLEGRA
 
         End Select
         ' Leaves at most the kept page in Tab_Main, so the dialog shows a single wiring type.
+        ' Removing the selected page leaves the remaining one hidden on Mono, so the kept page is
+        ' selected first.
+        Tab_Main.SelectedTab = KeepTabpage
         For i = 0 To ArrayTabpage.Length - 1
             If Not KeepTabpage.Equals(ArrayTabpage(i)) Then
                 Tab_Main.TabPages.Remove(ArrayTabpage(i))

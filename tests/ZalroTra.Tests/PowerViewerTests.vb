@@ -267,28 +267,23 @@ Public Class PowerViewerTests
         Dim folders = RecordPair(TimeSpan.FromMinutes(30))
         Dim main = ProgramRun.Main()
         main.RefreshPcMeasureData()
-        ' Partners are matched by start time when a time lag is allowed.
-        Com6315.SettingSyncTimeLag = 1
-        Try
-            Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
-            CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData).SetSelection(folders(0), True)
-            Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
-            ProgramRun.Pump(Function() viewer.Enabled, 30)
-            Dim frm = viewer.Pub_FSVWMAIN
-            Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(frm, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
-            ' The sum list's first value column is AVG_P[W] of both meters added, record by record.
-            Dim power = Function(folder As String, r As Integer)
-                            Dim lines = IO.File.ReadAllLines(IO.Directory.GetFiles(folder, "INP*")(0))
-                            Return Double.Parse(lines(r + 2).Split(","c)(Array.IndexOf(lines(1).Split(","c), "AVG_P[W]")), Globalization.CultureInfo.InvariantCulture)
-                        End Function
-            Dim sum = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataListSum"), "Spr_DataListSheet")
-            For r = 0 To 1
-                Dim shown = Double.Parse(CStr(sum.Cells(r, 3).Text), Globalization.CultureInfo.InvariantCulture)
-                Assert.Equal(power(folders(0), r) + power(folders(1), r), shown, 0.001 * shown)
-            Next
-        Finally
-            Com6315.SettingSyncTimeLag = 0
-        End Try
+        ' Partners are matched by start time within the shipped time lag.
+        Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+        CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData).SetSelection(folders(0), True)
+        Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+        ProgramRun.Pump(Function() viewer.Enabled, 30)
+        Dim frm = viewer.Pub_FSVWMAIN
+        Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(frm, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
+        ' The sum list's first value column is AVG_P[W] of both meters added, record by record.
+        Dim power = Function(folder As String, r As Integer)
+                        Dim lines = IO.File.ReadAllLines(IO.Directory.GetFiles(folder, "INP*")(0))
+                        Return Double.Parse(lines(r + 2).Split(","c)(Array.IndexOf(lines(1).Split(","c), "AVG_P[W]")), Globalization.CultureInfo.InvariantCulture)
+                    End Function
+        Dim sum = ProgramRun.Field(ProgramRun.Field(frm, "Usc_DataListSum"), "Spr_DataListSheet")
+        For r = 0 To 1
+            Dim shown = Double.Parse(CStr(sum.Cells(r, 3).Text), Globalization.CultureInfo.InvariantCulture)
+            Assert.Equal(power(folders(0), r) + power(folders(1), r), shown, 0.001 * shown)
+        Next
     End Sub
 
     <Fact>
@@ -296,36 +291,36 @@ Public Class PowerViewerTests
         Dim folders = RecordPair(TimeSpan.FromMinutes(30), False)
         Dim main = ProgramRun.Main()
         main.RefreshPcMeasureData()
-        Com6315.SettingSyncTimeLag = 1
-        Try
-            ' Both rows selected (as with Ctrl+click), then Power.
-            Dim list = CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData)
-            list.SetSelection(folders(0), False)
-            CType(ProgramRun.Field(list, "Dgr_LocalDataList"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = IO.Path.GetFileName(folders(1))).Selected = True
-            Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
-            CType(ProgramRun.Field(list, "Tsb_OpenPower"), ToolStripButton).PerformClick()
-            Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
-            ProgramRun.Pump(Function() viewer.Enabled, 30)
-            Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(viewer.Pub_FSVWMAIN, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
-            ' Closing asks whether to merge: Yes; the tag dialog gets a tag and OK.
-            Dim tag = "T" & Guid.NewGuid.ToString("N").Substring(0, 6) & "-"
-            OnShown(Of Frm_FSDLITAG)(Sub(f)
-                                         CType(ProgramRun.Field(f, "Txt_FileTag"), TextBox).Text = tag
-                                         ProgramRun.Click(f, "Btn_Ok")
-                                     End Sub)
-            ProgramTests.Confirm(Sub() viewer.Close())
-            Assert.Empty(Failures)
-            Assert.True(viewer.IsDisposed)
-            ' Each set is copied to PcData\<serial>\<tag><folder>\, its header naming the other meter.
-            For n = 0 To 1
-                Dim copy = IO.Path.Combine(IO.Path.GetDirectoryName(folders(n)), tag & IO.Path.GetFileName(folders(n)))
-                Dim data = IO.Path.GetFileName(IO.Directory.GetFiles(folders(n), "INP*")(0))
-                Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(folders(n), data)), IO.File.ReadAllBytes(IO.Path.Combine(copy, data)))
-                Assert.Contains("REMOTE,'" & {"23010002", "23010001"}(n), IO.File.ReadAllText(IO.Directory.GetFiles(copy, "INI*")(0)))
-            Next
-        Finally
-            Com6315.SettingSyncTimeLag = 0
-        End Try
+        ' Both rows selected (as with Ctrl+click), then Power.
+        Dim list = CType(ProgramRun.Field(main, "Usc_LocalData"), Usc_LocalData)
+        list.SetSelection(folders(0), False)
+        CType(ProgramRun.Field(list, "Dgr_LocalDataList"), DataGridView).Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = IO.Path.GetFileName(folders(1))).Selected = True
+        Dim before = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).ToArray
+        CType(ProgramRun.Field(list, "Tsb_OpenPower"), ToolStripButton).PerformClick()
+        Dim viewer = Application.OpenForms.OfType(Of Mdi_FSVWMAIN).Except(before).Single
+        ProgramRun.Pump(Function() viewer.Enabled, 30)
+        Assert.Equal({"[1]23010001", "[2]23010002"}, CType(ProgramRun.Field(viewer.Pub_FSVWMAIN, "Tab_DataList"), TabControl).TabPages.Cast(Of TabPage).Take(2).Select(Function(t) t.Text))
+        ' Closing asks whether to merge: Yes; the tag dialog gets a tag and OK.
+        Dim tag = "T" & Guid.NewGuid.ToString("N").Substring(0, 6) & "-"
+        OnShown(Of Frm_FSDLITAG)(Sub(f)
+                                     ' Each copy's folder name (the dated default tag) is shown whole, left of its progress bar.
+                                     For Each n In {"1", "2"}
+                                         Dim name = CType(ProgramRun.Field(f, "Lbl_DataFile" & n), Label)
+                                         Assert.InRange(name.PreferredWidth, 1, Math.Min(name.Width, CType(ProgramRun.Field(f, "Prg_DataFile" & n), ProgressBar).Left - name.Left))
+                                     Next
+                                     CType(ProgramRun.Field(f, "Txt_FileTag"), TextBox).Text = tag
+                                     ProgramRun.Click(f, "Btn_Ok")
+                                 End Sub)
+        ProgramTests.Confirm(Sub() viewer.Close())
+        Assert.Empty(Failures)
+        Assert.True(viewer.IsDisposed)
+        ' Each set is copied to PcData\<serial>\<tag><folder>\, its header naming the other meter.
+        For n = 0 To 1
+            Dim copy = IO.Path.Combine(IO.Path.GetDirectoryName(folders(n)), tag & IO.Path.GetFileName(folders(n)))
+            Dim data = IO.Path.GetFileName(IO.Directory.GetFiles(folders(n), "INP*")(0))
+            Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(folders(n), data)), IO.File.ReadAllBytes(IO.Path.Combine(copy, data)))
+            Assert.Contains("REMOTE,'" & {"23010002", "23010001"}(n), IO.File.ReadAllText(IO.Directory.GetFiles(copy, "INI*")(0)))
+        Next
     End Sub
 
     ''' <summary>Jobs the CUPS queue has taken.</summary>
@@ -511,6 +506,7 @@ Public Class PowerViewerTests
             OnShown(Of Frm_FSDLEGRA)(Sub(f)
                                          Dim edit = CType(ProgramRun.Field(f, "Tab_Main"), TabControl).TabPages(0).Controls.OfType(Of Usc_FSDLEGRA).Single
                                          Dim grid = CType(ProgramRun.Field(edit, "Dgr_EditGraph"), DataGridView)
+                                         Assert.True(grid.Visible)
                                          grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "AVG_V1[V]").Cells(0).Value = False
                                          ProgramRun.Click(f, "Btn_Ok")
                                      End Sub)
