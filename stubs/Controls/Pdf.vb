@@ -83,6 +83,9 @@ Namespace C1.C1Pdf
 
         Public Sub Save(fileName As String)
             Using document As New PdfDocument
+                ' PDFsharp 6.2.4 for .NET Framework ends each Flate stream it writes without the zlib Adler-32: page
+                ' contents are left uncompressed, and the images' streams get theirs before the file is written.
+                document.Options.CompressContentStreams = False
                 For i = 0 To Pages.Count - 1
                     Dim page = document.AddPage()
                     page.Width = XUnit.FromPoint(PageSizes(i).Width)
@@ -96,6 +99,9 @@ Namespace C1.C1Pdf
                             End Using
                         Next
                     End Using
+                Next
+                For Each item In document.Internals.GetAllObjects.OfType(Of PdfDictionary).Where(Function(o) o.Elements.GetName("/Filter") = "/FlateDecode")
+                    item.Stream.Value = item.Stream.Value.Concat(BitConverter.GetBytes(PdfSharp.Internal.Png.BigGustave.Adler32Checksum.Calculate(item.Stream.UnfilteredValue)).Reverse).ToArray
                 Next
                 document.Save(fileName)
             End Using

@@ -172,7 +172,14 @@ Public Class EnViewerTests
         Dim pages = CInt(ProgramRun.Field(en, "Int_AllPageCount"))
         Assert.True(pages > IntervalTabs.Length + EventTabs.Length)
         Assert.Equal(pages, printed)
-        Assert.Equal(pages, PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).PageCount)
+        Using document = PdfSharp.Pdf.IO.PdfReader.Open(pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
+            Assert.Equal(pages, document.PageCount)
+            ' Each Flate stream is whole: it ends with the Adler-32 of what it inflates to.
+            For Each item In document.Internals.GetAllObjects.OfType(Of PdfSharp.Pdf.PdfDictionary).Where(Function(o) o.Elements.GetName("/Filter") = "/FlateDecode")
+                Dim value = item.Stream.Value
+                Assert.Equal(PdfSharp.Internal.Png.BigGustave.Adler32Checksum.Calculate(item.Stream.UnfilteredValue), BitConverter.ToInt32(value.Skip(value.Length - 4).Reverse.ToArray, 0))
+            Next
+        End Using
     End Sub
 
 End Class
