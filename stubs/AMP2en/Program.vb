@@ -528,7 +528,7 @@ Module Program
         End If
         If Enabled(EVENT_DIP_TEST1_ENABLE) Then
             EventTest(FileDip, "[DIP1]", span, ReadEvents("Dip", dipV, True), dipV, True,
-                      Param(EVENT_DIP_TEST1_TIME, "0.01", "0.2", "0.5", "1", "5", "60"), Param(EVENT_DIP_TEST1_VOLTAGE, "90", "80", "70", "40", "5"))
+                      Param(EVENT_DIP_TEST1_TIME, "0.01", "0.2", "0.5", "1", "5", "60"), Param(EVENT_DIP_TEST1_VOLTAGE, "5", "40", "70", "80", "90"))
         End If
         If Enabled(EVENT_INTERRUPTION_TEST1_ENABLE) Then
             EventTest(FileInt, "[INT1]", span, ReadEvents("Intrupt", intV, True), intV, True,
@@ -572,8 +572,8 @@ Module Program
                 Dim percent = 100 * e.Volt / NominalVolt
                 Dim r = 0
                 If Not isInt Then
-                    ' Residual classes fall (dip: 90, 80, ...), swell classes rise (110, 120, ...).
-                    r = If(below, Array.FindLastIndex(levelClasses, Function(l) percent < l), Array.FindLastIndex(levelClasses, Function(l) percent >= l))
+                    ' Residual (dip: 5, 40, ...) and swell classes (110, 120, ...) rise; like the durations, the row of the largest class at or below the event's voltage.
+                    r = Array.FindLastIndex(levelClasses, Function(l) percent >= l)
                     If r < 0 Then r = 0
                 End If
                 matrix(r, c) += 1

@@ -53,6 +53,9 @@ Public Class EnViewerTests
         Assert.Equal(freq.Min.ToString("0.00"), Cell(en, "Usc_Interval_Freq_Test1", "Lbl_Row2_Col2"))
         Assert.Equal(freq.Max.ToString("0.00"), Cell(en, "Usc_Interval_Freq_Test1", "Lbl_Row3_Col2"))
         Assert.Equal(freq.Length.ToString, Cell(en, "Usc_Interval_Freq_Test1", "Lbl_Row5_Col2"))
+        ' V1's dips (65.2 %) fall in the 40 row of the classes 5 < 40 < 70 < 80.
+        Dim dipRows = IO.File.ReadAllLines(IO.Path.Combine(folder, "en", "en_dip.txt")).SkipWhile(Function(l) l <> "[V1]").Skip(1).Take(4)
+        Assert.Equal({0, CInt(Cell(en, "Usc_Event_Dip_Test", "Lbl_Row1_Col1")), 0, 0}, dipRows.Select(Function(l) l.Split(","c).Sum(Function(n) CInt(n))))
     End Sub
 
     ''' <summary>Data recorded less often than every 10 sec. has no interval parameters, so only the event tests are evaluated;
