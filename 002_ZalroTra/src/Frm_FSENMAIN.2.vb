@@ -48,6 +48,12 @@ Partial Public Class Frm_FSENMAIN
                 DisplayDataGrid_Event(Str_TestName, Str_TestName & "_V1", Dgv_Swell_V1, Pic_PrintImg_Swell_V1)
                 DisplayDataGrid_Event(Str_TestName, Str_TestName & "_V2", Dgv_Swell_V2, Pic_PrintImg_Swell_V2)
                 DisplayDataGrid_Event(Str_TestName, Str_TestName & "_V3", Dgv_Swell_V3, Pic_PrintImg_Swell_V3)
+                ' Each grid is as high as its voltage classes (up to eight), so the blocks below it follow it.
+                Lbl_Swell_V2.Top = Dgv_Swell_V1.Bottom + 6
+                Dgv_Swell_V2.Top = Lbl_Swell_V2.Bottom
+                Lbl_Swell_V3.Top = Dgv_Swell_V2.Bottom + 6
+                Dgv_Swell_V3.Top = Lbl_Swell_V3.Bottom
+                Usc_Event_Swell_Test.Top = Dgv_Swell_V3.Bottom + 6
 
             Case Str_TestName_Dip
                 ' 1分割目 電力設定
@@ -55,6 +61,11 @@ Partial Public Class Frm_FSENMAIN
                 DisplayDataGrid_Event(Str_TestName, Str_TestName & "_V1", Dgv_Dip_V1, Pic_PrintImg_Dip_V1)
                 DisplayDataGrid_Event(Str_TestName, Str_TestName & "_V2", Dgv_Dip_V2, Pic_PrintImg_Dip_V2)
                 DisplayDataGrid_Event(Str_TestName, Str_TestName & "_V3", Dgv_Dip_V3, Pic_PrintImg_Dip_V3)
+                Lbl_Dip_V2.Top = Dgv_Dip_V1.Bottom + 6
+                Dgv_Dip_V2.Top = Lbl_Dip_V2.Bottom
+                Lbl_Dip_V3.Top = Dgv_Dip_V2.Bottom + 6
+                Dgv_Dip_V3.Top = Lbl_Dip_V3.Bottom
+                Usc_Event_Dip_Test.Top = Dgv_Dip_V3.Bottom + 6
 
             Case Str_TestName_Int
                 ' 1分割目 電力設定
