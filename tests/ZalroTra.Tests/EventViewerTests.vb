@@ -145,6 +145,38 @@ Public Class EventViewerTests
     End Sub
 
     <Fact>
+    Public Sub EventCellsMarkEachEventOnItsRecordAndVoltsAndAmpsAreListedOnce()
+        Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
+        Try
+            Dim events = IO.File.ReadAllLines(IO.Path.Combine(Folder.Value, "EVTS0001.PQD")).Where(Function(l) l.StartsWith("20")).Select(Function(l) l.Split(","c)).ToList
+            Dim kinds = {"Transient[S/E]", "Intrupt[S/E]", "Dip[S/E]", "Swell[S/E]", "Inrush current[S/E]"}
+            Dim marked = 0
+            ' The Events window and its Event graph overview.
+            For Each graph In {mdi.Pub_FSEVMAIN.Usc_GraphMain, Application.OpenForms.OfType(Of Frm_FSFSEVMAIN).Last.Usc_GraphMain}
+                Dim cell = graph
+                Dim legend = Function(n As Integer) CType(ProgramRun.Field(ProgramRun.Field(cell, "Usc_EventGraphCell" & n), "Dgr_Legend"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(5).Value.ToString).ToList
+                Assert.Equal(legend(1).Distinct, legend(1))
+                Assert.Equal(legend(2).Distinct, legend(2))
+                Assert.Equal(kinds, legend(3))
+                Dim times = CType(ProgramRun.Field(graph, "Ary_GraphData"), DataSet())(0).Tables("GRAPH_DATA").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0) & " " & r(1))).ToList
+                Dim chart = CType(ProgramRun.Field(ProgramRun.Field(graph, "Usc_EventGraphCell3"), "Cht_Graph"), Chart)
+                For k = 0 To 4
+                    ' A kind is marked at its level (5 down to 1) on each record whose interval, from the record before, holds one of its events.
+                    Dim kind = k, at = events.Where(Function(f) f(4 + 2 * kind) <> "0").Select(Function(f) CDate(f(0) & " " & f(1))).ToList
+                    Dim points = chart.Series("S1_" & kinds(k)).Points
+                    Dim shown = Enumerable.Range(0, points.Count).Where(Function(i) Not points(i).IsEmpty).ToList
+                    Assert.Equal(Enumerable.Range(1, times.Count - 1).Where(Function(i) at.Any(Function(t) times(i - 1) <= t AndAlso t < times(i))), shown)
+                    Assert.All(shown, Sub(i) Assert.Equal(5 - kind, points(i).YValues(0)))
+                    marked += shown.Count
+                Next
+            Next
+            Assert.True(marked > 0)
+        Finally
+            mdi.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EventCsvHoldsTheSelectedEventsValues()
         Dim mdi = Open(Of Mdi_FSEVMAIN)("Tsb_OpenEvent")
         Try
