@@ -98,6 +98,9 @@ Public Class EventViewerTests
             Assert.Equal(evt, counts.Rows.Cast(Of DataGridViewRow).Sum(Function(r) CInt(Val(r.Cells(1).Value))))
 
             Dim grid = SelectFirstEvent(frm)
+            ' At the window's own size the event list shows every column in full, the count list beside it.
+            Assert.InRange(grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Sum(Function(c) c.Width), 1, grid.DisplayRectangle.Width)
+            Assert.True(counts.RectangleToScreen(counts.ClientRectangle).Left >= grid.RectangleToScreen(grid.ClientRectangle).Right)
             Dim index = CInt(grid.Rows(0).Cells(5).Value)
             Dim head = CType(ProgramRun.Field(frm, "Ary_DataFile"), Cls_CSALDATF())(1).MeasureData.HeadInfo
             Dim values = CType(ProgramRun.Field(ProgramRun.Field(frm, "Usc_EventGraphCell_Value"), "Cht_Graph"), Chart)
