@@ -228,14 +228,11 @@ Public Class Frm_FSENPRCONF
 
     Private Sub Frm_FSPRCONF_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Select Case e.CloseReason
-            ' A user close only hides the form and cancels the close, so the same instance and its
-            ' controls can be shown again. Every other reason falls through and the form really
-            ' closes.
+            ' A user close only hides the form (a dialog is not disposed when it closes), so the same
+            ' instance and its controls can be shown again; a cancelled close would leave Mono's
+            ' other windows disabled. Every other reason falls through and the form really closes.
             Case CloseReason.UserClosing
-                ' Mono closes an OK button's dialog as UserClosing (.NET: None); that close goes ahead.
-                If Me.DialogResult = DialogResult.OK Then Exit Select
                 Me.Hide()
-                e.Cancel = True
                 '残りの選択肢はすべてただ閉じる
             Case CloseReason.ApplicationExitCall
             Case CloseReason.FormOwnerClosing

@@ -138,6 +138,7 @@ Public Class EnViewerTests
     ''' <summary>
     ''' Print from the tool bar: the header dialog, then the preview with its print and PDF buttons.
     ''' Print sends every page of the report to the printer, and the PDF holds the same pages.
+    ''' Cancel in the dialog hands the viewer back.
     ''' </summary>
     <Fact>
     Public Sub PrintAndPdfHoldTheReportPages()
@@ -153,6 +154,10 @@ Public Class EnViewerTests
                                                                                         Loop
                                                                                         If Not TypeOf c Is PreviewPrintController Then printed += 1
                                                                                     End Sub
+        ' Cancel in the header dialog (Print > Report...) leaves the viewer working.
+        ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSENPRCONF, ProgramRun.Click(f, "Btn_Cancel"), False))
+        CType(ProgramRun.Field(en, "Tmi_Print_Menu_Report"), ToolStripMenuItem).PerformClick()
+        Assert.True(en.Enabled)
         ProgramRun.Answer(Function(f) If(TypeOf f Is Frm_FSENPRCONF, ProgramRun.Click(f, "Btn_OK"), False))
         OnShown(Of PrintPreviewDialog)(Sub(p)
                                            Dim tools = p.Controls.OfType(Of ToolStrip).Single
