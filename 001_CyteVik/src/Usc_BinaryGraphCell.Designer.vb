@@ -200,7 +200,7 @@ Partial Class Usc_BinaryGraphCell
         Me.Dgr_Legend.Name = "Dgr_Legend"
         Me.Dgr_Legend.ReadOnly = True
         Me.Dgr_Legend.RowHeadersVisible = False
-        Me.Dgr_Legend.RowTemplate.Height = 21
+        Me.Dgr_Legend.RowTemplate.Height = 36
         Me.Dgr_Legend.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.Dgr_Legend.TabStop = False
         '

@@ -112,6 +112,13 @@ Public Class EventViewerTests
             Assert.Equal(7, wave.Series.Count)
             Assert.EndsWith(" ms", wave.Series(0).Points.Last.AxisLabel)
             Assert.InRange(Double.Parse(wave.Series(0).Points.Last.AxisLabel.Split(" "c)(0)), 300, 400)
+            ' Each legend row shows its name, its MAX and MIN lines and their values and units in full.
+            For Each legend In {"Usc_EventGraphCell_Value", "Usc_EventGraphCell_Wave"}.Select(Function(c) CType(ProgramRun.Field(ProgramRun.Field(frm, c), "Dgr_Legend"), DataGridView))
+                For Each cell In legend.Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Skip(2))
+                    Dim size = TextRenderer.MeasureText(CStr(cell.FormattedValue), cell.InheritedStyle.Font)
+                    Assert.True(size.Width <= cell.Size.Width AndAlso size.Height + 6 <= cell.Size.Height, cell.FormattedValue.ToString)
+                Next
+            Next
         Finally
             mdi.Close()
         End Try

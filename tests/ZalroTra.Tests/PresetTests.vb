@@ -116,7 +116,11 @@ Public Class PresetTests
         Assert.Equal(110D, Ctl(Of NumericUpDown)(page, "Num_Swell").Value)
         SelectRow(page, "swell120.pre")
         Assert.Equal(120D, Ctl(Of NumericUpDown)(page, "Num_Swell").Value)
-        Assert.Equal("swell120", Ctl(Of Label)(page, "Lbl_FileName").Text)
+        Dim name = Ctl(Of Label)(page, "Lbl_FileName")
+        Assert.Equal("swell120", name.Text)
+        ' The name shows in full above the page, clear of its group's caption.
+        Assert.True(name.Width >= name.PreferredWidth)
+        Assert.True(name.Bottom <= Ctl(Of Panel)(page, "Pnl_PresetEdit1").Top)
         Assert.False(Ctl(Of ToolStripButton)(page, "Tsb_PresetSave").Enabled)
         Dim dip = Ctl(Of NumericUpDown)(page, "Num_Dip")
         dip.Value = If(dip.Value = dip.Minimum, dip.Value + 1, dip.Value - 1)
