@@ -185,7 +185,11 @@ Public Class Cst_DataGridView
                                     Case "DataGridViewCheckBoxCell"
                                         If tmpDataGridView.Columns(ColumnCount).Visible = True Then
                                             Dim cell As DataGridViewCell = tmpDataGridView.Rows(row).Cells(ColumnCount)
-                                            cell.Value = Not CBool(cell.Value)
+                                            Try
+                                                cell.Value = Not CBool(cell.Value)
+                                            Catch ex As Exception
+                                                cell.Value = False
+                                            End Try
                                             ChangeFlg = True
                                             cell = Nothing
                                         End If
@@ -223,7 +227,7 @@ Public Class Cst_DataGridView
                 Next
                 ' Undoes the toggle in the clicked row. ChangeFlg stays set, so the event below
                 ' still fires.
-                If MaxCheckCount > Prv_MaxCheckCount Then
+                If ChangeFlg AndAlso MaxCheckCount > Prv_MaxCheckCount Then
                     For ColumnCount = 0 To tmpDataGridView.ColumnCount - 1
                         Select Case tmpDataGridView.Columns(ColumnCount).CellType.Name
                             Case "DataGridViewCheckBoxCell"
@@ -231,8 +235,8 @@ Public Class Cst_DataGridView
                                     Dim cell As DataGridViewCell = tmpDataGridView.Rows(row).Cells(ColumnCount)
                                     cell.Value = Not CBool(cell.Value)
                                     cell = Nothing
+                                    Exit For
                                 End If
-                                Exit For
                         End Select
                     Next
 
