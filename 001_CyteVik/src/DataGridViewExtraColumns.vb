@@ -102,7 +102,7 @@ Public Class DataGridViewColorCell
 
 
         ' Paint padding
-        contentBounds.Offset(cellStyle.Padding.Right, cellStyle.Padding.Top)
+        contentBounds.Offset(cellStyle.Padding.Left, cellStyle.Padding.Top)
         contentBounds.Width -= cellStyle.Padding.Horizontal
         contentBounds.Height -= cellStyle.Padding.Vertical
 
