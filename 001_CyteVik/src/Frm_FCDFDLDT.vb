@@ -265,7 +265,10 @@ L_End:
             Flg_Close = False
             Int_PrgOneValue = -1
             For Me.Idx_MeterInfo = 0 To Ary_MeterInfo.Length - 1
-                Dim Int_FileCnt As Integer = Ary_MeterInfo(Idx_MeterInfo).FileName.Length
+                Dim Int_FileCnt As Integer = 0
+                If Ary_MeterInfo(Idx_MeterInfo).FileName IsNot Nothing Then
+                    Int_FileCnt = Ary_MeterInfo(Idx_MeterInfo).FileName.Length
+                End If
                 ' Invoke runs on the UI thread and blocks the worker until the controls are
                 ' updated.
                 Invoke(New InitPrgAllDelegate(AddressOf InitPrgAll), Int_FileCnt)
@@ -279,6 +282,10 @@ L_End:
                             e.Cancel = True
                             Enm_DownloadSts = DownloadSts.CANCEL
                             GoTo L_End
+                        End If
+                        If String.IsNullOrEmpty(Ary_MeterInfo(Idx_MeterInfo).FileName(Idx_MeterFileInfo)) Then
+                            Invoke(New UpdatePrgAllDelegate(AddressOf UpdatePrgAll))
+                            Continue For
                         End If
                         Dim Int_FileSize As Integer = Ary_MeterInfo(Idx_MeterInfo).FileSize(Idx_MeterFileInfo)
 
@@ -312,6 +319,10 @@ L_End:
                             ' An empty chunk before the declared size is reached ends the download
                             ' with ERR.
                             If Int_DataSize <= 0 Then
+                                If Int_FileSize = 0 Then
+                                    Invoke(New UpdatePrgAllDelegate(AddressOf UpdatePrgAll))
+                                    Exit While
+                                End If
                                 GoTo L_End
                             End If
                             ' ファイルサイズオーバー
@@ -373,7 +384,6 @@ L_End:
             Next
 
             ' ファイルダウンロード完了
-            Enm_DownloadSts = DownloadSts.OK
 
             ' On success the old download is swapped out in three renames: A→A_, A.tmp→A,
             ' A_→A.tmp. The old data then sits under the temp name, and the cleanup after L_End
@@ -396,6 +406,7 @@ L_End:
                                                        Path.GetFileName(Str_DownloadFolder))
 
             End If
+            Enm_DownloadSts = DownloadSts.OK
 
         Catch ex As Exception
             '例外なし

@@ -16,6 +16,8 @@ Public Class SerialLinkTests
             Dim meter = Connect(line)
             Try
                 Dim dataSet = IO.Path.GetFileName(IO.Directory.GetDirectories(IO.Path.Combine(line.Media, "SD")).Single)
+                ' An empty file on the card is fetched as an empty file too.
+                IO.File.WriteAllBytes(IO.Path.Combine(line.Media, "SD", dataSet, "EMPTY.PQD"), {})
                 Dim pcData = IO.Path.Combine(line.Folder, "PcData")
                 Using dialog As New Frm_FCDFDLDT("test", meter, "/SD", pcData, {dataSet})
                     Assert.Equal(Frm_FCDFDLDT.NewSts.OK, dialog.Sts)
