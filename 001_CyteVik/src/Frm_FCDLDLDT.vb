@@ -292,6 +292,7 @@ Public Class Frm_FCDLDLDT
                         ' download with status ERR.
                         If GetDataSize <= 0 Then
                             'データが無かったなら
+                            If Size = 0 Then Exit Do
                             Exit Try
                         End If
 
