@@ -295,6 +295,7 @@ Public Class Frm_FCSGCOLM
         Me.Cht_Colm.Series.Clear()
         Dim graphSeries As New Series() 'CH1、CH2用
         Dim maxSeries As New Series()  'しきい値用
+        maxSeries.YValuesPerPoint = 2
         ' The interval check runs before the null-name checks, so a missing maximum or minimum
         ' keeps its item disabled even for other intervals. The Avg item is never re-enabled here.
         If Me._Interval = CONST_INTERVAL1 Then
@@ -443,7 +444,9 @@ Public Class Frm_FCSGCOLM
 
                         'しきい値計算
                         radius2 = Math.Abs(CDbl(th(i))) / 100
-                        maxseries.Points.Add(radius2).ToolTip = (i + 1).ToString & ": " & radius2.ToString("##0.0%")
+                        ' Each limit is a range from the axis bottom, which stays above 0 on the
+                        ' logarithmic scale.
+                        maxseries.Points.Add(Cht_Colm.ChartAreas(0).AxisY.Minimum, radius2).ToolTip = (i + 1).ToString & ": " & radius2.ToString("##0.0%")
                     End If
 
                 Next
@@ -876,6 +879,7 @@ Public Class Frm_FCSGCOLM
         Prv_Bmp_Alm = New Bitmap(Me.Cht_Colm.Width, Me.Cht_Colm.Height)
         Me.Cht_Colm.DrawToBitmap(Prv_Bmp_Alm, New Rectangle(0, 0, Prv_Bmp_Alm.Width, Prv_Bmp_Alm.Height))
         prvGrf.DrawImage(Prv_Bmp_Alm, 0, prvHeight, Prv_Bmp_Alm.Width, Prv_Bmp_Alm.Height)
+        Prv_Bmp_Alm.Dispose()
         prvHeight += Me.Cht_Colm.Height
         prvNumChild = 0
 

@@ -623,6 +623,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Points As DataPointCollection
         Public ReadOnly Property EmptyPointStyle As New DataPointCustomProperties
         Public Property ChartType As SeriesChartType = SeriesChartType.Column
+        Public Property YValuesPerPoint As Integer = 1
         Public Property Enabled As Boolean = True
         Public Property ChartArea As String = ""
         Public Property Legend As String = ""

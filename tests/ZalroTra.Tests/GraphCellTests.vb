@@ -176,7 +176,7 @@ Public Class GraphCellTests
         Assert.Equal(0.1, values.Points(2).YValues(0), 6)
         Dim limits = chart.Series.Single(Function(s) s.ChartType = SeriesChartType.RangeColumn)
         Assert.True(limits.Enabled)
-        Assert.Equal(0.05, limits.Points(2).YValues(0), 6)
+        Assert.Equal(0.05, limits.Points(2).YValues(1), 6)
         Assert.Equal(1.0, chart.ChartAreas(0).AxisY.Maximum)
 
         bars.Msi_Logarithm.PerformClick()
