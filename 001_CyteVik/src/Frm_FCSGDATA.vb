@@ -20,8 +20,8 @@ Public Class Frm_FCSGDATA
         End Get
         Set(ByVal Value As String())
             _DisplayData = Value
-            ' A hidden form is not redrawn here; Load fills it on first show.
-            If Me.Visible Then
+            ' A form not yet created is not redrawn here; Load fills it on first show.
+            If Me.Visible OrElse Me.IsHandleCreated Then
                 RefreshDisplay()
             End If
         End Set
