@@ -742,6 +742,9 @@ Public Partial Class Frm_FCSGRADR
     Private Sub Mns_Copy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Mns_Copy.Click
 
         'グラフを画像にする
+        If Not Prv_Bmp_Graph Is Nothing Then
+            Prv_Bmp_Graph.Dispose()
+        End If
         Prv_Bmp_Graph = Fnc_MakeGraphImage()
 
         If Not Prv_Bmp_Graph Is Nothing Then
@@ -772,6 +775,7 @@ Public Partial Class Frm_FCSGRADR
         b = New Bitmap(Cht_Radar.Width, Cht_Radar.Height)
         Cht_Radar.DrawToBitmap(b, New Rectangle(0, 0, b.Width, b.Height))
         g.DrawImage(b, 0, nextY, b.Width, b.Height)
+        b.Dispose()
         nextY += Me.Cht_Radar.Height
         'チャート-
 
