@@ -332,6 +332,7 @@ Public Module Mod_MCALKEWC
 
         With Arg_Cmb
             .Items.Clear()
+            .AutoCompleteCustomSource.Clear()
             w_Cnt = Arg_Ary.Count
             For w_Ix = 0 To w_Cnt - 1
                 ' Each entry must contain a comma, or w_Ary(1) throws. The first field goes to
@@ -1167,7 +1168,9 @@ Public Module Mod_MCALKEWC
                 Arg_Label.Font = w_Font
                 Exit For
             End If
+            w_Font.Dispose()
         Next i
+        g.Dispose()
     End Sub
 
     ''' <summary>
@@ -1362,7 +1365,7 @@ Public Module Mod_MCALKEWC
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub Clear()
-            Prv_PerSav = 0
+            Prv_PerSav = -1
             Prv_Value = Prv_Minimum
             Refresh()
 
