@@ -122,6 +122,11 @@ Public Class Usc_BinaryGraphCell
     '-------------------------------------------------------------------------------
     Private Sub Dgr_Legend_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles Dgr_Legend.CellClick
 
+        '見出し行がクリックされた場合は処理しない
+        If e.RowIndex < 0 Then
+            Exit Sub
+        End If
+
         Dim ptrDialog As New ColorDialog
 
         ' e.RowIndex is used directly as the series index. Legend rows must therefore stay in the
