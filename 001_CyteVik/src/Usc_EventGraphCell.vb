@@ -520,6 +520,9 @@ Public Class Usc_EventGraphCell
                 ' The cell's Name is the drag data that the drop target receives. DoDragDrop does
                 ' not return until the drop ends.
                 tmp_ResultEffect = DoDragDrop(Name.ToString, DragDropEffects.Move)
+                Prv_Draging = False
+                Prv_DragMode = DragMode.OFF
+                Cursor = Cursors.Default
             Case Else
                 Select Case Prv_VerticalPosition
                     Case VerticalPosition.BOTTOM_LINE
@@ -743,8 +746,9 @@ Public Class Usc_EventGraphCell
             Next
 
             ' A table shorter than the cursor row shows an empty value. If the named column is
-            ' missing, Str_Value keeps what the previous legend row produced.
+            ' missing, the value is also empty.
             If (Int_Row < Ary_GraphData(Int_Column).Rows.Count) Then
+                Str_Value = ""
                 Int_FindIndex = Array.IndexOf(Ary_GraphColumn, Str_Name)
                 If (Int_FindIndex >= 0) Then
                     Str_Value = Ary_GraphData(Int_Column).Rows(Int_Row)(Str_Name).ToString
@@ -780,9 +784,9 @@ Public Class Usc_EventGraphCell
             Cht_Graph.Series(Ary_GraphSeries(Int_GraphNo).Series).Enabled = Ary_GraphSeries(Int_GraphNo).Enabled
 
             If Ary_GraphSeries(Int_GraphNo).Enabled Then
-                Dgr_Legend.Rows(Int_Row).Cells(0).Value = New Bitmap(My.Resources.select_on)
+                Fnc_SetCellImage(Dgr_Legend.Rows(Int_Row).Cells(0), My.Resources.select_on)
             Else
-                Dgr_Legend.Rows(Int_Row).Cells(0).Value = New Bitmap(My.Resources.select_off)
+                Fnc_SetCellImage(Dgr_Legend.Rows(Int_Row).Cells(0), My.Resources.select_off)
             End If
 
         ElseIf e.ColumnIndex = 1 Then
@@ -795,22 +799,23 @@ Public Class Usc_EventGraphCell
             Dia_ColorDialog.CustomColors = New Int32() {ColorTranslator.ToWin32(Dgr_Legend.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor)}
             Dia_ColorDialog.ShowHelp = False
             If Dia_ColorDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Only the legend cell and the chart series change here. The colour held in
-                ' Ary_GraphSeries stays as it was, so the next rebuild of the list brings the old
-                ' colour back. The visibility toggle in column 0 does update Ary_GraphSeries, so
-                ' it survives a rebuild.
+                ' The legend cell, the chart series and the colour held in Ary_GraphSeries change
+                ' here, so the chosen colour survives a rebuild of the list. The visibility toggle
+                ' in column 0 also updates Ary_GraphSeries, so it survives a rebuild.
+                Dim Int_SeriesNo As Int32 = CType(Dgr_Legend.Rows(e.RowIndex).Cells(LegendColumns.SERIES_INDEX).Value, Int32)
+                Ary_GraphSeries(Int_SeriesNo).Color = Dia_ColorDialog.Color
                 Dgr_Legend.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = Dia_ColorDialog.Color
                 Dgr_Legend.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.SelectionBackColor = Dia_ColorDialog.Color
                 ' Stores the colour as six hex digits, red then green then blue. For example,
                 ' R=255, G=128, B=0 gives "FF8000".
                 Dgr_Legend.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = String.Format("{0:X2}{1:X2}{2:X2}", Dia_ColorDialog.Color.R, Dia_ColorDialog.Color.G, Dia_ColorDialog.Color.B)
-                ' The +1 skips BASETIME, which RefreshGraph always adds as chart series 0. Legend
-                ' row n matches chart series n+1 only while every series added after BASETIME also
-                ' got a legend row, in the same order.
-                Cht_Graph.Series(e.RowIndex + 1).Color = Dia_ColorDialog.Color
+                ' The chart series is found by the name held for this row's series, as the column
+                ' 0 click does.
+                Cht_Graph.Series(Ary_GraphSeries(Int_SeriesNo).Series).Color = Dia_ColorDialog.Color
             End If
 
         End If
+        Dia_ColorDialog.Dispose()
     End Sub
 
 #Region "Function"
@@ -859,6 +864,12 @@ Public Class Usc_EventGraphCell
 
                     ' BASETIME is added first after the clear, so it always holds chart index 0.
                     .Series.Clear()
+                    For Each Dgr_Row As DataGridViewRow In Dgr_Legend.Rows
+                        Dim Img_Old As Image = TryCast(Dgr_Row.Cells(0).Value, Image)
+                        If Img_Old IsNot Nothing Then
+                            Img_Old.Dispose()
+                        End If
+                    Next
                     Dgr_Legend.Rows.Clear()
 
                     ' This is a range column rather than a line series, so each status bar can be
@@ -937,9 +948,9 @@ Public Class Usc_EventGraphCell
                                                         Int_Row = .Rows.Add
                                                         '$毎使用
                                                         If Ary_GraphSeries(Int_Column).Enabled Then
-                                                            .Rows(Int_Row).Cells(0).Value = New Bitmap(My.Resources.select_on)
+                                                            Fnc_SetCellImage(.Rows(Int_Row).Cells(0), My.Resources.select_on)
                                                         Else
-                                                            .Rows(Int_Row).Cells(0).Value = New Bitmap(My.Resources.select_off)
+                                                            Fnc_SetCellImage(.Rows(Int_Row).Cells(0), My.Resources.select_off)
                                                         End If
                                                         .Rows(Int_Row).Cells(1).Style.BackColor = Ary_GraphSeries(Int_Column).Color
                                                         .Rows(Int_Row).Cells(1).Style.SelectionBackColor = Ary_GraphSeries(Int_Column).Color
@@ -1215,7 +1226,7 @@ Public Class Usc_EventGraphCell
         If Prv_FullScaleMode Then
             Exit Sub
         End If
-        If Prv_GraphType = Mod_MCALKEWC.GraphType.GRAS_POINT.ToString Then
+        If Prv_GraphType = Mod_MCALKEWC.GraphType.GRAS_POINT.ToString OrElse Prv_GraphType = Mod_MCALKEWC.GraphType.GRAS_LINE_PF.ToString Then
             Exit Sub
         End If
         If (e.Button = Windows.Forms.MouseButtons.Left) Then
@@ -1379,6 +1390,15 @@ Public Class Usc_EventGraphCell
         End With
 
     End Function
+
+    Private Sub Fnc_SetCellImage(ByVal Arg_Cell As DataGridViewCell, ByVal Arg_Resource As Image)
+        Dim Img_Old As Image = TryCast(Arg_Cell.Value, Image)
+        Arg_Cell.Value = New Bitmap(Arg_Resource)
+        Arg_Resource.Dispose()
+        If Img_Old IsNot Nothing Then
+            Img_Old.Dispose()
+        End If
+    End Sub
 
     Public DisplayGraphSeriesCount As Integer = 0
 
