@@ -845,6 +845,8 @@ Public Class Usc_GraphCell
                 End If
             Else
                 Prv_FCSGDATA.Hide()
+                Prv_FCSGRADR.Hide()
+                Prv_FCSGCOLM.Hide()
             End If
         End Set
     End Property
@@ -899,7 +901,7 @@ Public Class Usc_GraphCell
             ' Every mouse and drag handler of this control returns early in full-scale mode.
             ' Switching it on disables move, resize and drag zoom.
             Pic_Grip.Visible = Not Prv_FullScaleMode
-            Cht_Graph.Visible = Not Prv_FullScaleMode
+            Cht_Graph.Visible = True
             '凡例コントロール
             Btn_DispSub.Visible = Not Prv_FullScaleMode
             Btn_EditGraph.Visible = Not Prv_FullScaleMode
@@ -1086,6 +1088,8 @@ Public Class Usc_GraphCell
                 ' DoDragDrop does not return until the drag ends. The data is this control's Name,
                 ' and the drop target reads it to find the moved cell.
                 Dim dropEffect As DragDropEffects = DoDragDrop(Me.Name.ToString, DragDropEffects.Move)
+                Prv_Draging = False
+                Prv_DragMode = DragMode.OFF
             Case Else
                 Select Case Prv_VerticalPosition
                     Case VerticalPosition.BOTTOM_LINE
@@ -1487,6 +1491,7 @@ Public Class Usc_GraphCell
                 Ary_DspKey(Int_SerPos) = Ary_GraphData(Int_GraphDataNo).Columns(Int_SerPos).ColumnName
             Next
 
+            Str_GraphValue = ""
             ' 表示データ有無判定
             If Int_DispIndex < Ary_GraphData(Int_GraphDataNo).Rows.Count Then
 
@@ -1879,9 +1884,11 @@ Public Class Usc_GraphCell
                 ' The cell text becomes the RGB hex of the chosen color. For example, pure red
                 ' gives "FF0000".
                 Dgr_Legend.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = String.Format("{0:X2}{1:X2}{2:X2}", myDialog.Color.R, myDialog.Color.G, myDialog.Color.B)
-                ' Row n is taken as chart series n+1 because series 0 is BASETIME. This holds only
-                ' while each chart series after it has exactly one legend row, in the same order.
-                Cht_Graph.Series(e.RowIndex + 1).Color = myDialog.Color
+                ' The SERIES_INDEX cell maps the row to Ary_GraphSeries, whose stored color and
+                ' chart series are both updated.
+                Dim Int_ColorIndex As Integer = CInt(Dgr_Legend.Rows(e.RowIndex).Cells(CInt(LegendColumns.SERIES_INDEX)).Value)
+                Ary_GraphSeries(Int_ColorIndex).Color = myDialog.Color
+                Cht_Graph.Series(Ary_GraphSeries(Int_ColorIndex).Series).Color = myDialog.Color
             End If
         End If
     End Sub
@@ -1978,8 +1985,7 @@ Public Class Usc_GraphCell
                     With .Series.Add(CONST_SERIES_BASE_TIME)
                         ' BASETIME is the first series added after Clear, so it is chart series 0.
                         ' Legend row n matches chart series n+1 only while every later chart
-                        ' series has a legend row in the same order; Dgr_Legend_CellClick relies
-                        ' on this.
+                        ' series has a legend row in the same order.
                         .ChartType = DataVisualization.Charting.SeriesChartType.RangeColumn
                         .Enabled = True
                         .Color = Color.FromArgb(255, Color.LightGray)
