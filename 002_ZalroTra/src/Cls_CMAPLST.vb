@@ -73,10 +73,12 @@ Public Class Cls_CMAPLST
    Public Function Add(ByVal key As Object, ByVal value As Object) As Object
       Dim vResult As Object = Nothing
       Dim xItem As Structure_Map
+      Dim bFound As Boolean = False
       For Each xMap As Structure_Map In Prv_MapLst
          xItem = xMap
          If xItem.key.Equals(key) Then
             vResult = xItem.value
+            bFound = True
             xItem.value = value
             ' The structure is a value type, so the changed copy must be written back; IndexOf
             ' finds the slot by comparing field values.
@@ -84,7 +86,7 @@ Public Class Cls_CMAPLST
             Exit For
          End If
       Next
-      If vResult Is Nothing Then
+      If Not bFound Then
          xItem.key = key
          xItem.value = value
          Prv_MapLst.Add(xItem)
