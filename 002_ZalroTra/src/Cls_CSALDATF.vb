@@ -226,8 +226,9 @@ Public Class Cls_CSALDATF
 
             Select Case RunMode
                Case 1, 2
-                  ' Bytepos is still 0 here, so buffered reads always start at the first record
-                  ' and Arg_LineSta is not applied; the length is capped at FileRec records.
+                  ' Buffered reads start Arg_LineSta records into the buffer; the length is
+                  ' capped at FileRec records.
+                  Bytepos = Arg_LineSta
                   StrLine = Mid(FileDataBuff, 1 + Bytepos * RecSize, Math.Min(Arg_LineNum, FileRec) * RecSize)
                   vVal = Split(StrLine, vbCrLf)
                Case Else
@@ -339,9 +340,8 @@ Public Class Cls_CSALDATF
                      Else
                         Data = DataSplit
                      End If
-                     ' Adds 2 for CRLF; the character count matches the byte offset only while
-                     ' the header lines are single-byte text.
-                     FileStartPos += StrLine.Length + 2
+                     ' Adds the line's bytes in the file's encoding and 2 for CRLF.
+                     FileStartPos += Reader.CurrentEncoding.GetByteCount(StrLine) + 2
                   End While
                   Reader.Close()
                   FileStartPos += (Arg_LineSta * RDataSize)
@@ -350,7 +350,7 @@ Public Class Cls_CSALDATF
 
                      ' Capped at the file length, not at the bytes left after FileStartPos.
                      ReadSize = Math.Min(Arg_LineNum * RDataSize, Fs.Length)
-                     Bf = New Byte(Arg_LineNum * RecSize - 1) {}   ''読込んだデータの内容
+                     Bf = New Byte(Arg_LineNum * RDataSize - 1) {}   ''読込んだデータの内容
                      Fs.Seek(FileStartPos, SeekOrigin.Begin)
                      Fs.Read(Bf, 0, ReadSize)
 
