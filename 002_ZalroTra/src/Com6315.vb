@@ -1224,11 +1224,15 @@ Public Module Com6315
                 If img.Height <= ImagePos.HEIGHT AndAlso img.Width <= ImagePos.WIDTH Then
                     img_size = img.Size
                 Else
-                    ' When either side exceeds its bound the image is scaled to 32 high, keeping
-                    ' its aspect; a 320x64 image becomes 160x32. The Double result is rounded into
-                    ' the integer Size.
+                    ' When either side exceeds its bound the image is scaled to 32 high, or to 160
+                    ' wide when that would be wider, keeping its aspect; a 320x64 image becomes
+                    ' 160x32. The Double result is rounded into the integer Size.
                     img_size.Width = ImagePos.HEIGHT * img.Width / img.Height
                     img_size.Height = ImagePos.HEIGHT
+                    If img_size.Width > ImagePos.WIDTH Then
+                        img_size.Width = ImagePos.WIDTH
+                        img_size.Height = ImagePos.WIDTH * img.Height / img.Width
+                    End If
                 End If
                 Select Case Arg_HeadFootPos
                     Case "1", "4" ' 中央寄せ
@@ -1242,6 +1246,7 @@ Public Module Com6315
                 Width = img_size.Width * CONST_PRT_ZOOM
                 Height = img_size.Height * CONST_PRT_ZOOM
                 e.Graphics.DrawImage(img, New System.Drawing.RectangleF(X, Y, Width, Height))
+                img.Dispose()
             End If
         End If
     End Sub
@@ -1265,6 +1270,10 @@ Public Module Com6315
         Else
             img_size.Width = ImagePos.HEIGHT * img.Width / img.Height
             img_size.Height = ImagePos.HEIGHT
+            If img_size.Width > ImagePos.WIDTH Then
+                img_size.Width = ImagePos.WIDTH
+                img_size.Height = ImagePos.WIDTH * img.Height / img.Width
+            End If
         End If
 
         ' A position outside 0 to 5 leaves the location at (0, 0).
