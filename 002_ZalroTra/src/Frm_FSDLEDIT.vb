@@ -36,7 +36,7 @@ Public Class Frm_FSDLEDIT
 
         '入力可能は数値のみ、かつ「.」は1回だけだが、バックスペースのみは「.」以外の文字
         If (e.KeyChar < "0"c OrElse "9"c < e.KeyChar) Then
-            If (e.KeyChar <> ControlChars.Back AndAlso Txt_Data.Text.IndexOf(".") >= 0) Then
+            If (Not Char.IsControl(e.KeyChar) AndAlso (e.KeyChar <> "."c OrElse Txt_Data.Text.IndexOf(".") >= 0)) Then
                 e.Handled = True
             End If
         End If
@@ -146,7 +146,7 @@ Public Class Frm_FSDLEDIT
 
                     ' With no "." int_work is -1, which makes the left side the full length, so
                     ' the inner test keeps whole numbers from failing.
-                    If (Str_TargetData.Length - 1 - int_work > Int_Glb_DPlaces) Then
+                    If (Str_TargetData.Trim.Length - 1 - int_work > Int_Glb_DPlaces) Then
 
                         If int_work >= 0 Then
                             Bln_RtnChk = False
