@@ -167,11 +167,17 @@ Public Class Frm_FSDLITAG
                 ' The form is disabled during the copy so the buttons and tag box cannot be used
                 ' again until it finishes.
                 Me.Enabled = False
-                If Not Fnc_Exec_Copy() Then
+                Try
+                    If Not Fnc_Exec_Copy() Then
+                        Wrk_Ng = True
+                        Wrk_Msg = My.Resources.MakeCopyFileNgMsg
+                        Me.ActiveControl = Txt_FileTag
+                    End If
+                Catch ex As Exception
                     Wrk_Ng = True
                     Wrk_Msg = My.Resources.MakeCopyFileNgMsg
                     Me.ActiveControl = Txt_FileTag
-                End If
+                End Try
                 Me.Enabled = True
             End If
 
@@ -183,8 +189,7 @@ Public Class Frm_FSDLITAG
             Else
                 MessageBox.Show(Wrk_Msg, My.Resources.AppName, _
                                    MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                Me.DialogResult = Windows.Forms.DialogResult.OK
-                Me.Close()
+                Me.DialogResult = Windows.Forms.DialogResult.None
             End If
         End If
 
@@ -395,11 +400,12 @@ Public Class Frm_FSDLITAG
         ByteArray = New Byte(4095) {}
 
         Dim Wrk_Bar As New Cls_ProgressBar(Arg_Prg)
+        Dim Filestream2 As FileStream = Nothing
         Try
             ' データ本体のコピー
             Arg_Prg.Visible = True
 
-            Dim Filestream2 As New FileStream(Arg_CopyFileName, _
+            Filestream2 = New FileStream(Arg_CopyFileName, _
                                           FileMode.Create, _
                                           FileAccess.Write)
 
@@ -416,6 +422,9 @@ Public Class Frm_FSDLITAG
             Filestream2.Close()
         Catch ex As Exception
             Wrk_Ok = False
+            If Filestream2 IsNot Nothing Then
+                Filestream2.Close()
+            End If
         End Try
 
         Return Wrk_Ok

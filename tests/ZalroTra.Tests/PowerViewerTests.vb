@@ -308,6 +308,10 @@ Public Class PowerViewerTests
                                          Dim name = CType(ProgramRun.Field(f, "Lbl_DataFile" & n), Label)
                                          Assert.InRange(name.PreferredWidth, 1, Math.Min(name.Width, CType(ProgramRun.Field(f, "Prg_DataFile" & n), ProgressBar).Left - name.Left))
                                      Next
+                                     ' OK without a tag warns and leaves the dialog open for one.
+                                     CType(ProgramRun.Field(f, "Txt_FileTag"), TextBox).Text = ""
+                                     ProgramRun.Click(f, "Btn_Ok")
+                                     Assert.Equal(DialogResult.None, f.DialogResult)
                                      CType(ProgramRun.Field(f, "Txt_FileTag"), TextBox).Text = tag
                                      ProgramRun.Click(f, "Btn_Ok")
                                  End Sub)
