@@ -6,12 +6,12 @@ Public Class Frm_FSDLMSUM
     'Win API
     Declare Function GetSystemMenu _
                      Lib "user32.dll" (ByVal hwnd As IntPtr, _
-                                       ByVal bRevert As Long) As IntPtr
+                                       ByVal bRevert As Integer) As IntPtr
 
     Declare Function RemoveMenu _
                      Lib "user32.dll" (ByVal hMenu As IntPtr, _
-                                       ByVal nPosition As Long, _
-                                       ByVal wFlags As Long) As Long
+                                       ByVal nPosition As Integer, _
+                                       ByVal wFlags As Integer) As Integer
     Public Const SC_CLOSE As Long = &HF060&
     Public Const MF_BYCOMMAND As Long = &H0&
 
@@ -335,6 +335,7 @@ Public Class Frm_FSDLMSUM
 
         Catch ex As Exception
             Wrk_ReturnCd = False
+            If Wrk_FileStream IsNot Nothing Then Wrk_FileStream.Close()
         End Try
 
         If Wrk_ReturnCd = True Then
