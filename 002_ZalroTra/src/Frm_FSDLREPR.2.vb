@@ -276,6 +276,7 @@ Partial Public Class Frm_FSDLREPR
                               Optional ByRef Arg_PrmEven As Boolean = False)
         ' ストリームリーダー
         Dim Stream As New StreamReader(Arg_RptPrmFile, System.Text.Encoding.Default)
+        Try
         ' レポートパラメータクリア
         Arg_RptPrmData.Clear()
         ' Arg_RptPrmData was cleared before this loop, so after a full read it holds only this
@@ -339,8 +340,10 @@ Partial Public Class Frm_FSDLREPR
                 End If
             End If
         End While
+        Finally
         ' クローズ
         Stream.Close()
+        End Try
     End Sub
 
     ''' <summary>
