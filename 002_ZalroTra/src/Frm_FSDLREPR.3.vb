@@ -250,8 +250,11 @@ Partial Public Class Frm_FSDLREPR
 
         Time_Span = CDate(Str_Period(1)) - CDate(Str_Period(0))
 
-        ' Unlike SetRptPrmEvePeriod, this result is not clamped to the picker range.
+        ' As in SetRptPrmEvePeriod, an out-of-range end is replaced by the picker's MaxDate.
         Date_ERS = CDate(GetDateTime(Dtp_Event_From_YMD, Dtp_Event_From_HMS)) + Time_Span
+        If Date_ERS < Dtp_Event_To_YMD.MinDate Or Dtp_Event_To_YMD.MaxDate < Date_ERS Then
+            Date_ERS = Dtp_Event_To_YMD.MaxDate
+        End If
         Dtp_Event_To_YMD.Value = Date_ERS
         Dtp_Event_To_HMS.Value = Date_ERS
         Lbl_Event_TestKikan_DHMS.Text = SubDateTime(GetDateTime(Dtp_Event_From_YMD, Dtp_Event_From_HMS), GetDateTime(Dtp_Event_To_YMD, Dtp_Event_To_HMS))
