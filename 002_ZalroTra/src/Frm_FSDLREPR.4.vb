@@ -125,8 +125,8 @@ Partial Public Class Frm_FSDLREPR
         WorkVolToKikan1 = Me.Num_Voltage_Range1_To.Value
         ' This two-element value is written as "from,to".
         ReDim WorkPrmValue(1)
-        WorkPrmValue(0) = WorkVolFromKikan1.ToString()
-        WorkPrmValue(1) = WorkVolToKikan1.ToString()
+        WorkPrmValue(0) = Utl_UnlocalizeDecSepa(WorkVolFromKikan1.ToString())
+        WorkPrmValue(1) = Utl_UnlocalizeDecSepa(WorkVolToKikan1.ToString())
         Arg_RptPrmData(INTERVAL_VOLTAGE_TEST1_RANGE) = WorkPrmValue   'データ辞書書込み
 
         '----------------------------------------------------------------------------------
@@ -157,8 +157,8 @@ Partial Public Class Frm_FSDLREPR
         WorkVolFromKikan2 = Me.Num_Voltage_Range2_From.Value
         WorkVolToKikan2 = Me.Num_Voltage_Range2_To.Value
         ReDim WorkPrmValue(1)
-        WorkPrmValue(0) = WorkVolFromKikan2.ToString()
-        WorkPrmValue(1) = WorkVolToKikan2.ToString()
+        WorkPrmValue(0) = Utl_UnlocalizeDecSepa(WorkVolFromKikan2.ToString())
+        WorkPrmValue(1) = Utl_UnlocalizeDecSepa(WorkVolToKikan2.ToString())
         Arg_RptPrmData(INTERVAL_VOLTAGE_TEST2_RANGE) = WorkPrmValue   'データ辞書書込み
 
     End Sub
@@ -225,8 +225,8 @@ Partial Public Class Frm_FSDLREPR
 
         '範囲：範囲開始、終了
         WorkFliValue = Me.Num_Flicker_Range_From.Value.ToString()
-        ' The flicker range strings pass through Utl_UnlocalizeDecSepa before storage, while the
-        ' voltage, unbalance and harmonics ranges store Decimal.ToString directly.
+        ' The flicker range strings pass through Utl_UnlocalizeDecSepa before storage, as do the
+        ' voltage, unbalance and harmonics ranges.
         WorkFliFromKikan = Utl_UnlocalizeDecSepa(WorkFliValue)
         WorkFliValue = Me.Num_Flicker_Range_To.Value.ToString()
         WorkFliToKikan = Utl_UnlocalizeDecSepa(WorkFliValue)
@@ -296,8 +296,8 @@ Partial Public Class Frm_FSDLREPR
         WorkUnbFromKikan = Me.Num_Unbalance_Range_From.Value
         WorkUnbToKikan = Me.Num_Unbalance_Range_To.Value
         ReDim WorkPrmValue(1)
-        WorkPrmValue(0) = WorkUnbFromKikan.ToString()
-        WorkPrmValue(1) = WorkUnbToKikan.ToString()
+        WorkPrmValue(0) = Utl_UnlocalizeDecSepa(WorkUnbFromKikan.ToString())
+        WorkPrmValue(1) = Utl_UnlocalizeDecSepa(WorkUnbToKikan.ToString())
         Arg_RptPrmData(INTERVAL_UNBALANCE_TEST1_RANGE) = WorkPrmValue   'データ辞書書込み
 
     End Sub
@@ -369,8 +369,8 @@ Partial Public Class Frm_FSDLREPR
         WorkHrmFromKikan1 = Me.Num_Harmonics_Range_From.Value
         WorkHrmToKikan1 = Me.Num_Harmonics_Range_To.Value
         ReDim WorkPrmValue(1)
-        WorkPrmValue(0) = WorkHrmFromKikan1.ToString()
-        WorkPrmValue(1) = WorkHrmToKikan1.ToString()
+        WorkPrmValue(0) = Utl_UnlocalizeDecSepa(WorkHrmFromKikan1.ToString())
+        WorkPrmValue(1) = Utl_UnlocalizeDecSepa(WorkHrmToKikan1.ToString())
         Arg_RptPrmData(INTERVAL_HARMONICS_TEST1_RANGE) = WorkPrmValue   'データ辞書書込み
 
         '----------------------------------------------------------------------------------
