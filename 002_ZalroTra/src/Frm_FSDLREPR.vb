@@ -131,7 +131,7 @@ Partial Public Class Frm_FSDLREPR
         'デフォルト計測期間（開始）
         'イベントデータ計測期間を計測開始時刻より一年とする（閏年を考慮して計算）
         Dim Int_Year As Integer = 365
-        If DateTime.IsLeapYear(DtStop.Year) Then Int_Year -= 1
+        If DateTime.IsLeapYear(DtStop.Year) Then Int_Year += 1
         'デフォルト計測期間（終了）
         DtTo = If(DtStop.Subtract(DtStart).Days >= Int_Year, DtFrom.AddYears(1), DtStop)
 
