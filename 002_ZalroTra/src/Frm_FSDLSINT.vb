@@ -39,11 +39,13 @@ Public Class Frm_FSDLSINT
             Me.Cmb_DemandMeasureCycle.SelectedIndex = IndexOfCombobox(Me.Cmb_DemandMeasureCycle, Com6315.Env.GetValue("SyncSetting", "DemandMeasureCycle", "13"))
 
             '需量预报警周期
-            ValueArray = {}
-            ' This replaces the cycle-specific warning list the change handler just loaded with
-            ' the general preset list.
-            Com6315.Env.GetKeyValueArray("PresetDemandWarningCycleList", ValueArray)
-            ArrayToCombobox(Me.Cmb_DemandWarningCycle, ValueArray)
+            ' The general preset list is loaded only when no cycle is selected, so the
+            ' cycle-specific warning list from the change handler is kept.
+            If Me.Cmb_DemandMeasureCycle.SelectedIndex = -1 Then
+                ValueArray = {}
+                Com6315.Env.GetKeyValueArray("PresetDemandWarningCycleList", ValueArray)
+                ArrayToCombobox(Me.Cmb_DemandWarningCycle, ValueArray)
+            End If
             Me.Cmb_DemandWarningCycle.SelectedIndex = IndexOfCombobox(Me.Cmb_DemandWarningCycle, Com6315.Env.GetValue("SyncSetting", "DemandWarningCycle", "11"))
 
             '机械和差防止时限
