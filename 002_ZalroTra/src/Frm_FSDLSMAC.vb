@@ -153,7 +153,7 @@ Public Class Frm_FSDLSMAC
             Dim Str_Partner As String = ""
 
             ReDim _Ary_MachineSerial(-1)
-            For Each meter In My.Forms.Frm_FSDMMAIN.Meter
+            For Each meter In Ary_Meter
                 '初期化 
                 meter.SetDefault()
                 '通信開始
