@@ -169,7 +169,7 @@ Public Class Frm_FSDLSMON
             ReDim _Ary_MachineSerial(-1)
             ' Reset together with the serial array so that the two keep the same length.
             ReDim _Ary_Partner(-1)
-            For Each meter In My.Forms.Frm_FSDMMAIN.Meter
+            For Each meter In Ary_Meter
                 '初期化 
                 meter.SetDefault()
                 '通信開始
@@ -201,7 +201,7 @@ Public Class Frm_FSDLSMON
                 MessageBox.Show(My.Resources.MonitorNone, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
