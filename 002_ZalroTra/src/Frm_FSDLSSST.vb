@@ -204,7 +204,7 @@ Public Class Frm_FSDLSSST
             _Ary_MachineSerial = New String() {}
             _Ary_Partner = New String() {}
             '測定中のシリアル番号を取得する
-            For Each Meter As Cls_CSALSRPT In Frm_FSDMMAIN.Meter
+            For Each Meter As Cls_CSALSRPT In Ary_Meter
                 Meter.SetDefault()
                 '通信開始
                 Meter.IF_CMD_CommunicateStart()
@@ -240,7 +240,7 @@ Public Class Frm_FSDLSSST
                 MessageBox.Show(My.Resources.SyncStopNone, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 #End Region
