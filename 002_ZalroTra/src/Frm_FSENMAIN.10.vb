@@ -206,7 +206,9 @@ Partial Public Class Frm_FSENMAIN
             .DrawToBitmap(Bmp_Image, New Rectangle(0, 0, .Width, .Height))
             Pic_PrintImg.Width = .Width
             Pic_PrintImg.Height = .Height
+            Dim Img_Old As Drawing.Image = Pic_PrintImg.Image
             Pic_PrintImg.Image = Bmp_Image
+            If Img_Old IsNot Nothing Then Img_Old.Dispose()
 
         End With
 
@@ -331,7 +333,9 @@ Partial Public Class Frm_FSENMAIN
             .DrawToBitmap(Bmp_Image, New Rectangle(0, 0, .Width, .Height))
             Pic_PrintImg.Width = .Width
             Pic_PrintImg.Height = .Height
+            Dim Img_Old As Drawing.Image = Pic_PrintImg.Image
             Pic_PrintImg.Image = Bmp_Image
+            If Img_Old IsNot Nothing Then Img_Old.Dispose()
 
         End With
 
@@ -346,6 +350,8 @@ Partial Public Class Frm_FSENMAIN
         ' bottom. Sng_Top_Page is passed by reference and on return holds the position just below
         ' the third chart.
         Dim sf As New StringFormat
+        Dim Pen_Bold As New Pen(Color.Black, 4)
+        Dim Pen_Line As New Pen(Color.Black, 2)
         Dim graph As Drawing.Graphics
         Dim Sng_Width_page As Single
         Dim Sng_Height_page As Single
@@ -361,7 +367,7 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawString(Str_Title, Font_Title, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 25
         ' 区切り線
-        e.Graphics.DrawLine(New Pen(Color.Black, 4), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Bold, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 2
         ' The X positions 330, 490, 625 and 760 are fixed page coordinates, not offsets from the
@@ -385,7 +391,7 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 20
         ' 区切り線
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 2
         ' 項目名
@@ -412,7 +418,7 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 20
         ' 区切り線
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 2
         ' 項目1-3
@@ -420,17 +426,20 @@ Partial Public Class Frm_FSENMAIN
         ' Each result is drawn in its label's text color, so the pass/fail coloring shown on
         ' screen is carried onto the page.
         e.Graphics.DrawString(Usc_Name.Lbl_Result_Col1.Text, Font_Bold, sb, 490, Sng_Top_Page, sf)
+        sb.Dispose()
         sb = New SolidBrush(Usc_Name.Lbl_Result_Col2.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Result_Col2.Text, Font_Bold, sb, 625, Sng_Top_Page, sf)
+        sb.Dispose()
         sb = New SolidBrush(Usc_Name.Lbl_Result_Col3.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Result_Col3.Text, Font_Bold, sb, 760, Sng_Top_Page, sf)
+        sb.Dispose()
 
         ' 見出し+グラフ1
         Sng_Top_Page = Sng_Top_Page + 38
         e.Graphics.DrawString(Str_Title1, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
         ' 区切り線
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 7
         ' Each PictureBox must already hold its chart image. The chart routines set the PictureBox
@@ -439,28 +448,34 @@ Partial Public Class Frm_FSENMAIN
         graph = Graphics.FromImage(Pic_PrintImg1.Image)
         graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg1.Image, Sng_Margin_Left, Sng_Top_Page)
+        graph.Dispose()
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg1.Height + 20
         e.Graphics.DrawString(Str_Title2, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
         ' 区切り線
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 7
         graph = Graphics.FromImage(Pic_PrintImg2.Image)
         graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg2.Image, Sng_Margin_Left, Sng_Top_Page)
+        graph.Dispose()
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg2.Height + 20
         e.Graphics.DrawString(Str_Title3, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 20
         ' 区切り線
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 7
         graph = Graphics.FromImage(Pic_PrintImg3.Image)
         graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg3.Image, Sng_Margin_Left, Sng_Top_Page)
+        graph.Dispose()
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg3.Height
+        Pen_Bold.Dispose()
+        Pen_Line.Dispose()
+        sf.Dispose()
 
 
     End Sub
