@@ -52,7 +52,9 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 25
         ' 黒線(太)
-        e.Graphics.DrawLine(New Pen(Color.Black, 4), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        Using Pen_Line As New Pen(Color.Black, 4)
+            e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        End Using
 
         ' パラメータ名
         Sng_Top_Page = Sng_Top_Page + 2
@@ -76,7 +78,9 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawString(Str_Value(0, 3), Font_Bold, Brushes.Black, 760, Sng_Top_Page, sf)
         ' 黒線(細)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        Using Pen_Line As New Pen(Color.Black, 2)
+            e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        End Using
 
         Sng_Top_Page = Sng_Top_Page + 2
         e.Graphics.DrawString(Str_Value(1, 0), Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
@@ -110,16 +114,21 @@ Partial Public Class Frm_FSENMAIN
 
         ' 判定結果
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        Using Pen_Line As New Pen(Color.Black, 2)
+            e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        End Using
 
         Sng_Top_Page = Sng_Top_Page + 2
         Dim brush As System.Drawing.Brush
         brush = New SolidBrush(Color_Result(0))
         e.Graphics.DrawString(Str_Result(0), Font_Bold, brush, 490, Sng_Top_Page, sf)
+        brush.Dispose()
         brush = New SolidBrush(Color_Result(1))
         e.Graphics.DrawString(Str_Result(1), Font_Bold, brush, 625, Sng_Top_Page, sf)
+        brush.Dispose()
         brush = New SolidBrush(Color_Result(2))
         e.Graphics.DrawString(Str_Result(2), Font_Bold, brush, 760, Sng_Top_Page, sf)
+        brush.Dispose()
 
         ' Swellグラフ
 
@@ -129,7 +138,9 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 20
         ' 黒線(細)
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        Using Pen_Line As New Pen(Color.Black, 2)
+            e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        End Using
 
         Sng_Top_Page = Sng_Top_Page + 7
         ' グラフ 
@@ -138,6 +149,7 @@ Partial Public Class Frm_FSENMAIN
         ' DrawImage with only a position draws the image at its own size. The next title is placed
         ' by the PictureBox Height, so an image taller than its control overlaps the next section.
         e.Graphics.DrawImage(Pic_PrintImg1.Image, Sng_Margin_Left, Sng_Top_Page)
+        g.Dispose()
 
         ' Dipグラフ
 
@@ -147,13 +159,16 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 20
         ' 黒線(細)
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        Using Pen_Line As New Pen(Color.Black, 2)
+            e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        End Using
 
         Sng_Top_Page = Sng_Top_Page + 7
         ' グラフ 
         g = Graphics.FromImage(Pic_PrintImg2.Image)
         g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg2.Image, Sng_Margin_Left, Sng_Top_Page)
+        g.Dispose()
 
         ' Interruptionグラフ
 
@@ -163,13 +178,16 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 20
         ' 黒線(細)
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        Using Pen_Line As New Pen(Color.Black, 2)
+            e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        End Using
 
         Sng_Top_Page = Sng_Top_Page + 7
         ' グラフ 
         g = Graphics.FromImage(Pic_PrintImg3.Image)
         g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg3.Image, Sng_Margin_Left, Sng_Top_Page)
+        g.Dispose()
 
         ' The caller continues from this position, which is the sum of all the fixed offsets plus
         ' the three PictureBox heights.
@@ -205,6 +223,7 @@ Partial Public Class Frm_FSENMAIN
         Dic_Prv_Dip1.Clear()
         Dic_Prv_Int1.Clear()
 
+        Try
         '//データファイル読込み
         While oSR.Peek > -1
             Str = oSR.ReadLine
@@ -281,7 +300,9 @@ Partial Public Class Frm_FSENMAIN
 
         End While
 
-        oSR.Close()
+        Finally
+            oSR.Close()
+        End Try
 
     End Sub
 
@@ -434,12 +455,22 @@ Partial Public Class Frm_FSENMAIN
             If Dic_Prv_Info.ContainsKey(CONST_STR_SEC_PERIOD_INTERVAL) Then
                 Arr_Work = Dic_Prv_Info(CONST_STR_SEC_PERIOD_EVENT)
                 ' 0_From(=START)(2008/06/30 13:40:50形式)
-                Lbl_Event_From_YMD.Text = CDate(Arr_Work(0)).ToShortDateString()
-                Lbl_Event_From_HMS.Text = CDate(Arr_Work(0)).ToString(CONST_STR_HHMMSS)
+                If String.IsNullOrEmpty(Arr_Work(0)) Then
+                    Lbl_Event_From_YMD.Text = String.Empty
+                    Lbl_Event_From_HMS.Text = String.Empty
+                Else
+                    Lbl_Event_From_YMD.Text = CDate(Arr_Work(0)).ToShortDateString()
+                    Lbl_Event_From_HMS.Text = CDate(Arr_Work(0)).ToString(CONST_STR_HHMMSS)
+                End If
 
                 ' 1_To(=END)(2008/06/30 13:40:50形式)
-                Lbl_Event_To_YMD.Text = CDate(Arr_Work(1)).ToShortDateString()
-                Lbl_Event_To_HMS.Text = CDate(Arr_Work(1)).ToString(CONST_STR_HHMMSS)
+                If Arr_Work.Length < 2 OrElse String.IsNullOrEmpty(Arr_Work(1)) Then
+                    Lbl_Event_To_YMD.Text = String.Empty
+                    Lbl_Event_To_HMS.Text = String.Empty
+                Else
+                    Lbl_Event_To_YMD.Text = CDate(Arr_Work(1)).ToShortDateString()
+                    Lbl_Event_To_HMS.Text = CDate(Arr_Work(1)).ToString(CONST_STR_HHMMSS)
+                End If
             Else
                 Lbl_Event_From_YMD.Text = String.Empty
                 Lbl_Event_From_HMS.Text = String.Empty
