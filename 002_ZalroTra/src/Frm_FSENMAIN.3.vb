@@ -209,9 +209,8 @@ Partial Public Class Frm_FSENMAIN
         Dim Idx_Row As Integer
         Dim Bmp_FlexGrid As Bitmap
 
-        ' One limit, the first value of the second parameter entry, is used for every OK/NG
-        ' decision below. The per-row limit in column 2 is shown and stored, but these decisions
-        ' do not use it.
+        ' The first value of the second parameter entry is read as a starting limit. Each data
+        ' row below replaces it with its own limit, which is also shown in column 2 and stored.
         Dbl_Threshold = Utl_LocalizeDecSepa(Dic_Param(Ary_ParamKey(1).ToString)(0))
         With Me.Dgv_Harm_Test2
 
@@ -283,6 +282,7 @@ Partial Public Class Frm_FSENMAIN
                     ' limit is stored under its key and shown with a "<" prefix, e.g. "8.0"
                     ' becomes "<8.0".
                     If Str_Threshold <> "-" Then
+                        Dbl_Threshold = Utl_LocalizeDecSepa(Str_Threshold)
                         Ary_Threshold_(CInt(Str_ThreshKey)) = Str_Threshold
                         Str_Threshold = "<" & Str_Threshold
                     End If
@@ -300,9 +300,9 @@ Partial Public Class Frm_FSENMAIN
                     .Rows(Idx_Row + 1).Item(7) = Utl_LocalizeDecSepa(Str_Res_Check_V2)
 
 
-                    ' A value that does not parse as a number gets an empty mark and black text,
-                    ' and no decision is made.
-                    If Utl_TryParseDouble(Str_Res_V1, Dbl_Res_V1) = True Then
+                    ' A value that does not parse as a number, or a row with no limit, gets an
+                    ' empty mark and black text, and no decision is made.
+                    If Str_Threshold <> "-" AndAlso Utl_TryParseDouble(Str_Res_V1, Dbl_Res_V1) = True Then
                         If Fnc_ResultCheck(Dbl_Res_V1, Dbl_Threshold, Str_Category_MAX) Then
                             .Rows(Idx_Row + 1).Item(4) = My.Resources.Str_Check_NG
                             '文字列の色変更
@@ -332,7 +332,7 @@ Partial Public Class Frm_FSENMAIN
 
                     ' Dbl_Res_V2 is reused for both the second and the third value. Each parse
                     ' overwrites it before its own check.
-                    If Utl_TryParseDouble(Str_Res_V3, Dbl_Res_V2) = True Then
+                    If Str_Threshold <> "-" AndAlso Utl_TryParseDouble(Str_Res_V3, Dbl_Res_V2) = True Then
                         If Fnc_ResultCheck(Dbl_Res_V2, Dbl_Threshold, Str_Category_MAX) Then
                             .Rows(Idx_Row + 1).Item(6) = My.Resources.Str_Check_NG
                             '文字列の色変更
@@ -361,7 +361,7 @@ Partial Public Class Frm_FSENMAIN
                     End If
 
 
-                    If Utl_TryParseDouble(Str_Res_Check_V2, Dbl_Res_V2) = True Then
+                    If Str_Threshold <> "-" AndAlso Utl_TryParseDouble(Str_Res_Check_V2, Dbl_Res_V2) = True Then
                         If Fnc_ResultCheck(Dbl_Res_V2, Dbl_Threshold, Str_Category_MAX) Then
                             .Rows(Idx_Row + 1).Item(8) = My.Resources.Str_Check_NG
                             '文字列の色変更
