@@ -231,14 +231,17 @@ Partial Public Class Frm_FSENMAIN
                     If Str_TestName = Str_TestName_Freq1 Then
                         Pic_PrintImg_Freq1_Trend.Width = .Width
                         Pic_PrintImg_Freq1_Trend.Height = .Height
+                        If Pic_PrintImg_Freq1_Trend.Image IsNot Nothing Then Pic_PrintImg_Freq1_Trend.Image.Dispose()
                         Pic_PrintImg_Freq1_Trend.Image = Bmp_Chart
                     ElseIf Str_TestName = Str_TestName_Freq2 Then
                         Pic_PrintImg_Freq2_Trend.Width = .Width
                         Pic_PrintImg_Freq2_Trend.Height = .Height
+                        If Pic_PrintImg_Freq2_Trend.Image IsNot Nothing Then Pic_PrintImg_Freq2_Trend.Image.Dispose()
                         Pic_PrintImg_Freq2_Trend.Image = Bmp_Chart
                     ElseIf Str_TestName = Str_TestName_VUnb Then
                         Pic_PrintImg_Vunb_Trend.Width = .Width
                         Pic_PrintImg_Vunb_Trend.Height = .Height
+                        If Pic_PrintImg_Vunb_Trend.Image IsNot Nothing Then Pic_PrintImg_Vunb_Trend.Image.Dispose()
                         Pic_PrintImg_Vunb_Trend.Image = Bmp_Chart
                     End If
 
@@ -303,18 +306,22 @@ Partial Public Class Frm_FSENMAIN
                     If Str_TestName = Str_TestName_Volt1 Then
                         Pic_PrintImg_Volt1_Trend.Width = .Width
                         Pic_PrintImg_Volt1_Trend.Height = .Height
+                        If Pic_PrintImg_Volt1_Trend.Image IsNot Nothing Then Pic_PrintImg_Volt1_Trend.Image.Dispose()
                         Pic_PrintImg_Volt1_Trend.Image = Bmp_ChartV
                     ElseIf Str_TestName = Str_TestName_Volt2 Then
                         Pic_PrintImg_Volt2_Trend.Width = .Width
                         Pic_PrintImg_Volt2_Trend.Height = .Height
+                        If Pic_PrintImg_Volt2_Trend.Image IsNot Nothing Then Pic_PrintImg_Volt2_Trend.Image.Dispose()
                         Pic_PrintImg_Volt2_Trend.Image = Bmp_ChartV
                     ElseIf Str_TestName = Str_TestName_Flick Then
                         Pic_PrintImg_Flicker_Trend.Width = .Width
                         Pic_PrintImg_Flicker_Trend.Height = .Height
+                        If Pic_PrintImg_Flicker_Trend.Image IsNot Nothing Then Pic_PrintImg_Flicker_Trend.Image.Dispose()
                         Pic_PrintImg_Flicker_Trend.Image = Bmp_ChartV
                     ElseIf Str_TestName = Str_TestName_Harm1 Then
                         Pic_PrintImg_Harm1_Trend.Width = .Width
                         Pic_PrintImg_Harm1_Trend.Height = .Height
+                        If Pic_PrintImg_Harm1_Trend.Image IsNot Nothing Then Pic_PrintImg_Harm1_Trend.Image.Dispose()
                         Pic_PrintImg_Harm1_Trend.Image = Bmp_ChartV
                     End If
             End Select
