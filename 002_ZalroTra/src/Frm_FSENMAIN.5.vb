@@ -454,7 +454,7 @@ Partial Public Class Frm_FSENMAIN
             End With
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message, Str_TestName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
 
     End Sub
