@@ -59,7 +59,7 @@ Partial Public Class Frm_FSENMAIN
             ' Str_Temp stays empty unless the key check below passes; in the Swell and Dip
             ' branches it is the only source for Lbl_Row3_Col0.
             Str_Temp = ""
-            If 3 <= Ary_ParamKey.Length Then
+            If 3 < Ary_ParamKey.Length Then
                 Str_Temp = Dic_Param(Ary_ParamKey(3).ToString)(0)
             End If
 
