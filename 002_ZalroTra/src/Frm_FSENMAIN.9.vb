@@ -108,7 +108,8 @@ Partial Public Class Frm_FSENMAIN
 
         'グラフ印刷
         Gr = System.Drawing.Graphics.FromImage(Pic_PrintImg_Harm2.Image)
-        Gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        Gr.Dispose()
         ' The image is placed 20 points right of the left margin.
         e.Graphics.DrawImage(Pic_PrintImg_Harm2.Image, Sng_Margin_Left + 20, Sng_Top_Page)
         ' The space reserved is the grid's height plus 20, not the image height, so the image is
@@ -124,10 +125,13 @@ Partial Public Class Frm_FSENMAIN
         ' carries over to paper.
         Dim Br As Brush = New SolidBrush(Lbl_Harm2_Result1.ForeColor)
         e.Graphics.DrawString(Lbl_Harm2_Result1.Text, Font_Bold, Br, 524, Sng_Top_Page, Stf_Tmp)
+        Br.Dispose()
         Br = New SolidBrush(Lbl_Harm2_Result2.ForeColor)
         e.Graphics.DrawString(Lbl_Harm2_Result2.Text, Font_Bold, Br, 649, Sng_Top_Page, Stf_Tmp)
+        Br.Dispose()
         Br = New SolidBrush(Lbl_Harm2_Result3.ForeColor)
         e.Graphics.DrawString(Lbl_Harm2_Result3.Text, Font_Bold, Br, 774, Sng_Top_Page, Stf_Tmp)
+        Br.Dispose()
 
         Sng_Top_Page = Sng_Top_Page + 20
 
@@ -175,7 +179,8 @@ Partial Public Class Frm_FSENMAIN
         'グラフ印刷
         Gr = System.Drawing.Graphics.FromImage(Pic_V2Image.Image)
         '画質設定
-        Gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        Gr.Dispose()
 
         e.Graphics.DrawImage(Pic_V2Image.Image, Sng_Margin_Left, Sng_Top_Page)
         ' Each graph is followed by a 20-point gap before the next one.
@@ -185,7 +190,8 @@ Partial Public Class Frm_FSENMAIN
         'グラフ印刷
         Gr = System.Drawing.Graphics.FromImage(Pic_V3Image.Image)
         '画質設定
-        Gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        Gr.Dispose()
         e.Graphics.DrawImage(Pic_V3Image.Image, Sng_Margin_Left, Sng_Top_Page)
         ' The cursor stops at the bottom of the last graph with no trailing gap, so any spacing
         ' after it is up to the caller.
@@ -238,7 +244,8 @@ Partial Public Class Frm_FSENMAIN
         'グラフ印刷
         Gr = System.Drawing.Graphics.FromImage(Pic_V1Image.Image)
         '画質設定
-        Gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        Gr.Dispose()
 
         e.Graphics.DrawImage(Pic_V1Image.Image, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + Pic_V1Image.Height + 20
@@ -246,7 +253,8 @@ Partial Public Class Frm_FSENMAIN
         'グラフ印刷
         Gr = System.Drawing.Graphics.FromImage(Pic_V2Image.Image)
         '画質設定
-        Gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        Gr.Dispose()
 
         e.Graphics.DrawImage(Pic_V2Image.Image, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + Pic_V2Image.Height + 20
@@ -255,7 +263,8 @@ Partial Public Class Frm_FSENMAIN
         'グラフ印刷
         Gr = System.Drawing.Graphics.FromImage(Pic_V3Image.Image)
         '画質設定
-        Gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        Gr.Dispose()
         e.Graphics.DrawImage(Pic_V3Image.Image, Sng_Margin_Left, Sng_Top_Page)
         ' As in Fnc_Print_2page, the cursor ends at the bottom of V3 with no gap after it.
         Sng_Top_Page = Sng_Top_Page + Pic_V3Image.Height
@@ -409,15 +418,15 @@ Partial Public Class Frm_FSENMAIN
         ' Any drawing error is swallowed, so that item stays blank and the rest of the page still
         ' prints.
         Try
-            If Arg_Border Then
-                e.Graphics.DrawRectangle(Pens.Black, X, Y, Width, Height)
-            End If
             ' The box is always filled, white when no background is asked for, so the text never
             ' prints over earlier drawing in the same area.
             If Arg_BkColor Then
                 e.Graphics.FillRectangle(Brushes.Moccasin, X, Y, Width, Height)
             Else
                 e.Graphics.FillRectangle(Brushes.White, X, Y, Width, Height)
+            End If
+            If Arg_Border Then
+                e.Graphics.DrawRectangle(Pens.Black, X, Y, Width, Height)
             End If
             ' A value that printed as the NaN text of the current culture comes out blank.
             If Arg_Txt = Str_NaN Then Arg_Txt = Str_Err
@@ -667,7 +676,9 @@ Partial Public Class Frm_FSENMAIN
             .DrawToBitmap(G2, New Rectangle(0, 0, .Width, .Height))
             Pic_PrintImg.Width = .Width
             Pic_PrintImg.Height = .Height
+            Dim Img_Old As Image = Pic_PrintImg.Image
             Pic_PrintImg.Image = G2
+            If Img_Old IsNot Nothing Then Img_Old.Dispose()
         End With
     End Sub
 
