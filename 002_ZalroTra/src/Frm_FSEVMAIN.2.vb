@@ -41,7 +41,7 @@ Partial Public Class Frm_FSEVMAIN
             Next
         Else
             For StartIX = 0 To Str_Event.Length - 1
-                Ary_GraphData(1).Tables("GRAPH_DATA").Columns.Add(Str_Event(StartIX))
+                Ary_GraphData(Ix).Tables("GRAPH_DATA").Columns.Add(Str_Event(StartIX))
             Next
         End If
     End Sub
