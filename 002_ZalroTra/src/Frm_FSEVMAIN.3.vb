@@ -74,7 +74,9 @@ Partial Public Class Frm_FSEVMAIN
             End If
         End If
         'ビットマップのリソースを開放します
-        Prv_Bmp_Graph.Dispose()
+        If Not Prv_Bmp_Graph Is Nothing Then
+            Prv_Bmp_Graph.Dispose()
+        End If
     End Sub
 
 #End Region
@@ -574,7 +576,7 @@ Partial Public Class Frm_FSEVMAIN
             Hsc_FileDataRecSta.Minimum = 0
             ' Example: FileRec 350 and 100 records per page give a maximum start of 250. A maximum
             ' of 0 means the whole file fits on one page, so every record is shown.
-            Hsc_FileDataRecSta.Maximum = Math.Max(Ary_DataFile(0).FileRec - PageDataRecNum, 0)
+            Hsc_FileDataRecSta.Maximum = Math.Max(Ary_DataFile(0).FileRec - Hsc_PageDataRecNum.Value, 0)
             Hsc_FileDataRecSta.Value = 0
             If (Hsc_FileDataRecSta.Maximum <= 0) Then
                 Hsc_PageDataRecNum.Value = CType(Ary_DataFile(0).FileRec, Integer)
