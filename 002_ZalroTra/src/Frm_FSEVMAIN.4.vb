@@ -574,6 +574,9 @@ Partial Public Class Frm_FSEVMAIN
 
         End If
 
+        UscDialog_Legend.Dispose()
+        Dialog_Legend.Dispose()
+
     End Sub
 #End Region
 
