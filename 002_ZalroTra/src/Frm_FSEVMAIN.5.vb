@@ -195,7 +195,6 @@ Partial Public Class Frm_FSEVMAIN
                         ' 最後のデータ
                         Int_Pos = Arg_DataSet.Tables(Int_AddCount).Rows(0).ItemArray.Count - 1 - Int_StartPos
                         ' This block runs to the end of the row, so its size is whatever is left.
-                        ' Only this branch sets Int_Pos, which then indexes the row's last sample.
                         ReDim Str_ComData(Int_Pos)
                         ReDim Dbl_CullingData(Int_Pos)
 
@@ -331,18 +330,19 @@ Partial Public Class Frm_FSEVMAIN
 
                         ' One extra point with the row's last sample is added, so the line reaches
                         ' the end of the record.
-                        Srs_Series.Points.Add(New Double() {Dbl_CullingData(Int_Pos)})
+                        Dim Dbl_LastValue As Double = CDbl(Arg_DataSet.Tables(Int_AddCount).Rows(0).ItemArray(Arg_DataSet.Tables(Int_AddCount).Rows(0).ItemArray.Count - 1))
+                        Srs_Series.Points.Add(New Double() {Dbl_LastValue})
 
                         ' データラベル表示
-                        Srs_Series.Points(Srs_Series.Points.Count - 1).AxisLabel = (Srs_Series.Points.Count * Dbl_MinimumUnit_Wave).ToString("#,##0.0") & " " & Str_ValUnit_Wave
+                        Srs_Series.Points(Srs_Series.Points.Count - 1).AxisLabel = (Srs_Series.Points.Count * (Int_Culling / 2) * Dbl_MinimumUnit_Wave).ToString("#,##0.0") & " " & Str_ValUnit_Wave
 
 
                         ReDim Preserve Dbl_ComData(Dbl_ComData.Length)
-                        Dbl_ComData(Dbl_ComData.Length - 1) = Dbl_CullingData(Int_Pos)
+                        Dbl_ComData(Dbl_ComData.Length - 1) = Dbl_LastValue
 
                         ' グリッドの最終的な数値と距離
                         ReDim Preserve Dbl_AllData(Dbl_AllData.Length)
-                        Dbl_AllData(Dbl_AllData.Length - 1) = Dbl_CullingData(Int_Pos)
+                        Dbl_AllData(Dbl_AllData.Length - 1) = Dbl_LastValue
 
                     End If
 
