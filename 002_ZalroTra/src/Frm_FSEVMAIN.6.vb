@@ -356,6 +356,7 @@ EndLine:
         Img_Body = New Bitmap(Usc_GraphMain.Pnl_Head.Width, Usc_GraphMain.Pnl_Head.Height)
         Usc_GraphMain.Pnl_Head.DrawToBitmap(Img_Body, New Rectangle(0, 0, Img_Body.Width, Img_Body.Height))
         MyG.DrawImage(Img_Body, 0, Int_Point, Img_Body.Width, Img_Body.Height)
+        Img_Body.Dispose()
         Int_Point += Usc_GraphMain.Pnl_Head.Height
 
         '再生モードならばスクロールバーとカーソルのボタンは再度表示にする
@@ -384,6 +385,7 @@ EndLine:
                 ' whatever their earlier state.
                 Keys.Value.DrawToBitmap(Img_Map2, New Rectangle(0, 0, Img_Map2.Width, Img_Map2.Height))
                 MyG.DrawImage(Img_Map2, 0, Int_Point, Img_Map2.Width, Img_Map2.Height)
+                Img_Map2.Dispose()
                 '次のグラフの開始ポジションまで移動
                 Int_Point += Keys.Value.Height
                 Cl_Item.VisibleButtons = True
@@ -654,6 +656,7 @@ EndLine:
         ' because its item 7 holds the number of data columns after fixed columns 0 to 7. Example:
         ' 100 gives columns 0 to 107.
         Dim writer As New System.IO.StreamWriter(Arg_FileName, False, System.Text.Encoding.Default)
+        Try
         Dim line As String
         Dim wk As String
         Dim dblWK As Double
@@ -718,7 +721,9 @@ EndLine:
             Next
         Next
 
-        writer.Close()
+        Finally
+            writer.Close()
+        End Try
 
         '終了メッセージ表示
         MessageBox.Show(My.Resources.CsvSaveNormalEnd, My.Resources.AppName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
