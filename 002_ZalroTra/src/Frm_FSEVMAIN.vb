@@ -64,14 +64,14 @@ Partial Public Class Frm_FSEVMAIN
     ''' With MF_BYCOMMAND, RemoveMenu finds the Close item by this command ID, not by its position
     ''' in the menu.
     ''' </summary>
-    Public Const SC_CLOSE As Long = &HF060&
-    Public Const MF_BYCOMMAND As Long = &H0
+    Public Const SC_CLOSE As Integer = &HF060
+    Public Const MF_BYCOMMAND As Integer = &H0
     ''' <summary>
     ''' With bRevert False this returns the window's own system menu, so changes to it apply to this
     ''' form.
     ''' </summary>
-    Public Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Long) As IntPtr
-    Public Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Long, ByVal wFlags As Long) As Long
+    Public Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Integer) As IntPtr
+    Public Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
     '2020/10/07 メモリ不足のため、変数追加 end
 
 
