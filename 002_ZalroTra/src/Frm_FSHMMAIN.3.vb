@@ -62,6 +62,7 @@ Partial Public Class Frm_FSHMMAIN
         Dim Bmp_HeadImage As New Bitmap(Usc_HarmonicGraphMain.Pnl_Head.Width, Usc_HarmonicGraphMain.Pnl_Head.Height)
         Usc_HarmonicGraphMain.Pnl_Head.DrawToBitmap(Bmp_HeadImage, New Rectangle(0, 0, Bmp_HeadImage.Width, Bmp_HeadImage.Height))
         G.DrawImage(Bmp_HeadImage, 0, Int_DrawPos, Bmp_HeadImage.Width, Bmp_HeadImage.Height)
+        Bmp_HeadImage.Dispose()
         Int_DrawPos += Usc_HarmonicGraphMain.Pnl_Head.Height
 
 
@@ -86,6 +87,7 @@ Partial Public Class Frm_FSHMMAIN
             Dim Bmp_TempImage As New Bitmap(Ctl_GC.Width, Ctl_GC.Height)
             Ctl_GC.DrawToBitmap(Bmp_TempImage, New Rectangle(0, 0, Bmp_TempImage.Width, Bmp_TempImage.Height))
             G.DrawImage(Bmp_TempImage, 0, Int_DrawPos, Bmp_TempImage.Width, Bmp_TempImage.Height)
+            Bmp_TempImage.Dispose()
             Int_DrawPos += Ctl_GC.Height
             Ctl_GC.VisibleButtons = True
 
@@ -156,6 +158,8 @@ Partial Public Class Frm_FSHMMAIN
             CType(MdiParent, Mdi_FSHMMAIN).ViewWiringIni.Save(Com6315.GraphCodeInfoName(1), Ary_DataFile(0).MeasureData.HeadInfo.WIRING(0))
 
         End If
+        Frm_dialog.Dispose()
+        Usc_Edit.Dispose()
     End Sub
 
     Public Sub SetRunMode(ByVal Arg_RunMode As Integer, ByVal Arg_DataFolderName As String, ByVal Arg_DataFileName As String, ByVal Arg_DataFileHeaderLength As Integer)
@@ -329,6 +333,7 @@ Partial Public Class Frm_FSHMMAIN
         Dim tFileName As String = String.Empty
         Dim tFilePath As String = String.Empty
         Dim dm() As Clz_TempFileWriter
+        Dim Bol_Canceled As Boolean = False
 
 
         Dim Fnc_MakeTempFile_Progress As New Fnc_MakeTempFile_Progress_Delegate(AddressOf Me.Fnc_MakeTempFile_Progress)
@@ -363,10 +368,9 @@ Partial Public Class Frm_FSHMMAIN
 
                 col = hdr
 
-                ' The byte offset assumes each header line ends in CRLF and that its character
-                ' count equals its byte count. For example, lines of 30 and 48 characters give an
-                ' offset of 82.
-                i += readLine.Length + 2
+                ' The byte offset assumes each header line ends in CRLF. For example, lines of 30
+                ' and 48 bytes give an offset of 82.
+                i += sr.CurrentEncoding.GetByteCount(readLine) + 2
 
                 hOffset = i
             Loop
@@ -405,7 +409,7 @@ Partial Public Class Frm_FSHMMAIN
 
                     ' A cancel skips recording the files and setting Bol_MakeTempFile, but the
                     ' writers are still closed and Finish still runs.
-                    If Prv_MakeTempFile_Cancel Then GoTo Lbl_CloseTempFile
+                    If Prv_MakeTempFile_Cancel Then Bol_Canceled = True : GoTo Lbl_CloseTempFile
                 Loop
 
                 progress = 1000
@@ -434,6 +438,7 @@ Lbl_CloseTempFile:
             tTempFile.Close()
 
         Next
+        If Bol_Canceled AndAlso Directory.Exists(tDir) Then Directory.Delete(tDir, True)
         ' 終了時処理
         Me.Invoke(Fnc_MakeTempFile_Finish)
 
