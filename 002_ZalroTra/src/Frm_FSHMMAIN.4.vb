@@ -42,6 +42,7 @@ Partial Public Class Frm_FSHMMAIN
         ' The parent stays disabled through the whole conversion and is re-enabled only when both
         ' branches are done, before any message is shown.
         MdiParent.Enabled = False
+        Try
 
         Sb_CasFile = New Text.StringBuilder(Com6315.Env.PathApplication)
 
@@ -140,7 +141,9 @@ Partial Public Class Frm_FSHMMAIN
             Frm_Full = Nothing
         End If
 
-        MdiParent.Enabled = True
+        Finally
+            MdiParent.Enabled = True
+        End Try
 
         If Flg_Continue = False Then
             If Flg_Cancel Then
@@ -309,8 +312,8 @@ Partial Public Class Frm_FSHMMAIN
         Dim Wk_DataTable As DataTable
         Dim Wk_DataRow As DataRow
 
-        ' Same record layout as Fnc_WriteDataSet. Any exception ends parsing silently, and rows
-        ' already added remain.
+        ' Same record layout as Fnc_WriteDataSet. Any exception ends parsing and is passed to the
+        ' caller, and rows already added remain.
         Try
 
             While int_pos < Arg_Binary.Length
@@ -381,7 +384,7 @@ Partial Public Class Frm_FSHMMAIN
             End While
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
