@@ -402,10 +402,12 @@ Partial Public Class Frm_FSHMMAIN
     Private Sub Tsb_CopyGraph_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tsb_CopyGraph.Click
 
         '波形画像取得とコピー処理
+        Dim Bmp_Old As System.Drawing.Image = Me.Prv_Bmp_Graph
         Me.Prv_Bmp_Graph = Fnc_MakeGraphImage()
         ' Nothing is put on the clipboard when no image was made.
         If Me.Prv_Bmp_Graph IsNot Nothing Then
             Clipboard.SetDataObject(Me.Prv_Bmp_Graph)
+            If Bmp_Old IsNot Nothing AndAlso Bmp_Old IsNot Me.Prv_Bmp_Graph Then Bmp_Old.Dispose()
         End If
 
     End Sub
