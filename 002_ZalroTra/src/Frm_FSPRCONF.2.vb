@@ -279,8 +279,8 @@ Partial Public Class Frm_FSPRCONF
 
             Fnc_GetPageAllCnt()
 
-            ' The preview opens only when at least one row falls within the range.
-            If Prv_LstPrt_Row_All > 0 Then
+            ' The preview opens only when at least one row falls within the range and at least one page results.
+            If Prv_LstPrt_Row_All > 0 And Prv_LstPrt_Page_All > 0 Then
                 Prv_LstPrt_YmdHms = Now.ToShortDateString & " " & Now.ToLongTimeString
                 Prv_LstPrt_Current_Page = 1
                 Prv_LstPrt_Current_Row = 0
@@ -629,6 +629,7 @@ Partial Public Class Frm_FSPRCONF
         Catch ex As Exception
             ' -1 marks a failed read before the exception is passed on.
             Prv_LstPrt_Row_All = -1 '読み込み失敗
+            Wk_Stream.Close()
             Throw ex
         End Try
 
