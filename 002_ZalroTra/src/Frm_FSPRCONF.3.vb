@@ -93,8 +93,8 @@ Partial Public Class Frm_FSPRCONF
         Dim Rtn_Bool As Boolean = True
 
 
-        Dim StrmWrt As StreamWriter
-        Dim StrmRdr As StreamReader
+        Dim StrmWrt As StreamWriter = Nothing
+        Dim StrmRdr As StreamReader = Nothing
 
 
         'ヘッダ情報
@@ -348,6 +348,7 @@ Partial Public Class Frm_FSPRCONF
 
             Catch ex As Exception
                 ' Any failure here skips the writing pass. The user only sees CsvSaveError.
+                If StrmRdr IsNot Nothing Then StrmRdr.Close()
                 Rtn_Bool = False
             End Try
 
@@ -589,6 +590,8 @@ Partial Public Class Frm_FSPRCONF
 
             Catch ex As Exception
                 ' Any exception while writing ends the export and is reported as CsvSaveError.
+                If StrmRdr IsNot Nothing Then StrmRdr.Close()
+                If StrmWrt IsNot Nothing Then StrmWrt.Close()
                 Rtn_Bool = False
             End Try
 
@@ -708,7 +711,7 @@ Partial Public Class Frm_FSPRCONF
     End Sub
 
     ''' <summary>
-    ''' Draws one report cell: an optional border, a Moccasin or white fill, then the text. Drawing
+    ''' Draws one report cell: a Moccasin or white fill, an optional border, then the text. Drawing
     ''' errors are swallowed, so one failing cell does not stop the page.
     ''' </summary>
     Private Sub Fnc_Out_Item(ByVal e As PrintPageEventArgs, ByVal Arg_Txt As String, ByVal Arg_Font As Font, ByVal Arg_StrFormat As StringFormat, ByVal Arg_Border As Boolean, ByVal Arg_BkColor As Boolean, ByVal Arg_X As Single, ByVal Arg_Y As Single, ByVal Arg_Width As Single, ByVal Arg_Height As Single)
@@ -730,15 +733,15 @@ Partial Public Class Frm_FSPRCONF
                 Exit Sub
             End If
 
-            If Arg_Border Then
-                '枠を書く
-                e.Graphics.DrawRectangle(Pens.Black, X, Y, W, H)
-            End If
-
             If Arg_BkColor Then
                 e.Graphics.FillRectangle(Brushes.Moccasin, X, Y, W, H)
             Else
                 e.Graphics.FillRectangle(Brushes.White, X, Y, W, H)
+            End If
+
+            If Arg_Border Then
+                '枠を書く
+                e.Graphics.DrawRectangle(Pens.Black, X, Y, W, H)
             End If
 
 
