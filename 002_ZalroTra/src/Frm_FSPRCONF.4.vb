@@ -834,6 +834,9 @@ Partial Public Class Frm_FSPRCONF
 
         strFormat.Dispose()
         CmF.Dispose()
+        defFont.Dispose()
+        defFont_ChanneltItle.Dispose()
+        pPrFont.Dispose()
         ' e.HasMorePages is never set here, so printing always ends after this one page and every
         ' section must fit on it. The status text is cleared only once the footer is drawn.
         Sts_Msg.Text = ""
