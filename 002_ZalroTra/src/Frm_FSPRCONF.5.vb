@@ -769,7 +769,7 @@ Partial Public Class Frm_FSPRCONF
         ' SetIntegratedVal returns iWiring together with the cumulative-energy columns. iWiring
         ' indexes every column table, so it must lie in 0 to 10.
         iHeadCnt = WiringHeadCount()
-        SetIntegratedVal(iColWP, iColWP2, iColWQ, iColWQLead, iColWQ2, iColWQ2, iColWS, iColWS2, iWiring)
+        SetIntegratedVal(iColWP, iColWP2, iColWQ, iColWQLead, iColWQ2, iColWQLead2, iColWS, iColWS2, iWiring)
 
         ' Header times use an underscore between date and time; replacing it gives text CDate can
         ' read. sHeaderStop falls back to the file's last timestamp.
@@ -796,9 +796,9 @@ Partial Public Class Frm_FSPRCONF
 
         iEndYM = CInt(Dtp_PrtOutDate_End.Value.ToString("yyyyMM"))
         iStaYM = CInt(Dtp_PrtOutDate_Sta.Value.ToString("yyyyMM"))
-        ' Month count from yyyyMM integers. Within one year it is the last month minus the first
-        ' plus 1, so months 1 to 3 give 3.
-        iMonthSpan = CInt(Dtp_PrtOutDate_End.Value.ToString("yyyyMM")) - CInt(Dtp_PrtOutDate_Sta.Value.ToString("yyyyMM")) + 1
+        ' Month count from yyyyMM integers, counted across years: months 1 to 3 give 3, and
+        ' December to January of the next year gives 2.
+        iMonthSpan = (iEndYM \ 100 - iStaYM \ 100) * 12 + (iEndYM Mod 100 - iStaYM Mod 100) + 1
 
         ' 夜間時間帯
         sNightSta = Dtp_NightTime_Sta.Value.ToString("HH:mm") & ":00"
@@ -1913,6 +1913,7 @@ Partial Public Class Frm_FSPRCONF
             Loop
 
         Catch ex As Exception
+            srFile.Close()
             Throw ex
         End Try
 
@@ -2018,12 +2019,16 @@ Partial Public Class Frm_FSPRCONF
             dWQ_N = dWQ_NightTmp
             dWS_N = dWS_NightTmp
         Else
+            dWP_D = dWP_Day
+            dWQ_D = dWQ_Day
+            dWS_D = dWS_Day
             dWP_N = 0
             dWQ_N = 0
             dWS_N = 0
         End If
 
-        ' Needs at least one row in range. With none, sDateBfr is still empty and CDate raises.
+        ' Skipped when no row in range was read, since sDateBfr is then still empty.
+        If sDateBfr <> "" Then
         Select Case CDate(sDateBfr).DayOfWeek
             Case DayOfWeek.Sunday
                 dWP_D_Sun += dWP_D
@@ -2082,6 +2087,7 @@ Partial Public Class Frm_FSPRCONF
                 dWS_N_Sat += dWS_N
                 bSat = True
         End Select
+        End If
 
         ' Weekendチェック(平日・週末判定)用
         iWeekEndSta = CInt(SelectedComboKey(Cmb_WeekEnd_Sta))
@@ -2090,7 +2096,7 @@ Partial Public Class Frm_FSPRCONF
         For iDay = 1 To 7
             Select Case iDay
                 Case 1      ' 月曜日
-                    If iDay >= iWeekEndSta And iDay <= iWeekEndEnd Then
+                    If (iDay >= iWeekEndSta And iDay <= iWeekEndEnd) Or (iWeekEndSta > iWeekEndEnd And (iDay >= iWeekEndSta Or iDay <= iWeekEndEnd)) Then
                         dWP_WeekendAvg += dWP_D_Mon + dWP_N_Mon
                         dWQ_WeekendAvg += dWQ_D_Mon + dWQ_N_Mon
                         dWS_WeekendAvg += dWS_D_Mon + dWS_N_Mon
@@ -2112,7 +2118,7 @@ Partial Public Class Frm_FSPRCONF
                         End If
                     End If
                 Case 2      ' 火曜日
-                    If iDay >= iWeekEndSta And iDay <= iWeekEndEnd Then
+                    If (iDay >= iWeekEndSta And iDay <= iWeekEndEnd) Or (iWeekEndSta > iWeekEndEnd And (iDay >= iWeekEndSta Or iDay <= iWeekEndEnd)) Then
                         dWP_WeekendAvg += dWP_D_Tue + dWP_N_Tue
                         dWQ_WeekendAvg += dWQ_D_Tue + dWQ_N_Tue
                         dWS_WeekendAvg += dWS_D_Tue + dWS_N_Tue
@@ -2132,7 +2138,7 @@ Partial Public Class Frm_FSPRCONF
                         End If
                     End If
                 Case 3      ' 水曜日
-                    If iDay >= iWeekEndSta And iDay <= iWeekEndEnd Then
+                    If (iDay >= iWeekEndSta And iDay <= iWeekEndEnd) Or (iWeekEndSta > iWeekEndEnd And (iDay >= iWeekEndSta Or iDay <= iWeekEndEnd)) Then
                         dWP_WeekendAvg += dWP_D_Wed + dWP_N_Wed
                         dWQ_WeekendAvg += dWQ_D_Wed + dWQ_N_Wed
                         dWS_WeekendAvg += dWS_D_Wed + dWS_N_Wed
@@ -2152,7 +2158,7 @@ Partial Public Class Frm_FSPRCONF
                         End If
                     End If
                 Case 4      ' 木曜日
-                    If iDay >= iWeekEndSta And iDay <= iWeekEndEnd Then
+                    If (iDay >= iWeekEndSta And iDay <= iWeekEndEnd) Or (iWeekEndSta > iWeekEndEnd And (iDay >= iWeekEndSta Or iDay <= iWeekEndEnd)) Then
                         dWP_WeekendAvg += dWP_D_Thu + dWP_N_Thu
                         dWQ_WeekendAvg += dWQ_D_Thu + dWQ_N_Thu
                         dWS_WeekendAvg += dWS_D_Thu + dWS_N_Thu
@@ -2172,7 +2178,7 @@ Partial Public Class Frm_FSPRCONF
                         End If
                     End If
                 Case 5      ' 金曜日
-                    If iDay >= iWeekEndSta And iDay <= iWeekEndEnd Then
+                    If (iDay >= iWeekEndSta And iDay <= iWeekEndEnd) Or (iWeekEndSta > iWeekEndEnd And (iDay >= iWeekEndSta Or iDay <= iWeekEndEnd)) Then
                         dWP_WeekendAvg += dWP_D_Fri + dWP_N_Fri
                         dWQ_WeekendAvg += dWQ_D_Fri + dWQ_N_Fri
                         dWS_WeekendAvg += dWS_D_Fri + dWS_N_Fri
@@ -2192,7 +2198,7 @@ Partial Public Class Frm_FSPRCONF
                         End If
                     End If
                 Case 6      ' 土曜日
-                    If iDay >= iWeekEndSta And iDay <= iWeekEndEnd Then
+                    If (iDay >= iWeekEndSta And iDay <= iWeekEndEnd) Or (iWeekEndSta > iWeekEndEnd And (iDay >= iWeekEndSta Or iDay <= iWeekEndEnd)) Then
                         dWP_WeekendAvg += dWP_D_Sat + dWP_N_Sat
                         dWQ_WeekendAvg += dWQ_D_Sat + dWQ_N_Sat
                         dWS_WeekendAvg += dWS_D_Sat + dWS_N_Sat
@@ -2212,7 +2218,7 @@ Partial Public Class Frm_FSPRCONF
                         End If
                     End If
                 Case 7      ' 日曜日
-                    If iDay >= iWeekEndSta And iDay <= iWeekEndEnd Then
+                    If (iDay >= iWeekEndSta And iDay <= iWeekEndEnd) Or (iWeekEndSta > iWeekEndEnd And (iDay >= iWeekEndSta Or iDay <= iWeekEndEnd)) Then
                         dWP_WeekendAvg += dWP_D_Sun + dWP_N_Sun
                         dWQ_WeekendAvg += dWQ_D_Sun + dWQ_N_Sun
                         dWS_WeekendAvg += dWS_D_Sun + dWS_N_Sun
