@@ -610,7 +610,7 @@ DispCustomerData5:
                                 y_top = y_top + ht_item_head
 
                                 Call Fnc_Out_Item(e, Prv_LstPrt_Current_Row.ToString, fnt_Print, strFormat, True, False, x_left, y_top, pos_item, ht_item_head)
-                                Call Fnc_Out_Item(e, read_data(0) & " " & read_data(1), fnt_Print, strFormat, True, False, x_left + pos_item, y_top, pos_item_head, ht_item_head)
+                                Call Fnc_Out_Item(e, "", fnt_Print, strFormat, True, False, x_left + pos_item, y_top, pos_item_head, ht_item_head)
 
                                 tmp_PageCnt = ""
                                 If IsDate(read_data(0)) Then
@@ -712,6 +712,8 @@ DispCustomerData5:
             Loop
         Catch ex As Exception
             Throw ex
+        Finally
+            strmRd.Close()
         End Try
 
         ' At this point the whole row range has been read and the page ended short of 60 rows. A
@@ -736,16 +738,14 @@ DispCustomerData5:
         iv_sta = Prv_LstPrt_Pac_Sta * 10000 + Prv_LstPrt_Col_Sta
         iv_end = Prv_LstPrt_Pac_End * 10000 + Prv_LstPrt_Col_End
         iv_cur = Prv_LstPrt_Current_Pac * 10000 + Prv_LstPrt_Current_Col
-        ' Once past the last pack and column, Row_Sta is set to Row_End so that HasMorePages below
+        ' Once past the last pack and column, Row_Sta is set past Row_End so that HasMorePages below
         ' turns False.
         If iv_cur > iv_end Then
-            Prv_LstPrt_Row_Sta = Prv_LstPrt_Row_End
+            Prv_LstPrt_Row_Sta = Prv_LstPrt_Row_End + 1
         End If
 
         ' The next page reads the file again from its first line, so the row count restarts at 0.
         Prv_LstPrt_Current_Row = 0
-
-        strmRd.Close()
 
         y_top = y_top + ht_item_head * 1.2
         strFormat.Alignment = StringAlignment.Near
@@ -778,12 +778,18 @@ DispCustomerData5:
         Fnc_Out_Item(e, tmp_PageCnt, fnt_Header, strFormat, False, False, x_left + col_wt + str_axis, y_top, col_wt, ht_head_foot)
         Fnc_Out_Image(e, Str_HeadFootPos(5), x_left + col_wt + str_axis, y_top, col_wt, ht_head_foot)
 
-        ' Printing continues while Row_Sta still lies before Row_End.
-        If Prv_LstPrt_Row_Sta < Prv_LstPrt_Row_End Then
+        ' Printing continues while Row_Sta does not lie past Row_End.
+        If Prv_LstPrt_Row_Sta <= Prv_LstPrt_Row_End Then
             e.HasMorePages = True
         Else
             e.HasMorePages = False
         End If
+
+        fnt_Print.Dispose()
+        fnt_Head.Dispose()
+        fnt_Header.Dispose()
+        strFormat.Dispose()
+        strFormat_R.Dispose()
     End Sub
 
 #End Region

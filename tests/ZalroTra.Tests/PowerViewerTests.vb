@@ -407,21 +407,24 @@ Public Class PowerViewerTests
 
     <Fact>
     Public Sub ListOfTheChosenItemsIsWrittenToPdfAndPrinted()
-        Dim records As List(Of String()) = Nothing
-        Dim frm = Open(TimeSpan.FromMinutes(30), records)
-        ' Four items chosen for display (as the graph display editor leaves them): the list fits one page.
-        Dim shown = {"AVG_V1[V]", "MAX_V1[V]", "MIN_V1[V]", "AVG_V2[V]", "SCATE_V", "CATE_MOMENT"}
-        Dim wiring = CType(frm.MdiParent, Mdi_FSVWMAIN).ViewWiringIni
-        For Each key In wiring.GetDictionary("3P4W").Keys.ToArray
-            wiring.SetValue("3P4W", key, shown.Contains(key).ToString)
+        ' Four items chosen for display (as the graph display editor leaves them): 30 records fit one page, a 61st starts a second.
+        For Each length In {30, 61}
+            Dim records As List(Of String()) = Nothing
+            Dim frm = Open(TimeSpan.FromMinutes(length), records)
+            Dim shown = {"AVG_V1[V]", "MAX_V1[V]", "MIN_V1[V]", "AVG_V2[V]", "SCATE_V", "CATE_MOMENT"}
+            Dim wiring = CType(frm.MdiParent, Mdi_FSVWMAIN).ViewWiringIni
+            For Each key In wiring.GetDictionary("3P4W").Keys.ToArray
+                wiring.SetValue("3P4W", key, shown.Contains(key).ToString)
+            Next
+            Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
+            Dim jobs = PrinterJobs()
+            Dim pages = PreviewToPdfAndPrinter(frm, "Btn_PrtLst", "PrDoc_List", pdf)
+            Dim expected = If(length > 60, 2, 1)
+            Assert.Equal(expected, pages(0))
+            Assert.Equal({expected, 842}, PdfPages(pdf))
+            Assert.Equal(expected, pages(1))
+            Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
         Next
-        Dim pdf = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".pdf")
-        Dim jobs = PrinterJobs()
-        Dim pages = PreviewToPdfAndPrinter(frm, "Btn_PrtLst", "PrDoc_List", pdf)
-        Assert.Equal(1, pages(0))
-        Assert.Equal({1, 842}, PdfPages(pdf))
-        Assert.Equal(1, pages(1))
-        Assert.True(ProgramRun.Pump(Function() PrinterJobs() > jobs, 10))
     End Sub
 
     <Fact>
