@@ -160,13 +160,6 @@ Partial Public Class Frm_FSPRCONF
         ' carries on. A missing ini value or dictionary key leaves that control or array as it was
         ' instead of stopping the form from opening.
         On Error Resume Next
-        '-- 出力データ項目名称取得 --'
-        Dim ColNames() As String = Com6315.GetGraphDataNames(Prv_DataFile.FileName)
-        ' When the file yields no column names, the built-in graph data names are used so the
-        ' table still gets columns.
-        If ColNames Is Nothing OrElse ColNames.Length = 0 Then
-            ColNames = Com6315.GraphDataName
-        End If
 
         '---------------------------------'
         '-- プログレスバーのニュー処理 --'
@@ -178,6 +171,14 @@ Partial Public Class Frm_FSPRCONF
 
         '-- データファイル読込み --'
         Prv_DataFile.FileName = Prv_DataFileName
+
+        '-- 出力データ項目名称取得 --'
+        Dim ColNames() As String = Com6315.GetGraphDataNames(Prv_DataFile.FileName)
+        ' When the file yields no column names, the built-in graph data names are used so the
+        ' table still gets columns.
+        If ColNames Is Nothing OrElse ColNames.Length = 0 Then
+            ColNames = Com6315.GraphDataName
+        End If
 
         '-- データファイル設定 --'
         Prv_GraphData = New DataTable("GRAPH_DATA")
