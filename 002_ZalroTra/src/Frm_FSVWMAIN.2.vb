@@ -82,7 +82,7 @@ Partial Public Class Frm_FSVWMAIN
             TmpMoveValue = Hsc_FileDataRecSta.Minimum - TmpNewRecSta
             TmpNewRecSta = TmpNewRecSta + TmpMoveValue
             TmpNewCursor = TmpNewCursor - TmpMoveValue
-        ElseIf TmpNewRecEnd > Ary_DataFile(0).FileRec Then
+        ElseIf TmpNewRecEnd >= Ary_DataFile(0).FileRec Then
             'èIò^ÅÀÉJÅ[É\ÉãÇÃà íu
             TmpMoveValue = (Ary_DataFile(0).FileRec - TmpNewRecEnd - 1)
             TmpNewRecSta = TmpNewRecSta + TmpMoveValue
@@ -162,7 +162,7 @@ Partial Public Class Frm_FSVWMAIN
     End Sub
 
     Private Sub Tsb_PrintList_Click(sender As System.Object, e As System.EventArgs) Handles Tsb_PrintList.Click
-        Dim tmpDataList As New Frm_FSDLMSUM
+        Using tmpDataList As New Frm_FSDLMSUM
         With Prv_FSPRCONF
             If Tab_DataList.SelectedTab Is Tbp_DataList1 Then
                 Prv_FSPRCONF.DataFileName = Ary_DataFile(0).FileName
@@ -224,6 +224,7 @@ Partial Public Class Frm_FSVWMAIN
             End If
 
         End With
+        End Using
     End Sub
     Private Sub Usc_GraphMain_Resize(sender As System.Object, e As System.EventArgs) Handles Usc_GraphMain.Resize
 
@@ -324,7 +325,11 @@ Partial Public Class Frm_FSVWMAIN
                             ' file found anywhere under the first file's folder decides the
                             ' partner.
                             strFilePathSub = Directory.GetFiles(Ary_DataFile(0).FolderName, My.Resources.ExtIniName, SearchOption.AllDirectories)
-                            TmpArySub = Frm_FSDMMAIN.Partner(strFilePathSub(0), Ary_DataFile(0).FolderName)
+                            If strFilePathSub.Length > 0 Then
+                                TmpArySub = Frm_FSDMMAIN.Partner(strFilePathSub(0), Ary_DataFile(0).FolderName)
+                            Else
+                                TmpArySub = New Frm_FSDMMAIN.Struct_MeasureData() {}
+                            End If
                             For i = 0 To CInt(TmpArySub.Length - 1)
                                 Dim tmpFolderNameEx As String
                                 Dim tmpDataFile As String
@@ -360,7 +365,7 @@ Partial Public Class Frm_FSVWMAIN
                     End If
 
                     Hsc_FileDataRecSta.Minimum = 0
-                    Hsc_FileDataRecSta.Maximum = Math.Max(0, Ary_DataFile(0).FileRec - PageDataRecNum)
+                    Hsc_FileDataRecSta.Maximum = Math.Max(0, Ary_DataFile(0).FileRec - Hsc_PageDataRecNum.Value)
                     Hsc_FileDataRecSta.Value = 0
                     ' The whole file fits on one page. For example, 60 records against a
                     ' 100-record page give maximum 0, so the page shrinks to 60.
