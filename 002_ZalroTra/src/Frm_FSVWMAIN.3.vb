@@ -332,6 +332,7 @@ Partial Public Class Frm_FSVWMAIN
         SoftImage = New Bitmap(Usc_GraphMain.Pnl_Head.Width, Usc_GraphMain.Pnl_Head.Height)
         Usc_GraphMain.Pnl_Head.DrawToBitmap(SoftImage, New Rectangle(0, 0, SoftImage.Width, SoftImage.Height))
         GraphicsObj.DrawImage(SoftImage, CInt(0), CInt(InitPos), SoftImage.Width, SoftImage.Height)
+        SoftImage.Dispose()
         InitPos = InitPos + Usc_GraphMain.Pnl_Head.Height
 
         'カーソル押下ボタンの表示制御
@@ -353,6 +354,7 @@ Partial Public Class Frm_FSVWMAIN
             DtlImage = New Bitmap(CellCtl.Width(), CellCtl.Height())
             CellCtl.DrawToBitmap(DtlImage, New Rectangle(0, 0, DtlImage.Width, DtlImage.Height))
             GraphicsObj.DrawImage(DtlImage, CInt(0), CInt(InitPos), DtlImage.Width, DtlImage.Height)
+            DtlImage.Dispose()
 
             InitPos = InitPos + CellCtl.Height()
             CellCtl.VisibleButtons = True
@@ -394,6 +396,8 @@ Partial Public Class Frm_FSVWMAIN
             If Not Frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Existence = True
             End If
+            Frm.Dispose()
+            Usc.Dispose()
         End If
 
         If Existence = False Then
@@ -573,6 +577,8 @@ Partial Public Class Frm_FSVWMAIN
                     ' parent through Pub_StopSync.
                     CType(MdiParent, Mdi_FSVWMAIN).Pub_StopSync = Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
+                    FrmItag.Dispose()
+                    FrmSync.Dispose()
                     Exit Sub
                 End If
 
@@ -581,11 +587,14 @@ Partial Public Class Frm_FSVWMAIN
             Else
                 CType(MdiParent, Mdi_FSVWMAIN).Pub_StopSync = Windows.Forms.DialogResult.Cancel
                 e.Cancel = True
+                FrmItag.Dispose()
+                FrmSync.Dispose()
                 Exit Sub
             End If
 
             _DataFileNamePart = ""
         End If
+        FrmItag.Dispose()
 
         Select Case RunMode
             Case 1, 2
@@ -600,12 +609,14 @@ Partial Public Class Frm_FSVWMAIN
                     Case Else
                         CType(MdiParent, Mdi_FSVWMAIN).Pub_StopSync = FrmSync.DialogResult
                         e.Cancel = True
+                        FrmSync.Dispose()
                         Exit Sub
                 End Select
             Case Else
                 ' Playback reports None.
                 CType(MdiParent, Mdi_FSVWMAIN).Pub_StopSync = Windows.Forms.DialogResult.None
         End Select
+        FrmSync.Dispose()
 
         ' Both timers stop once the dialogs pass, even when the close is then cancelled below.
         Tim_Sync.Stop()
