@@ -215,10 +215,10 @@ Partial Public Class Frm_FSVWMAIN
                         If Prv_NoDataTable.ContainsKey(index) Then Prv_NoDataTable.Remove(index)
                         Prv_NoDataTable.Add(index, Str_NoDataLine)
 
-                        ' Index 0 fills list 1; every other index fills list 2.
+                        ' Index 0 fills list 1 and index 1 fills list 2; later indexes fill no list.
                         If index = 0 Then
                             Usc_DataList1.InitializeDataList(maindata)
-                        Else
+                        ElseIf index = 1 Then
                             Usc_DataList2.InitializeDataList(maindata)
                         End If
 
