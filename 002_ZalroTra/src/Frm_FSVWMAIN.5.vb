@@ -113,42 +113,43 @@ Partial Public Class Frm_FSVWMAIN
                 str_DateTime = Mid(TmpDataString, 1, 10) & " " & Mid(TmpDataString, 12, 8)
                 ' A record whose date and time equal the cached ones is dropped. At most one
                 ' record per second reaches the data file and the log files.
-                If str_DateTime <> Ary_DataFile(Loop_Max).CacheDateTime Then
+                Dim IsNewRecord As Boolean = (str_DateTime <> Ary_DataFile(Loop_Max).CacheDateTime)
+                If IsNewRecord Then
                     Ary_DataFile(Loop_Max).CacheDateTime = str_DateTime
                     Ary_DataFile(Loop_Max).CacheElapsedTime = Mid(TmpDataString, 21, 11)
                     ' Only the first two meters feed the in-memory data files shown in the two
                     ' list tabs.
                     If Loop_Max <= 1 Then Ary_DataFile(Loop_Max).AddRecord(TmpDataString)
-                    If Prv_Flg_Write = True Then
-                        ' The record counter is shared by all meters, so every meter opens its
-                        ' next file in the same cycle, named with a six-digit sequence such as
-                        ' _000003.
-                        If Prv_Int_RealRecNo = 0 Then
-                            Prv_Ary_RealStream(Loop_Max) = New IO.StreamWriter(Prv_Ary_RealFileName(Loop_Max) & "_" & Prv_Int_RealSeqNo.ToString("D6") & "." & My.Resources.ConstMeasureExt, False, System.Text.Encoding.GetEncoding("SHIFT-JIS"))
-                            Dim TmpHead() As String = Strings.Split(Prv_Ary_RealHead(Loop_Max), vbCrLf)
-                            For Each fff In TmpHead
-                                ' From the stored header, only the third comma field of each
-                                ' INP-DATA line (quotes removed) and the column title line are
-                                ' written. A line with fewer than three fields throws, which stops
-                                ' writing.
-                                If fff.StartsWith("INP-DATA") Then
-                                    Dim ffl() As String = fff.Replace("'", "").Split(CChar(","))
-                                    Prv_Ary_RealStream(Loop_Max).Write(ffl(2) & vbCrLf)
-                                ElseIf fff.StartsWith("DATE,TIME,ELAPSED TIME") Then
-                                    Prv_Ary_RealStream(Loop_Max).Write(fff & vbCrLf)
-                                End If
-                            Next
-                        End If
-                        Prv_Ary_RealStream(Loop_Max).Write(TmpDataString)
-                        If Prv_Int_CutRecNo = 0 Then
-                            Prv_Ary_CutStream(Loop_Max) = New IO.StreamWriter(Prv_Ary_CutFolderName(Loop_Max) & Path.DirectorySeparatorChar & Prv_Int_CutRotationNo.ToString & ".cut", False, System.Text.Encoding.GetEncoding("SHIFT-JIS"))
-                        End If
-                        Prv_Ary_CutStream(Loop_Max).Write(TmpDataString)
-                        ' Records are buffered in memory only during the first rotation, so the
-                        ' full-scale view has data before any cut file is complete.
-                        If Prv_Int_CutRotationLen <= 1 And Prv_Int_CutRotationNo = 1 Then
-                            Prv_Ary_CutBuff(Loop_Max) &= TmpDataString
-                        End If
+                End If
+                If Prv_Flg_Write = True Then
+                    ' The record counter is shared by all meters, so every meter opens its
+                    ' next file in the same cycle, named with a six-digit sequence such as
+                    ' _000003.
+                    If Prv_Int_RealRecNo = 0 Then
+                        Prv_Ary_RealStream(Loop_Max) = New IO.StreamWriter(Prv_Ary_RealFileName(Loop_Max) & "_" & Prv_Int_RealSeqNo.ToString("D6") & "." & My.Resources.ConstMeasureExt, False, System.Text.Encoding.GetEncoding("SHIFT-JIS"))
+                        Dim TmpHead() As String = Strings.Split(Prv_Ary_RealHead(Loop_Max), vbCrLf)
+                        For Each fff In TmpHead
+                            ' From the stored header, only the third comma field of each
+                            ' INP-DATA line (quotes removed) and the column title line are
+                            ' written. A line with fewer than three fields throws, which stops
+                            ' writing.
+                            If fff.StartsWith("INP-DATA") Then
+                                Dim ffl() As String = fff.Replace("'", "").Split(CChar(","))
+                                Prv_Ary_RealStream(Loop_Max).Write(ffl(2) & vbCrLf)
+                            ElseIf fff.StartsWith("DATE,TIME,ELAPSED TIME") Then
+                                Prv_Ary_RealStream(Loop_Max).Write(fff & vbCrLf)
+                            End If
+                        Next
+                    End If
+                    If IsNewRecord Then Prv_Ary_RealStream(Loop_Max).Write(TmpDataString)
+                    If Prv_Int_CutRecNo = 0 Then
+                        Prv_Ary_CutStream(Loop_Max) = New IO.StreamWriter(Prv_Ary_CutFolderName(Loop_Max) & Path.DirectorySeparatorChar & Prv_Int_CutRotationNo.ToString & ".cut", False, System.Text.Encoding.GetEncoding("SHIFT-JIS"))
+                    End If
+                    If IsNewRecord Then Prv_Ary_CutStream(Loop_Max).Write(TmpDataString)
+                    ' Records are buffered in memory only during the first rotation, so the
+                    ' full-scale view has data before any cut file is complete.
+                    If IsNewRecord AndAlso Prv_Int_CutRotationLen <= 1 And Prv_Int_CutRotationNo = 1 Then
+                        Prv_Ary_CutBuff(Loop_Max) &= TmpDataString
                     End If
                 End If
             Next
@@ -232,14 +233,20 @@ Partial Public Class Frm_FSVWMAIN
                 If Prv_Ary_RealStream(Loop_Max) IsNot Nothing Then
                     ' Truncation is skipped while the record count is 0. The saved size can then
                     ' be 0, and cutting to it would also erase the header just written.
-                    If Prv_Int_RealRecNo > 0 Then Prv_Ary_RealStream(Loop_Max).BaseStream.SetLength(Prv_Ary_RealSecureSize(Loop_Max))
+                    If Prv_Int_RealRecNo > 0 Then
+                        Prv_Ary_RealStream(Loop_Max).Flush()
+                        Prv_Ary_RealStream(Loop_Max).BaseStream.SetLength(Prv_Ary_RealSecureSize(Loop_Max))
+                    End If
                     Prv_Ary_RealStream(Loop_Max).Close()
                     Prv_Ary_RealStream(Loop_Max) = Nothing
                 End If
             Next
             For Loop_Max = 0 To Prv_Ary_CutStream.Length - 1
                 If Prv_Ary_CutStream(Loop_Max) IsNot Nothing Then
-                    If Prv_Int_CutRecNo > 0 Then Prv_Ary_CutStream(Loop_Max).BaseStream.SetLength(Prv_Ary_CutSecureSize(Loop_Max))
+                    If Prv_Int_CutRecNo > 0 Then
+                        Prv_Ary_CutStream(Loop_Max).Flush()
+                        Prv_Ary_CutStream(Loop_Max).BaseStream.SetLength(Prv_Ary_CutSecureSize(Loop_Max))
+                    End If
                     Prv_Ary_CutStream(Loop_Max).Close()
                     Prv_Ary_CutStream(Loop_Max) = Nothing
                 End If
@@ -294,6 +301,7 @@ Partial Public Class Frm_FSVWMAIN
         Dim Result_Cancel As Boolean = False
         ' The parent stays disabled until packing for all meters has finished.
         CType(Me.MdiParent, Mdi_FSVWMAIN).Enabled = False
+        Try
         Dim SystemPath As New System.Text.StringBuilder(Env.PathApplication)
         Dim FileHead_File As Byte()
         Dim Loop_Max As Integer
@@ -414,7 +422,9 @@ Partial Public Class Frm_FSVWMAIN
             NewFrm_FSFSMAIN.RefreshDisplay()
         End If
         NewFrm_FSFSMAIN = Nothing
-        CType(Me.MdiParent, Mdi_FSVWMAIN).Enabled = True
+        Finally
+            CType(Me.MdiParent, Mdi_FSVWMAIN).Enabled = True
+        End Try
         If Result_Status = False Then
             '処理失敗
             If Result_Cancel Then
