@@ -113,6 +113,10 @@ Public Class Frm_FSWIRIMG
         Me.Close()
     End Sub
 
+    Private Sub Frm_FSWIRIMG_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        Prv_FSWIMFSV.Dispose()
+    End Sub
+
     '-----------------------------------------------------------------------------------------------------------------------------
     '1.2.2 OKボタンクリック
     '処理概要：
@@ -222,6 +226,7 @@ Public Class Frm_FSWIRIMG
     '-----------------------------------------------------------------------------------------------------------------------------
     Private Sub Fnc_FullSizeView(ByVal Arg_WiringName As String, ByVal Arg_DisplayImage As Object)
 
+        If Prv_FSWIMFSV.IsDisposed Then Prv_FSWIMFSV = New Frm_FSWIMFSV
         'タイトル・表示イメージ設定
         Prv_FSWIMFSV.DisplayTitle = Arg_WiringName
         ' One viewer instance is reused for every click. A form shown with ShowDialog is only
