@@ -62,7 +62,7 @@ Namespace My
             TargetFolders = Directory.GetDirectories(WorkPath, "*", System.IO.SearchOption.TopDirectoryOnly)
             For Each TargetFolder In TargetFolders
                 ' For a folder "ABC" the info file is "INIABC" followed by ExtName.
-                InfoPath = "INI" & Path.GetFileNameWithoutExtension(TargetFolder) & My.Resources.ExtName
+                InfoPath = "INI" & Path.GetFileName(TargetFolder) & My.Resources.ExtName
                 InfoPath = TargetFolder & Path.DirectorySeparatorChar & InfoPath
                 DestFile = Fnc_GetImportPath(InfoPath)
                 ' Nothing means the info file is missing, has no serial line, or could not be
@@ -77,9 +77,13 @@ Namespace My
                 If Not Fnc_IsInsideFolder(WorkPath, DestFile) Then
                     Continue For
                 End If
+                ' A destination that resolves to the source folder itself is skipped as well.
+                If String.Equals(Path.GetFullPath(DestFile).TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar), Path.GetFullPath(TargetFolder).TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar), StringComparison.OrdinalIgnoreCase) Then
+                    Continue For
+                End If
 
                 If My.Computer.FileSystem.DirectoryExists(DestFile) Then
-                    Select Case MessageBox.Show("[" & Path.GetFileNameWithoutExtension(TargetFolder) & "]" & My.Resources.UpdateConfirm, My.Resources.AppName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
+                    Select Case MessageBox.Show("[" & Path.GetFileName(TargetFolder) & "]" & My.Resources.UpdateConfirm, My.Resources.AppName, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Information)
                         Case Windows.Forms.DialogResult.No
                             ' No stops processing all remaining folders, not just this one; Cancel
                             ' leaves the whole startup handler.
