@@ -741,7 +741,9 @@ Public Class Usc_DataList
         LinBuf = ""
 
         ' 選択範囲を取得
-        With Me.Spr_DataListSheet.GetSelection(0)
+        Dim selRange As FarPoint.Win.Spread.Model.CellRange = Me.Spr_DataListSheet.GetSelection(0)
+        If selRange Is Nothing Then selRange = New FarPoint.Win.Spread.Model.CellRange(-1, -1, -1, -1)
+        With selRange
             ' 行範囲
             If .Row = -1 Then
                 selRow1 = 0
