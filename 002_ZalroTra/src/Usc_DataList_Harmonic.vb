@@ -146,7 +146,7 @@ Partial Public Class Usc_DataList_Harmonic
         'SpreadをSuspend
         Spr_DataList.SuspendLayout()
         Dim L_Int_Cnt As Integer = Env.GetKeyValueArray("GraphCodeInfoHarmonic", L_AryStr_GraphCodeInfoArray)
-        For L_Int_ColumnIndex = 0 To Me.Spr_DataListSheet.ColumnCount - 2
+        For L_Int_ColumnIndex = 0 To Me.Spr_DataListSheet.ColumnCount - 1
             ReDim Preserve L_TeamList(L_Int_ColumnIndex)
             ' Tag is set by InitializeDataList, which must run first or Tag is Nothing here.
             L_TeamList(L_Int_ColumnIndex) = Me.Spr_DataListSheet.Columns(L_Int_ColumnIndex).Tag.ToString
