@@ -215,10 +215,11 @@ Public Class Usc_EventGraph
 
             'グラフデータ数に変更がある場合は、軸の範囲も変更する
             '01.07.05 修正 以下行を修正------------------
-            If Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count <> Prv_GraphDataCount Then
-                ' The axis range is only recomputed when the row count changes. Prv_GraphDataCount
+            If Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count <> Prv_GraphDataCount OrElse _
+                    Cht_GraphHead.ChartAreas(0).AxisX.Maximum <> Math.Max(Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count, Prv_DisplayGraphDataNum) Then
+                ' The axis range is recomputed when the row count or the slot count changes. Prv_GraphDataCount
                 ' starts at -1, so the first call always sets it. A change to DisplayGraphDataNum
-                ' alone leaves the range as it was.
+                ' alone also updates the range.
                 Prv_GraphDataCount = Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count     '01.07.05 追加 
                 With Cht_GraphHead.ChartAreas(0)
                     .AxisX.Minimum = 1
