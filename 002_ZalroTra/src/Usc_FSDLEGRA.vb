@@ -204,6 +204,7 @@ Public Class Usc_FSDLEGRA
 
             For i = 0 To rtnCnt - 1
 
+                If i >= rtnCnt Then Exit For
                 ItemParam = ItemParams(i).Split(",")
                 ' The last navigation entry is never checked against the wiring file.
                 If i < rtnCnt - 1 Then
@@ -232,7 +233,8 @@ Public Class Usc_FSDLEGRA
                         ReDim ItemParams(strTempResult.GetUpperBound(0))
                         ItemParams = strTempResult
                         i = i - 1
-                        Exit For
+                        rtnCnt = rtnCnt - 1
+                        Continue For
                     End If
                 End If
 
