@@ -216,10 +216,10 @@ Public Class Usc_Graph
                 End If
             Next
 
-            ' Axis limits are recomputed only when the row count changes, so a change to
-            ' DisplayGraphDataNum alone waits for the next row count change. The -1 start value
-            ' forces setup on the first call.
-            If Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count <> Prv_GraphDataCount Then
+            ' Axis limits are recomputed when the row count or the resulting axis maximum changes.
+            ' The -1 start value forces setup on the first call.
+            If Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count <> Prv_GraphDataCount OrElse _
+               Cht_GraphHead.ChartAreas(0).AxisX.Maximum <> Math.Max(Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count, Prv_DisplayGraphDataNum) Then
                 Prv_GraphDataCount = Ary_GraphData(0).Tables("GRAPH_DATA").Rows.Count
                 With Cht_GraphHead.ChartAreas(0)
                     .AxisX.Minimum = 1
