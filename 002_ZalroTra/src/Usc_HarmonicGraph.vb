@@ -220,7 +220,7 @@ Public Class Usc_HarmonicGraph
             End With
 
             'データ件数が変わった場合は軸のMax/Minを変更
-            If Ary_GraphData(0).Tables.Count <> Prv_GraphDataCount Then
+            If Ary_GraphData(0).Tables.Count > 0 AndAlso Ary_GraphData(0).Tables(0).Rows.Count <> Prv_GraphDataCount Then
                 Prv_GraphDataCount = Ary_GraphData(0).Tables(0).Rows.Count
                 With DirectCast(Cht_GraphHead.ChartAreas(0), DataVisualization.Charting.ChartArea)
                     .AxisX.Minimum = 1
