@@ -184,6 +184,7 @@ Public Class Usc_MachineData
         Str_DLFileName = Com6315.Env.Path.PcData & Path.DirectorySeparatorChar & Str_SerialNo & Path.DirectorySeparatorChar & FileName
         Frm_FSDMMAIN.RefreshPcMeasureData()
       Catch ex As Exception
+        MessageBox.Show(ex.Message, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
       End Try
 
@@ -332,6 +333,14 @@ Public Class Usc_MachineData
         Exit Try
       End If
     Catch ex As Exception
+      Try
+        'データ通信終了 
+        Obj_Meter.IF_CMD_DataConnectEnd()
+        '通信終了 
+        Obj_Meter.IF_CMD_CommunicateEnd()
+      Catch
+      End Try
+      MessageBox.Show(My.Resources.IfCmdError, My.Resources.AppName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
     End Try
     ' Outside the Try, so the progress bar is reset even after an exception.
