@@ -701,6 +701,7 @@ Partial Public Class Usc_Preset
             Obj_Meter.IF_CMD_CommunicateEnd()
 
         End If
+        mForm.Dispose()
 
     End Sub
 
