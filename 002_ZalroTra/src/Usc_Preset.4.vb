@@ -469,7 +469,7 @@ Partial Public Class Usc_Preset
 
         ' vn counts the integer digits of the scaled value. A value of 0 counts as one digit, so
         ' "0" is still printed before any decimals.
-        OrgVal = CType(val, UInt32)
+        OrgVal = CType(Math.Floor(val), UInt32)
         vn = 1
 
         If 0 < OrgVal Then
