@@ -128,16 +128,16 @@ Partial Public Class Frm_FSVWMAIN
                     If Prv_Int_RealRecNo = 0 Then
                         Prv_Ary_RealStream(Loop_Max) = New IO.StreamWriter(Prv_Ary_RealFileName(Loop_Max) & "_" & Prv_Int_RealSeqNo.ToString("D6") & "." & My.Resources.ConstMeasureExt, False, System.Text.Encoding.GetEncoding("SHIFT-JIS"))
                         Dim TmpHead() As String = Strings.Split(Prv_Ary_RealHead(Loop_Max), vbCrLf)
-                        For Each fff In TmpHead
+                        For Each TmpHeadLine In TmpHead
                             ' From the stored header, only the third comma field of each
                             ' INP-DATA line (quotes removed) and the column title line are
                             ' written. A line with fewer than three fields throws, which stops
                             ' writing.
-                            If fff.StartsWith("INP-DATA") Then
-                                Dim ffl() As String = fff.Replace("'", "").Split(CChar(","))
-                                Prv_Ary_RealStream(Loop_Max).Write(ffl(2) & vbCrLf)
-                            ElseIf fff.StartsWith("DATE,TIME,ELAPSED TIME") Then
-                                Prv_Ary_RealStream(Loop_Max).Write(fff & vbCrLf)
+                            If TmpHeadLine.StartsWith("INP-DATA") Then
+                                Dim TmpHeadFields() As String = TmpHeadLine.Replace("'", "").Split(CChar(","))
+                                Prv_Ary_RealStream(Loop_Max).Write(TmpHeadFields(2) & vbCrLf)
+                            ElseIf TmpHeadLine.StartsWith("DATE,TIME,ELAPSED TIME") Then
+                                Prv_Ary_RealStream(Loop_Max).Write(TmpHeadLine & vbCrLf)
                             End If
                         Next
                     End If
