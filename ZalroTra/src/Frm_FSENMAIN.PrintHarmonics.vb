@@ -54,7 +54,6 @@ Partial Public Class Frm_FSENMAIN
         Dim Sng_Width As Single
         Dim Sng_Height As Single
 
-        Dim Gr As Graphics
 
         Sng_Width = Sng_Margin_Right - Sng_Margin_Left        '印刷幅
         Sng_Height = Sng_Margin_Bottom - Sng_Margin_Top
@@ -107,9 +106,7 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
 
         'グラフ印刷
-        Gr = System.Drawing.Graphics.FromImage(Pic_PrintImg_Harm2.Image)
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        Gr.Dispose()
         ' The image is placed 20 points right of the left margin.
         e.Graphics.DrawImage(Pic_PrintImg_Harm2.Image, Sng_Margin_Left + 20, Sng_Top_Page)
         ' The space reserved is the grid's height plus 20, not the image height, so the image is
@@ -153,7 +150,6 @@ Partial Public Class Frm_FSENMAIN
         Dim Stf_Tmp As New System.Drawing.StringFormat
         Dim Sng_Width As Single
         Dim Sng_Height As Single
-        Dim Gr As Graphics
 
         Sng_Width = Sng_Margin_Right - Sng_Margin_Left        '印刷幅
         Sng_Height = Sng_Margin_Bottom - Sng_Margin_Top
@@ -177,10 +173,8 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + 20
 
         'グラフ印刷
-        Gr = System.Drawing.Graphics.FromImage(Pic_V2Image.Image)
         '画質設定
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        Gr.Dispose()
 
         e.Graphics.DrawImage(Pic_V2Image.Image, Sng_Margin_Left, Sng_Top_Page)
         ' Each graph is followed by a 20-point gap before the next one.
@@ -188,10 +182,8 @@ Partial Public Class Frm_FSENMAIN
 
 
         'グラフ印刷
-        Gr = System.Drawing.Graphics.FromImage(Pic_V3Image.Image)
         '画質設定
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        Gr.Dispose()
         e.Graphics.DrawImage(Pic_V3Image.Image, Sng_Margin_Left, Sng_Top_Page)
         ' The cursor stops at the bottom of the last graph with no trailing gap, so any spacing
         ' after it is up to the caller.
@@ -216,7 +208,6 @@ Partial Public Class Frm_FSENMAIN
         Dim Stf_Tmp As New System.Drawing.StringFormat
         Dim Sng_Width As Single
         Dim Sng_Height As Single
-        Dim Gr As Graphics
 
         Sng_Width = Sng_Margin_Right - Sng_Margin_Left        '印刷幅
         Sng_Height = Sng_Margin_Bottom - Sng_Margin_Top
@@ -242,29 +233,23 @@ Partial Public Class Frm_FSENMAIN
 
 
         'グラフ印刷
-        Gr = System.Drawing.Graphics.FromImage(Pic_V1Image.Image)
         '画質設定
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        Gr.Dispose()
 
         e.Graphics.DrawImage(Pic_V1Image.Image, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + Pic_V1Image.Height + 20
 
         'グラフ印刷
-        Gr = System.Drawing.Graphics.FromImage(Pic_V2Image.Image)
         '画質設定
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        Gr.Dispose()
 
         e.Graphics.DrawImage(Pic_V2Image.Image, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + Pic_V2Image.Height + 20
 
 
         'グラフ印刷
-        Gr = System.Drawing.Graphics.FromImage(Pic_V3Image.Image)
         '画質設定
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-        Gr.Dispose()
         e.Graphics.DrawImage(Pic_V3Image.Image, Sng_Margin_Left, Sng_Top_Page)
         ' As in Fnc_Print_2page, the cursor ends at the bottom of V3 with no gap after it.
         Sng_Top_Page = Sng_Top_Page + Pic_V3Image.Height
