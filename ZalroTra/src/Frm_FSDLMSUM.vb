@@ -12,8 +12,8 @@ Public Class Frm_FSDLMSUM
                      Lib "user32.dll" (ByVal hMenu As IntPtr, _
                                        ByVal nPosition As Integer, _
                                        ByVal wFlags As Integer) As Integer
-    Public Const SC_CLOSE As Long = &HF060&
-    Public Const MF_BYCOMMAND As Long = &H0&
+    Public Const SC_CLOSE As Integer = &HF060
+    Public Const MF_BYCOMMAND As Integer = &H0
 
     ''' <summary>
     ''' Read by the merge loop once per 100-row block. Cancel therefore takes effect only at the

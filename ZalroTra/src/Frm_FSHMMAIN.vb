@@ -34,9 +34,9 @@ Partial Public Class Frm_FSHMMAIN
     Private Prv_FSHMPRCONF As New Frm_FSHMPRCONF '高調波一覧の印刷設定
     Private Dic_CasFileInfo As New Dictionary(Of String, String()) '一時ファイル名 → {変換ファイル名, 列数, ヘッダ長, レコード長}
 
-    Private Const SC_CLOSE As Long = &HF060&
-    Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Long) As IntPtr
-    Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Long, ByVal wFlags As Long) As Long
+    Private Const SC_CLOSE As Integer = &HF060
+    Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Integer) As IntPtr
+    Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
 
     Friend WithEvents Tgl_A4_deg As System.Windows.Forms.CheckBox
     Friend WithEvents Tgl_A1_deg As System.Windows.Forms.CheckBox

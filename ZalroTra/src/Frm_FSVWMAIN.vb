@@ -10,9 +10,9 @@ Partial Public Class Frm_FSVWMAIN
     Private components As System.ComponentModel.IContainer
 
     'Win API
-    Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Long) As IntPtr
-    Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Long, ByVal wFlags As Long) As Long
-    Private Const SC_CLOSE As Long = &HF060&
+    Declare Function GetSystemMenu Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal bRevert As Integer) As IntPtr
+    Declare Function RemoveMenu Lib "user32.dll" (ByVal hMenu As IntPtr, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
+    Private Const SC_CLOSE As Integer = &HF060
 
     Public Sub New()
         InitializeComponent()
