@@ -431,6 +431,7 @@ Partial Public Class Usc_DataList_Harmonic
         With Spr_DataListSheet
             '選択エリア座標
             cellR = Spr_DataListSheet.GetSelection(0)
+            If cellR Is Nothing Then cellR = New FarPoint.Win.Spread.Model.CellRange(-1, -1, -1, -1)
             If cellR.Row = -1 Then
                 L_Int_StartRow = 0
                 L_Int_EndRow = Spr_DataListSheet.RowCount - 1
