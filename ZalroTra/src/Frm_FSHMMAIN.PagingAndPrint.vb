@@ -496,7 +496,7 @@ Partial Public Class Frm_FSHMMAIN
             '   ファイル表示開始位置設定
             Me.Hsc_FileDataRecSta.Minimum = 0                                                      '2016/03/26 A.T
             ' For example, FileRec 5000 and 100 per page allow starts 0..4900.
-            Me.Hsc_FileDataRecSta.Maximum = Math.Max(Me.Ary_DataFile(0).FileRec - Me.PageDataRecNum, 0)
+            Me.Hsc_FileDataRecSta.Maximum = Math.Max(Me.Ary_DataFile(0).FileRec - Me.Hsc_PageDataRecNum.Value, 0)
             Me.Hsc_FileDataRecSta.Value = 0
             '
             If Me.Hsc_FileDataRecSta.Maximum <= 0 Then
