@@ -170,12 +170,16 @@ Public Class EventViewerTests
                 Assert.Equal(kinds, legend(3))
                 Dim times = CType(ProgramRun.Field(graph, "Ary_GraphData"), DataSet())(0).Tables("GRAPH_DATA").Rows.Cast(Of DataRow).Select(Function(r) CDate(r(0) & " " & r(1))).ToList
                 Dim chart = CType(ProgramRun.Field(ProgramRun.Field(graph, "Usc_EventGraphCell3"), "Cht_Graph"), Chart)
+                ' A record's interval runs from the record before to its own time; the first record's starts one step before it, and the last record's ends one step after it.
+                Dim stepTime = times(1) - times(0)
+                Dim intervalStart = Function(i As Integer) If(i = 0, times(0) - stepTime, times(i - 1))
+                Dim intervalEnd = Function(i As Integer) If(i = times.Count - 1, times(i) + stepTime, times(i))
                 For k = 0 To 4
-                    ' A kind is marked at its level (5 down to 1) on each record whose interval, from the record before, holds one of its events.
+                    ' A kind is marked at its level (5 down to 1) on each record whose interval holds one of its events.
                     Dim kind = k, at = events.Where(Function(f) f(4 + 2 * kind) <> "0").Select(Function(f) CDate(f(0) & " " & f(1))).ToList
                     Dim points = chart.Series("S1_" & kinds(k)).Points
                     Dim shown = Enumerable.Range(0, points.Count).Where(Function(i) Not points(i).IsEmpty).ToList
-                    Assert.Equal(Enumerable.Range(1, times.Count - 1).Where(Function(i) at.Any(Function(t) times(i - 1) <= t AndAlso t < times(i))), shown)
+                    Assert.Equal(Enumerable.Range(0, times.Count).Where(Function(i) at.Any(Function(t) intervalStart(i) <= t AndAlso t < intervalEnd(i))), shown)
                     Assert.All(shown, Sub(i) Assert.Equal(5 - kind, points(i).YValues(0)))
                     marked += shown.Count
                 Next
