@@ -53,6 +53,8 @@ Partial Public Class Frm_FSENMAIN
         Dim Stf_Tmp As New System.Drawing.StringFormat
         Dim Sng_Width As Single
         Dim Sng_Height As Single
+        Dim Pen_Bold As New Pen(Color.Black, 4)
+        Dim Pen_Line As New Pen(Color.Black, 2)
 
 
         Sng_Width = Sng_Margin_Right - Sng_Margin_Left        '印刷幅
@@ -69,7 +71,7 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + 25
 
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 4), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Bold, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
         ' The 2-point step moves the cursor below the 4-point rule so the next text does not
         ' overlap it.
         Sng_Top_Page = Sng_Top_Page + 2
@@ -90,7 +92,7 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + 21
 
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
 
         e.Graphics.DrawString(Lbl_Harm2_Youkyukikan.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
@@ -103,7 +105,7 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + 20
 
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
 
         'グラフ印刷
         e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
@@ -115,7 +117,7 @@ Partial Public Class Frm_FSENMAIN
 
         ' ****  判定セルの色  ****
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
 
         ' Each verdict prints in its label's own fore color, so the on-screen pass/fail coloring
@@ -131,6 +133,9 @@ Partial Public Class Frm_FSENMAIN
         Br.Dispose()
 
         Sng_Top_Page = Sng_Top_Page + 20
+        Pen_Bold.Dispose()
+        Pen_Line.Dispose()
+        Stf_Tmp.Dispose()
 
     End Sub
 
@@ -150,6 +155,8 @@ Partial Public Class Frm_FSENMAIN
         Dim Stf_Tmp As New System.Drawing.StringFormat
         Dim Sng_Width As Single
         Dim Sng_Height As Single
+        Dim Pen_Bold As New Pen(Color.Black, 4)
+        Dim Pen_Line As New Pen(Color.Black, 2)
 
         Sng_Width = Sng_Margin_Right - Sng_Margin_Left        '印刷幅
         Sng_Height = Sng_Margin_Bottom - Sng_Margin_Top
@@ -162,14 +169,14 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + 25
 
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 4), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Bold, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 35
 
         e.Graphics.DrawString(Str_Bunpu, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 21
 
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
 
         'グラフ印刷
@@ -188,6 +195,9 @@ Partial Public Class Frm_FSENMAIN
         ' The cursor stops at the bottom of the last graph with no trailing gap, so any spacing
         ' after it is up to the caller.
         Sng_Top_Page = Sng_Top_Page + Pic_V3Image.Height
+        Pen_Bold.Dispose()
+        Pen_Line.Dispose()
+        Stf_Tmp.Dispose()
 
     End Sub
 
@@ -208,6 +218,8 @@ Partial Public Class Frm_FSENMAIN
         Dim Stf_Tmp As New System.Drawing.StringFormat
         Dim Sng_Width As Single
         Dim Sng_Height As Single
+        Dim Pen_Bold As New Pen(Color.Black, 4)
+        Dim Pen_Line As New Pen(Color.Black, 2)
 
         Sng_Width = Sng_Margin_Right - Sng_Margin_Left        '印刷幅
         Sng_Height = Sng_Margin_Bottom - Sng_Margin_Top
@@ -221,14 +233,14 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + 25
 
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 4), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Bold, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 35
 
         e.Graphics.DrawString(Str_Ganyu, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 21
 
         '線を描画
-        e.Graphics.DrawLine(New Pen(Color.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
 
 
@@ -253,6 +265,9 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawImage(Pic_V3Image.Image, Sng_Margin_Left, Sng_Top_Page)
         ' As in Fnc_Print_2page, the cursor ends at the bottom of V3 with no gap after it.
         Sng_Top_Page = Sng_Top_Page + Pic_V3Image.Height
+        Pen_Bold.Dispose()
+        Pen_Line.Dispose()
+        Stf_Tmp.Dispose()
 
 
     End Sub

@@ -296,7 +296,9 @@ Partial Public Class Frm_FSENMAIN
             dy_ShonHead = dy_ShonHead + 25
 
             'タイトル下線
-            e.Graphics.DrawLine(New Pen(Color.Black, 2), zaisitu_Left, dy_ShonHead, zaisitu_Left + dx_Width, dy_ShonHead)
+            Using Pen_Line As New Pen(Color.Black, 2)
+                e.Graphics.DrawLine(Pen_Line, zaisitu_Left, dy_ShonHead, zaisitu_Left + dx_Width, dy_ShonHead)
+            End Using
 
             WRK_PrintInf.Sng_Item_Height = shon_height
             WRK_PrintInf.PrtFont_Body = styFont
@@ -488,7 +490,9 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Bottom + Arg_PrintInf.Sng_Item_Height
         ' 区切り線
-        e.Graphics.DrawLine(New Pen(Color.Black, 1), Sng_Left, Sng_Top_Page, e.MarginBounds.Right, Sng_Top_Page)
+        Using Pen_Line As New Pen(Color.Black, 1)
+            e.Graphics.DrawLine(Pen_Line, Sng_Left, Sng_Top_Page, e.MarginBounds.Right, Sng_Top_Page)
+        End Using
         Sng_Top_Page = Sng_Top_Page + Arg_PrintInf.Sng_Item_Height
 
     End Sub

@@ -352,7 +352,6 @@ Partial Public Class Frm_FSENMAIN
         Dim sf As New StringFormat
         Dim Pen_Bold As New Pen(Color.Black, 4)
         Dim Pen_Line As New Pen(Color.Black, 2)
-        Dim graph As Drawing.Graphics
         Dim Sng_Width_page As Single
         Dim Sng_Height_page As Single
 
@@ -445,10 +444,8 @@ Partial Public Class Frm_FSENMAIN
         ' Each PictureBox must already hold its chart image. The chart routines set the PictureBox
         ' height equal to the bitmap height, which the step after the drawing uses to move down
         ' the page.
-        graph = Graphics.FromImage(Pic_PrintImg1.Image)
-        graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg1.Image, Sng_Margin_Left, Sng_Top_Page)
-        graph.Dispose()
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg1.Height + 20
         e.Graphics.DrawString(Str_Title2, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
@@ -456,10 +453,8 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 7
-        graph = Graphics.FromImage(Pic_PrintImg2.Image)
-        graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg2.Image, Sng_Margin_Left, Sng_Top_Page)
-        graph.Dispose()
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg2.Height + 20
         e.Graphics.DrawString(Str_Title3, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
 
@@ -468,10 +463,8 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Width_page, Sng_Top_Page)
 
         Sng_Top_Page = Sng_Top_Page + 7
-        graph = Graphics.FromImage(Pic_PrintImg3.Image)
-        graph.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg3.Image, Sng_Margin_Left, Sng_Top_Page)
-        graph.Dispose()
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg3.Height
         Pen_Bold.Dispose()
         Pen_Line.Dispose()

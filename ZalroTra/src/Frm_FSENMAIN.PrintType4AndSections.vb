@@ -32,7 +32,6 @@ Partial Public Class Frm_FSENMAIN
         ' Str_Period needs at least 6 entries, Str_Value at least 6 by 4, and Str_Result and
         ' Color_Result at least 3 each. Each PictureBox must hold an image. Sng_Top_Page is ByRef
         ' and ends at the bottom of the third graph, with no gap after it.
-        Dim g As Graphics
         Dim Sng_Width As Single
         Dim Sng_Height As Single
         Dim sf As StringFormat = New StringFormat
@@ -144,12 +143,10 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 7
         ' グラフ 
-        g = Graphics.FromImage(Pic_PrintImg1.Image)
-        g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
         ' DrawImage with only a position draws the image at its own size. The next title is placed
         ' by the PictureBox Height, so an image taller than its control overlaps the next section.
         e.Graphics.DrawImage(Pic_PrintImg1.Image, Sng_Margin_Left, Sng_Top_Page)
-        g.Dispose()
 
         ' Dipグラフ
 
@@ -165,10 +162,8 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 7
         ' グラフ 
-        g = Graphics.FromImage(Pic_PrintImg2.Image)
-        g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg2.Image, Sng_Margin_Left, Sng_Top_Page)
-        g.Dispose()
 
         ' Interruptionグラフ
 
@@ -184,14 +179,13 @@ Partial Public Class Frm_FSENMAIN
 
         Sng_Top_Page = Sng_Top_Page + 7
         ' グラフ 
-        g = Graphics.FromImage(Pic_PrintImg3.Image)
-        g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg3.Image, Sng_Margin_Left, Sng_Top_Page)
-        g.Dispose()
 
         ' The caller continues from this position, which is the sum of all the fixed offsets plus
         ' the three PictureBox heights.
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg3.Height
+        sf.Dispose()
 
     End Sub
 

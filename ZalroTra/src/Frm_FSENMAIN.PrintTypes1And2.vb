@@ -17,10 +17,11 @@ Partial Public Class Frm_FSENMAIN
     ''' </summary>
     Private Sub Fnc_Print_Type1(ByVal Sng_Margin_Left As Single, ByVal Sng_Margin_Top As Single, ByVal Sng_Margin_Right As Single, ByVal Sng_Margin_Bottom As Single, ByRef Sng_Top_Page As Single, ByVal e As System.Drawing.Printing.PrintPageEventArgs, _
                 ByVal Font_Title As Font, ByVal Font_Bold As Font, ByVal Font_Normal As Font, ByVal Str_Title As String, ByVal Str_TrendTitle As String, ByVal Str_Bunpu As String, ByVal Usc_Name As Usc_Interval, ByVal Pic_TrendImg As PictureBox, ByVal Pic_PrintImg As PictureBox)
-        Dim Grh_Trend As System.Drawing.Graphics
         Dim Sng_Lng_Area_Width As Single
         Dim Sng_Lng_Area_Height As Single
         Dim drawFormat As New StringFormat
+        Dim Pen_Bold As New Pen(Brushes.Black, 4)
+        Dim Pen_Line As New Pen(Brushes.Black, 2)
         ' ----- Ý’è
         Sng_Lng_Area_Width = Sng_Margin_Right - Sng_Margin_Left
         ' Nothing here checks the cursor against Sng_Margin_Bottom, so the caller must start high
@@ -39,7 +40,7 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + 25
         ' Pen width 4 sets the title rule apart from the width-2 section rules. Every rule spans
         ' the full width between the left and right margins.
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 4), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Bold, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         ' The period row uses fixed x positions rather than the margins. Start date and time end
         ' at 390 and 490, the range text starts at 510, and end date and time end at 660 and 760.
         Sng_Top_Page = Sng_Top_Page + 2
@@ -57,7 +58,7 @@ Partial Public Class Frm_FSENMAIN
         ' display "”»’è "
         e.Graphics.DrawString(Usc_Name.Lbl_Hantei.Text, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 21
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
         '?‹}ŠÔ ?‘S‹}ŽžŠÔ > 25.0 h
         e.Graphics.DrawString(Usc_Name.Lbl_Youkyukikan.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
@@ -71,7 +72,7 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Col1.Text, Font_Bold, Brushes.Black, 330, Sng_Top_Page, drawFormat)
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Col2.Text, Font_Bold, Brushes.Black, 465, Sng_Top_Page, drawFormat)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
         '?Œ»Ý‚Ü‚Å‚ÌŒp‘±ŽžŠÔ (h)          >      25.0          h									/ 25.0
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Row1.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
@@ -88,24 +89,30 @@ Partial Public Class Frm_FSENMAIN
         ' print black.
         Dim myWriteBrush As Brush : myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col2.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col2.Text, Font_Normal, myWriteBrush, 465, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col2_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col2_Chk.Text, Font_Normal, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         Sng_Top_Page = Sng_Top_Page + 20
         '?ŽŸ‚ÌŒ»’nŒ nŒÀŽŽ—Ì—˜‚Ü‚Å‚Ì‚ÌŽcŠÔ (h)             	>     25.0        h			                NG /25
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Row3.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col1.Text, Font_Normal, Brushes.Black, 330, Sng_Top_Page, drawFormat)
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col2.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col2.Text, Font_Normal, myWriteBrush, 465, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col2_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col2_Chk.Text, Font_Normal, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         Sng_Top_Page = Sng_Top_Page + 20
         '[–±—L—œƒxƒNƒgƒ‹]                   X: 0.0        Y: 0.0	Z: 0.0 mg				NG
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Row4.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col1.Text, Font_Normal, Brushes.Black, 330, Sng_Top_Page, drawFormat)
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col2.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col2.Text, Font_Normal, myWriteBrush, 465, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col2_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col2_Chk.Text, Font_Normal, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         Sng_Top_Page = Sng_Top_Page + 20
         ' ?V‚¢•„“à‚Ö‚Ì•W€”O“úŽžŠÔ           :  x.xx
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Row5.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
@@ -117,23 +124,23 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawString(Usc_Name.Lbl_Row6_Col1.Text, Font_Normal, Brushes.Black, 330, Sng_Top_Page, drawFormat)
         e.Graphics.DrawString(Usc_Name.Lbl_Row6_Col2.Text, Font_Normal, Brushes.Black, 465, Sng_Top_Page, drawFormat)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
         ' result
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Result_Col2.ForeColor)
         ' The result ends at 490, under the check marks rather than under the values.
         e.Graphics.DrawString(Usc_Name.Lbl_Result_Col2.Text, Font_Bold, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         Sng_Top_Page = Sng_Top_Page + 28
         e.Graphics.DrawString(Str_TrendTitle, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 7
         ' °°°°°°°°°°°°° Trend Data °°°°°°°°°°°°°
-        Grh_Trend = Graphics.FromImage(Pic_TrendImg.Image)
-        ' Graphics.FromImage throws when the PictureBox has no image or the image has an indexed
-        ' pixel format, so both images must be set before printing.
-        Grh_Trend.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        ' DrawImage throws when the PictureBox has no image, so both images must be set before
+        ' printing.
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_TrendImg.Image, Sng_Margin_Left, Sng_Top_Page)
         ' The cursor moves by the PictureBox height, not the image's own size. The two must match
         ' or the distribution heading overlaps the image or leaves a gap. The extra 10 separates
@@ -141,15 +148,17 @@ Partial Public Class Frm_FSENMAIN
         Sng_Top_Page = Sng_Top_Page + Pic_TrendImg.Height + 10
         e.Graphics.DrawString(Str_Bunpu, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 7
         ' °°°°°°°°°°°°°° Pie °°°°°°°°°°°°°°
-        Grh_Trend = Graphics.FromImage(Pic_PrintImg.Image)
-        Grh_Trend.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg.Image, Sng_Margin_Left, Sng_Top_Page)
         ' The final cursor is the bottom of the distribution image. From a start of 0 it is 372
         ' plus both PictureBox heights.
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg.Height
+        Pen_Bold.Dispose()
+        Pen_Line.Dispose()
+        drawFormat.Dispose()
     End Sub
 
     ''' <summary>
@@ -159,10 +168,11 @@ Partial Public Class Frm_FSENMAIN
     ''' </summary>
     Private Sub Fnc_Print_type2(ByVal Sng_Margin_Left As Single, ByVal Sng_Margin_Top As Single, ByVal Sng_Margin_Right As Single, ByVal Sng_Margin_Bottom As Single, ByRef Sng_Top_Page As Single, ByVal e As System.Drawing.Printing.PrintPageEventArgs, _
                   ByVal Font_Title As Font, ByVal Font_Bold As Font, ByVal Font_Normal As Font, ByVal Str_Title As String, ByVal Str_TrendTitle As String, ByVal Str_Bunpu As String, ByVal Usc_Name As Usc_Interval, ByVal Pic_TrendImg As PictureBox, ByVal Pic_PrintImg As PictureBox)
-        Dim Grh_Trend As System.Drawing.Graphics
         Dim Sng_Lng_Area_Width As Single
         Dim Sng_Lng_Area_Height As Single
         Dim drawFormat As New StringFormat
+        Dim Pen_Bold As New Pen(Brushes.Black, 4)
+        Dim Pen_Line As New Pen(Brushes.Black, 2)
         ' ----- Ý’è
         Sng_Lng_Area_Width = Sng_Margin_Right - Sng_Margin_Left
         Sng_Lng_Area_Height = Sng_Margin_Bottom - Sng_Margin_Top
@@ -171,7 +181,7 @@ Partial Public Class Frm_FSENMAIN
         ' display title  
         e.Graphics.DrawString(Str_Title, Font_Title, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 25
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 4), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Bold, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
 
         'display period yyyy/mm/dd  hh:mm:ss   ?  yyyy/mm/dd  hh:mm:ss
@@ -188,7 +198,7 @@ Partial Public Class Frm_FSENMAIN
         ' display "”»’è "
         e.Graphics.DrawString(Usc_Name.Lbl_Hantei.Text, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 21
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
         e.Graphics.DrawString(Usc_Name.Lbl_Youkyukikan.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 35
@@ -200,7 +210,7 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Col3.Text, Font_Bold, Brushes.Black, 600, Sng_Top_Page, drawFormat)
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Col4.Text, Font_Bold, Brushes.Black, 735, Sng_Top_Page, drawFormat)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
         ' ?Œ»Ý‚Ü‚Å‚ÌŒp‘±ŽžŠÔ (h)          >      25.0          h									/ 25.0
         e.Graphics.DrawString(Usc_Name.Lbl_Header_Row1.Text, Font_Normal, Brushes.Black, Sng_Margin_Left + 20, Sng_Top_Page)
@@ -217,20 +227,26 @@ Partial Public Class Frm_FSENMAIN
 
         Dim myWriteBrush As Brush : myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col2.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col2.Text, Font_Normal, myWriteBrush, 465, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col2_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col2_Chk.Text, Font_Normal, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         ' Each judged column keeps its check mark 25 right of its value, at 490, 625 and 760. 760
         ' is also the right edge of the period and duration above.
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col3.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col3.Text, Font_Normal, myWriteBrush, 600, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col3_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col3_Chk.Text, Font_Normal, myWriteBrush, 625, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col4.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col4.Text, Font_Normal, myWriteBrush, 735, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row2_Col4_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row2_Col4_Chk.Text, Font_Normal, myWriteBrush, 760, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         Sng_Top_Page = Sng_Top_Page + 20
         '?ŽŸ‚ÌŒ»’nŒ nŒÀŽŽ—Ì—˜‚Ü‚Å‚Ì‚ÌŽcŠÔ (h)             	>     25.0        h			                NG /25
@@ -239,18 +255,24 @@ Partial Public Class Frm_FSENMAIN
 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col2.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col2.Text, Font_Normal, myWriteBrush, 465, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col2_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col2_Chk.Text, Font_Normal, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col3.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col3.Text, Font_Normal, myWriteBrush, 600, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col3_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col3_Chk.Text, Font_Normal, myWriteBrush, 625, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col4.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col4.Text, Font_Normal, myWriteBrush, 735, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row3_Col4_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row3_Col4_Chk.Text, Font_Normal, myWriteBrush, 760, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         Sng_Top_Page = Sng_Top_Page + 20
         '[–±—L—œƒxƒNƒgƒ‹]                   X: 0.0        Y: 0.0	Z: 0.0 mg				NG
@@ -259,18 +281,24 @@ Partial Public Class Frm_FSENMAIN
 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col2.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col2.Text, Font_Normal, myWriteBrush, 465, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col2_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col2_Chk.Text, Font_Normal, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col3.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col3.Text, Font_Normal, myWriteBrush, 600, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col3_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col3_Chk.Text, Font_Normal, myWriteBrush, 625, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col4.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col4.Text, Font_Normal, myWriteBrush, 735, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Row4_Col4_Chk.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Row4_Col4_Chk.Text, Font_Normal, myWriteBrush, 760, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
 
         Sng_Top_Page = Sng_Top_Page + 20
         ' ?V‚¢•„“à‚Ö‚Ì•W€”O“úŽžŠÔ           :  x.xx
@@ -287,40 +315,43 @@ Partial Public Class Frm_FSENMAIN
         e.Graphics.DrawString(Usc_Name.Lbl_Row6_Col3.Text, Font_Normal, Brushes.Black, 600, Sng_Top_Page, drawFormat)
         e.Graphics.DrawString(Usc_Name.Lbl_Row6_Col4.Text, Font_Normal, Brushes.Black, 735, Sng_Top_Page, drawFormat)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 2
         ' result 
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Result_Col2.ForeColor)
         ' One result per judged column, each aligned with that column's check marks rather than
         ' its values.
         e.Graphics.DrawString(Usc_Name.Lbl_Result_Col2.Text, Font_Bold, myWriteBrush, 490, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Result_Col3.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Result_Col3.Text, Font_Bold, myWriteBrush, 625, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         myWriteBrush = New SolidBrush(Usc_Name.Lbl_Result_Col4.ForeColor)
         e.Graphics.DrawString(Usc_Name.Lbl_Result_Col4.Text, Font_Bold, myWriteBrush, 760, Sng_Top_Page, drawFormat)
+        myWriteBrush.Dispose()
         Sng_Top_Page = Sng_Top_Page + 28
         e.Graphics.DrawString(Str_TrendTitle, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 7
         ' ====================| Trend Image |====================
-        Grh_Trend = Graphics.FromImage(Pic_TrendImg.Image)
-        ' Graphics.FromImage throws when the image is missing or has an indexed pixel format, so
-        ' both PictureBoxes must hold a drawable image.
-        Grh_Trend.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        ' DrawImage throws when the image is missing, so both PictureBoxes must hold an image.
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_TrendImg.Image, Sng_Margin_Left, Sng_Top_Page)
         ' The step uses the PictureBox height, so it must match the printed image height to keep
         ' the distribution heading clear of the image.
         Sng_Top_Page = Sng_Top_Page + Pic_TrendImg.Height + 10
         e.Graphics.DrawString(Str_Bunpu, Font_Bold, Brushes.Black, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 20
-        e.Graphics.DrawLine(New Pen(Brushes.Black, 2), Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
+        e.Graphics.DrawLine(Pen_Line, Sng_Margin_Left, Sng_Top_Page, Sng_Margin_Left + Sng_Lng_Area_Width, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + 7
         ' ====================| Pie Image |====================
-        Grh_Trend = Graphics.FromImage(Pic_PrintImg.Image)
-        Grh_Trend.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
+        e.Graphics.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
         e.Graphics.DrawImage(Pic_PrintImg.Image, Sng_Margin_Left, Sng_Top_Page)
         Sng_Top_Page = Sng_Top_Page + Pic_PrintImg.Height
+        Pen_Bold.Dispose()
+        Pen_Line.Dispose()
+        drawFormat.Dispose()
     End Sub
 #End Region
 End Class
