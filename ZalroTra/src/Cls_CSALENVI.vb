@@ -271,11 +271,6 @@ Public Class Cls_CSALENVI
             '' ファイルの読込み
             Me.LoadFromFile(Arg_FileName, Encoding.Unicode)
 
-            ' Refresh runs inside the Try, so a parse error in any section also makes Load return
-            ' False. The type check runs after Refresh, so a rejected file has already replaced
-            ' the paths and any sections it contains.
-            Call Me.Refresh()
-
             '' 指定した設定ファイルがこの設定ファイルかチェック
             strFileType = Me.GetValue("FileInfo", "FileType", "")
             strModel = Me.GetValue("FileInfo", "Model", "")
@@ -286,6 +281,11 @@ Public Class Cls_CSALENVI
                 ' file from a read error; both show EnvLoadError and return False.
                 Err.Raise(vbObjectError)
             End If
+
+            ' Refresh runs inside the Try, so a parse error in any section also makes Load return
+            ' False. It runs after the type check, so a rejected file leaves the folder paths and
+            ' dictionaries as they were.
+            Call Me.Refresh()
 
             retc = True
 

@@ -89,6 +89,17 @@ Public Class SettingsTests
         Dim again As New Cls_CSALENVI
         Assert.True(Within(30, Function() again.Load(copy)))
         Assert.Equal("6", again.GetValue("Setting", "NumberOfDigits", ""))
+
+        ' A settings file of another meter model is refused and leaves the folders in use as they were.
+        Dim foreign = IO.Path.Combine(Conf, "env_other.ini")
+        again.SetValue("FileInfo", "Model", "other")
+        again.SetValue("Path", "Preset", Conf)
+        Assert.True(Within(30, Function() again.Save(foreign)))
+        Dim preset = env.Path.Preset
+        ' The watcher closes the refusal's message box.
+        ProgramRun.Answer(Function(f) False)
+        Assert.False(env.Load(foreign))
+        Assert.Equal(preset, env.Path.Preset)
     End Sub
 
     <Fact>
