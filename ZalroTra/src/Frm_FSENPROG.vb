@@ -15,17 +15,17 @@ Public Class Frm_FSENPROG
     Public Shared Sub OpenProgress(ByVal owner As Form, ByVal proc As Process)
 
         Dim frm As New Frm_FSENPROG
+        ' Exited then runs on this form's thread, and the handler uses this to find the form
+        ' to close. Both are set before Exited can be raised, so a process that ends at once still closes it.
+        ' Its window is made first: Mono runs Exited on the pool thread while a form has none, and the
+        ' Close there would dispose the form before ShowDialog.
+        Dim Hwnd As IntPtr = frm.Handle
+        proc.SynchronizingObject = frm
         proc.EnableRaisingEvents = True
 
         AddHandler proc.Exited, AddressOf Process_Exited
 
         If Not proc.HasExited Then
-            ' Exited then runs on this form's thread, and the handler uses this to find the form
-            ' to close.
-            ' Its window is made first: Mono runs Exited on the pool thread while a form has none, and the
-            ' Close there would dispose the form before ShowDialog.
-            Dim Hwnd As IntPtr = frm.Handle
-            proc.SynchronizingObject = frm
             frm.ShowDialog(owner)
         End If
 
