@@ -228,21 +228,21 @@ Partial Public Class Usc_Preset
                 Prv_PresetIni.SetValue("Rec", "Type", Data)
 
                 ' "条件付手動"ラジオボタンチェック時の情報は廃止
-                Data = Dtp_JknStaTime.Value.ToString("HH:mm:ss")
+                Data = Dtp_JknStaTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
                 Prv_PresetIni.SetValue("Rec", "Time.Start", Data)
-                Data = Dtp_JknEndTime.Value.ToString("HH:mm:ss")
+                Data = Dtp_JknEndTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
                 Prv_PresetIni.SetValue("Rec", "Time.End", Data)
-                Data = Dtp_JknStaDate.Value.ToShortDateString()
+                Data = Dtp_JknStaDate.Value.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
                 Prv_PresetIni.SetValue("Rec", "Date.Start", Data)
-                Data = Dtp_JknEndDate.Value.ToShortDateString()
+                Data = Dtp_JknEndDate.Value.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture)
                 Prv_PresetIni.SetValue("Rec", "Date.End", Data)
 
                 ' 時刻指定だけどメンバ名とexcludeの為、従来のものを使用
-                Data = Dtp_RzkStaDate.Value.ToShortDateString() & "-" & _
-                       Dtp_RzkStaTime.Value.ToString("HH:mm:ss")
+                Data = Dtp_RzkStaDate.Value.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "-" & _
+                       Dtp_RzkStaTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
                 Prv_PresetIni.SetValue("Rec", "Datetime.Start", Data)
-                Data = Dtp_RzkEndDate.Value.ToShortDateString() & "-" & _
-                       Dtp_RzkEndTime.Value.ToString("HH:mm:ss")
+                Data = Dtp_RzkEndDate.Value.ToString("yyyy/MM/dd", Globalization.CultureInfo.InvariantCulture) & "-" & _
+                       Dtp_RzkEndTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
                 Prv_PresetIni.SetValue("Rec", "Datetime.Stop", Data)
 
                 ' ーその他ー

@@ -450,7 +450,7 @@ Partial Public Class Usc_Preset
             If Data <> "" Then Dtp_JknStaDate.Value = CDate(Data)
             Data = .GetVal("Rec", "Date.End", "")
             If Data <> "" Then Dtp_JknEndDate.Value = CDate(Data)
-            ' "<short date>-HH:mm:ss": the time follows the last "-".
+            ' "yyyy/MM/dd-HH:mm:ss": the time follows the last "-".
             Data = .GetVal("Rec", "Datetime.Start", "")
             Pos = Data.LastIndexOf("-")
             If Pos > 0 Then

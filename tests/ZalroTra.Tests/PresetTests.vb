@@ -101,21 +101,32 @@ Public Class PresetTests
         Dim page = Editor()
         Press(page, "Tsb_PresetNew")
         Ctl(Of NumericUpDown)(page, "Num_Swell").Value = 120
+        Ctl(Of DateTimePicker)(page, "Dtp_JknStaDate").Value = New Date(2027, 3, 4)
         ProgramRun.Answer(Function(f)
                               If TypeOf f IsNot Frm_FSPSNAME Then Return False
                               Ctl(Of TextBox)(f, "Txt_SaveFileName").Text = "swell120"
                               Return ProgramRun.Click(f, "Btn_Ok")
                           End Function)
-        Press(page, "Tsb_PresetSave")
+        ' Saved under a culture whose dates and times are laid out otherwise.
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fi-FI")
+        Try
+            Press(page, "Tsb_PresetSave")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Dim file = IO.Path.Combine(Com6315.Env.Path.Preset, "swell120.pre")
         Written.Add(file)
-        ' The screen's percentage of the nominal voltage (230 V) is saved in volts.
+        ' The screen's percentage of the nominal voltage (230 V) is saved in volts; dates and times in the meter's layout.
         Assert.Contains("Quality.Swl=276" & vbCrLf, IO.File.ReadAllText(file))
+        Assert.Contains("Date.Start=2027/03/04" & vbCrLf, IO.File.ReadAllText(file))
+        Assert.Matches("(?m)^Time.Start=\d\d:\d\d:\d\d\r$", IO.File.ReadAllText(file))
 
         Press(page, "Tsb_PresetNew")
         Assert.Equal(110D, Ctl(Of NumericUpDown)(page, "Num_Swell").Value)
         SelectRow(page, "swell120.pre")
         Assert.Equal(120D, Ctl(Of NumericUpDown)(page, "Num_Swell").Value)
+        Assert.Equal(New Date(2027, 3, 4), Ctl(Of DateTimePicker)(page, "Dtp_JknStaDate").Value.Date)
         Dim name = Ctl(Of Label)(page, "Lbl_FileName")
         Assert.Equal("swell120", name.Text)
         ' The name shows in full above the page, clear of its group's caption.
