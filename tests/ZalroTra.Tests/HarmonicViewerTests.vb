@@ -222,13 +222,22 @@ Public Class HarmonicViewerTests
             Dim play = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStart"), ToolStripButton)
             Dim halt = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStop"), ToolStripButton)
             Assert.False(halt.Enabled)
+            Dim timer = CType(ProgramRun.Field(frm, "Tim_AutoPlay"), System.Windows.Forms.Timer)
             Dim cursor = frm.CursorPos
             play.PerformClick()
             Assert.True(halt.Enabled)
             Assert.False(play.Enabled)
             ' One record a second (the speed list's "1").
-            Assert.True(ProgramRun.Pump(Function() frm.CursorPos >= cursor + 2, 10))
+            Assert.True(timer.Enabled)
+            Assert.Equal(1000, timer.Interval)
+            ' Two ticks are raised here: where a page takes longer than the interval to draw, Mono's
+            ' DoEvents keeps running overdue ticks and returns only when playing has ended.
+            Dim tick = GetType(System.Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            tick.Invoke(timer, {EventArgs.Empty})
+            tick.Invoke(timer, {EventArgs.Empty})
+            Assert.Equal(cursor + 2, frm.CursorPos)
             halt.PerformClick()
+            Assert.False(timer.Enabled)
             Assert.True(play.Enabled)
             Assert.False(halt.Enabled)
             cursor = frm.CursorPos
