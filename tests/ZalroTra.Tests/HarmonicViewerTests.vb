@@ -222,7 +222,7 @@ Public Class HarmonicViewerTests
             Dim play = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStart"), ToolStripButton)
             Dim halt = CType(ProgramRun.Field(frm, "Tsb_AutoPlayStop"), ToolStripButton)
             Assert.False(halt.Enabled)
-            Dim timer = CType(ProgramRun.Field(frm, "Tim_AutoPlay"), System.Windows.Forms.Timer)
+            Dim timer = CType(ProgramRun.Field(frm, "Tim_AutoPlay"), Timer)
             Dim cursor = frm.CursorPos
             play.PerformClick()
             Assert.True(halt.Enabled)
@@ -232,9 +232,8 @@ Public Class HarmonicViewerTests
             Assert.Equal(1000, timer.Interval)
             ' Two ticks are raised here: where a page takes longer than the interval to draw, Mono's
             ' DoEvents keeps running overdue ticks and returns only when playing has ended.
-            Dim tick = GetType(System.Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            tick.Invoke(timer, {EventArgs.Empty})
-            tick.Invoke(timer, {EventArgs.Empty})
+            ProgramRun.Run(timer, "OnTick", EventArgs.Empty)
+            ProgramRun.Run(timer, "OnTick", EventArgs.Empty)
             Assert.Equal(cursor + 2, frm.CursorPos)
             halt.PerformClick()
             Assert.False(timer.Enabled)
